@@ -1,0 +1,5 @@
+''' <summary>
+''' Declares no fields, properties or methods.
+''' </summary>
+Class clsComputers
+End Class
