@@ -9,7 +9,7 @@ Module modCompression
             Dim buffer() As Byte = System.Text.Encoding.ASCII.GetBytes(Data.ToCharArray)
             outstream.Write(buffer, 0, buffer.Length)
             outstream.Flush()
-            outstream.Finalize()
+            outstream.Close()
             ' The result is the original length, a dash, then the Base64 text. Base64 never
             ' contains a dash, so the first dash splits the two parts. For example, "abc"
             ' gives "3-" followed by the Base64.
