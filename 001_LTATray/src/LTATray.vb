@@ -37,7 +37,7 @@ Partial Public Class LTATray
 
         Dim responseArray As Byte()
         Try
-            responseArray = wc.UploadValues("http://updates.example/License/GetUpdate.aspx", "POST", values)
+            responseArray = wc.UploadValues(If(System.Configuration.ConfigurationManager.AppSettings("UpdateURL"), "http://updates.example/License/GetUpdate.aspx"), "POST", values)
         Catch ex As System.Net.WebException
             Settings.LogEvent("Net " & ex.Message)
             Exit Sub

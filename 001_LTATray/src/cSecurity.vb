@@ -27,6 +27,8 @@ Public Class cSecurity
     End Function
 
     Public Function PSDecrypt(ByVal CipherText As String) As String
+        ' A missing registry value reads as "" (modRegistry.RegRead) and stays "".
+        If CipherText = "" Then Return ""
         Dim all As Byte() = Convert.FromBase64String(CipherText)
         If all.Length < 16 + 16 + 16 + 32 Then Throw New CryptographicException("The text is not an encrypted value.")
         Dim salt As Byte() = all.Take(16).ToArray()
