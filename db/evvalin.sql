@@ -1,0 +1,957 @@
+-- The evvalin database: every table, view, trigger and stored function that the SQL of the
+-- parts names. Loaded by db/start.sh into a new data folder (the server runs with
+-- lower_case_table_names=1 because the code writes table names in several cases).
+-- Text columns are NOT NULL DEFAULT '' because the code reads them with GetString; flags and
+-- numbers are INT because it reads them with GetInt32.
+SET NAMES utf8mb4;
+SET sql_mode = '';
+CREATE DATABASE IF NOT EXISTS evvalin;
+USE evvalin;
+
+-- Clients, locations, contacts. clients and locations are read by position: keep the order.
+CREATE TABLE clients (
+  ClientID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  FirstName VARCHAR(50) NOT NULL DEFAULT '',
+  LastName VARCHAR(50) NOT NULL DEFAULT '',
+  Company VARCHAR(100) NOT NULL DEFAULT '',
+  Address1 VARCHAR(100) NOT NULL DEFAULT '',
+  Address2 VARCHAR(100) NOT NULL DEFAULT '',
+  City VARCHAR(50) NOT NULL DEFAULT '',
+  State VARCHAR(50) NOT NULL DEFAULT '',
+  Zip VARCHAR(20) NOT NULL DEFAULT '',
+  Phone VARCHAR(30) NOT NULL DEFAULT '',
+  Fax VARCHAR(30) NOT NULL DEFAULT '',
+  Comment TEXT NOT NULL DEFAULT '',
+  Last_Date DATETIME NULL,
+  Last_User VARCHAR(100) NOT NULL DEFAULT '',
+  Country VARCHAR(50) NOT NULL DEFAULT '',
+  SupportMins INT NOT NULL DEFAULT 0,
+  ExternalID VARCHAR(50) NOT NULL DEFAULT '',
+  Flags INT NOT NULL DEFAULT 0,
+  GUID VARCHAR(50) NULL
+);
+
+CREATE TABLE locations (
+  LocationID INT AUTO_INCREMENT PRIMARY KEY,
+  ClientID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Address VARCHAR(200) NOT NULL DEFAULT '',
+  City VARCHAR(50) NOT NULL DEFAULT '',
+  State VARCHAR(50) NOT NULL DEFAULT '',
+  Zip VARCHAR(20) NOT NULL DEFAULT '',
+  Phone VARCHAR(30) NOT NULL DEFAULT '',
+  Fax VARCHAR(30) NOT NULL DEFAULT '',
+  ContactID INT NOT NULL DEFAULT 0,
+  Comments TEXT NOT NULL DEFAULT '',
+  Schedule INT NOT NULL DEFAULT 1,
+  Router INT NOT NULL DEFAULT 0,
+  RouterPort INT NOT NULL DEFAULT 0,
+  Last_Date DATETIME NULL,
+  Last_User VARCHAR(100) NOT NULL DEFAULT '',
+  Data1 INT NOT NULL DEFAULT 0,
+  Data2 INT NOT NULL DEFAULT 0,
+  Country VARCHAR(50) NOT NULL DEFAULT '',
+  PasswordID INT NOT NULL DEFAULT 0,
+  KEY (ClientID)
+);
+
+CREATE TABLE contacts (
+  ContactID INT AUTO_INCREMENT PRIMARY KEY,
+  LocationID INT NOT NULL DEFAULT 0,
+  ClientID INT NOT NULL DEFAULT 0,
+  FirstName VARCHAR(50) NOT NULL DEFAULT '',
+  LastName VARCHAR(50) NOT NULL DEFAULT '',
+  Address1 VARCHAR(100) NOT NULL DEFAULT '',
+  Address2 VARCHAR(100) NOT NULL DEFAULT '',
+  City VARCHAR(50) NOT NULL DEFAULT '',
+  State VARCHAR(50) NOT NULL DEFAULT '',
+  Zip VARCHAR(20) NOT NULL DEFAULT '',
+  Phone VARCHAR(30) NOT NULL DEFAULT '',
+  Cell VARCHAR(30) NOT NULL DEFAULT '',
+  Fax VARCHAR(30) NOT NULL DEFAULT '',
+  Pager VARCHAR(30) NOT NULL DEFAULT '',
+  Email VARCHAR(100) NOT NULL DEFAULT '',
+  MSN VARCHAR(100) NOT NULL DEFAULT '',
+  AIM VARCHAR(100) NOT NULL DEFAULT '',
+  ICQ VARCHAR(100) NOT NULL DEFAULT '',
+  NetBiosName VARCHAR(50) NOT NULL DEFAULT '',
+  Last_Date DATETIME NULL,
+  Last_User VARCHAR(100) NOT NULL DEFAULT '',
+  ExternalID VARCHAR(50) NOT NULL DEFAULT '',
+  GUID VARCHAR(50) NULL,
+  KEY (ClientID)
+);
+
+CREATE TABLE passwords (
+  PasswordID INT AUTO_INCREMENT PRIMARY KEY,
+  ClientID INT NOT NULL DEFAULT 0,
+  LocationID INT NOT NULL DEFAULT 0,
+  Title VARCHAR(100) NOT NULL DEFAULT '',
+  UserName VARCHAR(100) NOT NULL DEFAULT '',
+  URL VARCHAR(255) NOT NULL DEFAULT '',
+  Password VARBINARY(255) NOT NULL DEFAULT '',
+  Notes TEXT NOT NULL DEFAULT '',
+  ExpireDate DATETIME NULL,
+  Last_User VARCHAR(100) NOT NULL DEFAULT '',
+  Last_Date DATETIME NULL,
+  KEY (ClientID)
+);
+
+CREATE TABLE documents (
+  DocumentID INT AUTO_INCREMENT PRIMARY KEY,
+  ClientID INT NOT NULL DEFAULT 0,
+  Filename VARCHAR(255) NOT NULL DEFAULT '',
+  Data LONGBLOB NOT NULL DEFAULT '',
+  LastEdit DATETIME NULL,
+  Last_User VARCHAR(100) NOT NULL DEFAULT '',
+  Attachment LONGBLOB NOT NULL DEFAULT '',
+  KEY (ClientID)
+);
+
+CREATE TABLE extrafield (
+  ID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Form INT NOT NULL DEFAULT 1
+);
+
+-- ID is the ComputerID or LocationID the value belongs to (Form 1 computers, 2 locations).
+CREATE TABLE extrafielddata (
+  ID INT NOT NULL,
+  ExtraFieldID INT NOT NULL,
+  `Value` TEXT NOT NULL DEFAULT '',
+  PRIMARY KEY (ID, ExtraFieldID)
+);
+
+CREATE TABLE routers (
+  RouterID INT AUTO_INCREMENT PRIMARY KEY,
+  MFG VARCHAR(100) NOT NULL DEFAULT '',
+  Model VARCHAR(100) NOT NULL DEFAULT ''
+);
+
+-- Computers and their inventory, written by Dataserver.aspx from the agents.
+CREATE TABLE computers (
+  ComputerID INT AUTO_INCREMENT PRIMARY KEY,
+  ClientID INT NOT NULL DEFAULT 0,
+  LocationID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Username VARCHAR(100) NOT NULL DEFAULT '',
+  Password VARCHAR(100) NOT NULL DEFAULT '',
+  Domain VARCHAR(100) NOT NULL DEFAULT '',
+  Comment TEXT NOT NULL DEFAULT '',
+  Flags INT NOT NULL DEFAULT 0,
+  LastContact DATETIME NULL,
+  LastInventory DATETIME NULL,
+  ServiceVersion VARCHAR(30) NOT NULL DEFAULT '',
+  CPUUsage INT NOT NULL DEFAULT 0,
+  TotalMemory INT NOT NULL DEFAULT 0,
+  MemoryAvail INT NOT NULL DEFAULT 0,
+  WindowsUpdate VARCHAR(100) NOT NULL DEFAULT '',
+  Version VARCHAR(100) NOT NULL DEFAULT '',
+  OS VARCHAR(100) NOT NULL DEFAULT '',
+  WinDir VARCHAR(255) NOT NULL DEFAULT '',
+  AssetTag VARCHAR(100) NOT NULL DEFAULT '',
+  LocalAddress VARCHAR(50) NOT NULL DEFAULT '',
+  RouterAddress VARCHAR(50) NOT NULL DEFAULT '',
+  LicensesInUse TEXT NOT NULL DEFAULT '',
+  Licenses TEXT NOT NULL DEFAULT '',
+  DistributedApps TEXT NOT NULL DEFAULT '',
+  PCDate VARCHAR(50) NOT NULL DEFAULT '',
+  TimeZone INT NOT NULL DEFAULT 0,
+  BiosName VARCHAR(100) NOT NULL DEFAULT '',
+  BiosVer VARCHAR(100) NOT NULL DEFAULT '',
+  BiosMFG VARCHAR(100) NOT NULL DEFAULT '',
+  BiosFlash VARCHAR(100) NOT NULL DEFAULT '',
+  Processors TEXT NOT NULL DEFAULT '',
+  Video TEXT NOT NULL DEFAULT '',
+  USB TEXT NOT NULL DEFAULT '',
+  Sound TEXT NOT NULL DEFAULT '',
+  SCSI TEXT NOT NULL DEFAULT '',
+  Tape TEXT NOT NULL DEFAULT '',
+  Modems TEXT NOT NULL DEFAULT '',
+  Parallel TEXT NOT NULL DEFAULT '',
+  Serial TEXT NOT NULL DEFAULT '',
+  IRQ TEXT NOT NULL DEFAULT '',
+  DMA TEXT NOT NULL DEFAULT '',
+  Address TEXT NOT NULL DEFAULT '',
+  Ports TEXT NOT NULL DEFAULT '',
+  Memory TEXT NOT NULL DEFAULT '',
+  Nic TEXT NOT NULL DEFAULT '',
+  DNSInfo TEXT NOT NULL DEFAULT '',
+  Shares TEXT NOT NULL DEFAULT '',
+  UserAccounts TEXT NOT NULL DEFAULT '',
+  VirusScanner VARCHAR(100) NOT NULL DEFAULT '',
+  VirusDefs VARCHAR(100) NOT NULL DEFAULT '',
+  VirusAP INT NOT NULL DEFAULT 0,
+  BrowseList TEXT NOT NULL DEFAULT '',
+  KEY (LocationID),
+  KEY (ClientID)
+);
+
+CREATE TABLE drives (
+  DriveID INT AUTO_INCREMENT PRIMARY KEY,
+  ComputerID INT NOT NULL DEFAULT 0,
+  Letter VARCHAR(10) NOT NULL DEFAULT '',
+  Size INT NOT NULL DEFAULT 0,
+  Free INT NOT NULL DEFAULT 0,
+  FileSystem VARCHAR(20) NOT NULL DEFAULT '',
+  Model VARCHAR(100) NOT NULL DEFAULT '',
+  Missing INT NOT NULL DEFAULT 0,
+  SmartStatus VARCHAR(50) NOT NULL DEFAULT '',
+  Last_date DATETIME NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,
+  KEY (ComputerID)
+);
+
+CREATE TABLE networkdrives (
+  DriveID INT AUTO_INCREMENT PRIMARY KEY,
+  ComputerID INT NOT NULL DEFAULT 0,
+  Letter VARCHAR(10) NOT NULL DEFAULT '',
+  Model VARCHAR(255) NOT NULL DEFAULT '',
+  User VARCHAR(100) NOT NULL DEFAULT '',
+  KEY (ComputerID)
+);
+
+CREATE TABLE smartattributes (
+  DriveID INT NOT NULL,
+  AttributeID INT NOT NULL,
+  ComputerID INT NOT NULL DEFAULT 0,
+  `Value` INT NOT NULL DEFAULT 0,
+  Worst INT NOT NULL DEFAULT 0,
+  Threshold INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (DriveID, AttributeID)
+);
+
+CREATE TABLE smartattributenames (
+  AttributeID INT NOT NULL PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Description VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE defragmentation (
+  DriveID INT NOT NULL PRIMARY KEY,
+  ComputerID INT NOT NULL DEFAULT 0,
+  Volumesize INT NOT NULL DEFAULT 0,
+  ClusterSize INT NOT NULL DEFAULT 0,
+  UsedSpace INT NOT NULL DEFAULT 0,
+  FreeSpace INT NOT NULL DEFAULT 0,
+  FreePercent INT NOT NULL DEFAULT 0,
+  TotalFrag INT NOT NULL DEFAULT 0,
+  FileFrag INT NOT NULL DEFAULT 0,
+  FreeFrag INT NOT NULL DEFAULT 0,
+  TotalFiles INT NOT NULL DEFAULT 0,
+  AvgFileSize INT NOT NULL DEFAULT 0,
+  TotalFragFiles INT NOT NULL DEFAULT 0,
+  ExcessFileFrag INT NOT NULL DEFAULT 0,
+  AvgFragFile DOUBLE NOT NULL DEFAULT 0,
+  PageFileSize INT NOT NULL DEFAULT 0,
+  PageFileFrag INT NOT NULL DEFAULT 0,
+  TotalFolders INT NOT NULL DEFAULT 0,
+  FragFolders INT NOT NULL DEFAULT 0,
+  ExcessFolderFrag INT NOT NULL DEFAULT 0,
+  MFTSize INT NOT NULL DEFAULT 0,
+  MFTrecords INT NOT NULL DEFAULT 0,
+  MFTPercent INT NOT NULL DEFAULT 0,
+  MFTFrag INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE processes (
+  ComputerID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(255) NOT NULL DEFAULT '',
+  ProcID INT NOT NULL DEFAULT 0,
+  Priority INT NOT NULL DEFAULT 0,
+  CreationDate VARCHAR(50) NOT NULL DEFAULT '',
+  ProcPath VARCHAR(255) NOT NULL DEFAULT '',
+  CPUTime VARCHAR(50) NOT NULL DEFAULT '',
+  MemSize INT NOT NULL DEFAULT 0,
+  Args TEXT NOT NULL DEFAULT '',
+  Modules TEXT NOT NULL DEFAULT '',
+  KEY (ComputerID)
+);
+
+CREATE TABLE software (
+  ComputerID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(255) NOT NULL DEFAULT '',
+  Location VARCHAR(255) NOT NULL DEFAULT '',
+  DateInstalled VARCHAR(50) NOT NULL DEFAULT '',
+  Size INT NOT NULL DEFAULT 0,
+  Last_date DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  KEY (ComputerID)
+);
+
+CREATE TABLE services (
+  ComputerID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(255) NOT NULL DEFAULT '',
+  Display VARCHAR(255) NOT NULL DEFAULT '',
+  State VARCHAR(50) NOT NULL DEFAULT '',
+  Startup VARCHAR(50) NOT NULL DEFAULT '',
+  KEY (ComputerID)
+);
+
+CREATE TABLE printers (
+  ComputerID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(255) NOT NULL DEFAULT '',
+  Attributes INT NOT NULL DEFAULT 0,
+  PortName VARCHAR(255) NOT NULL DEFAULT '',
+  Resolution VARCHAR(50) NOT NULL DEFAULT '',
+  PaperTypes TEXT NOT NULL DEFAULT '',
+  User VARCHAR(100) NOT NULL DEFAULT '',
+  KEY (ComputerID)
+);
+
+CREATE TABLE eventlogs (
+  ComputerID INT NOT NULL DEFAULT 0,
+  LogName VARCHAR(50) NOT NULL DEFAULT '',
+  EventType INT NOT NULL DEFAULT 0,
+  Source VARCHAR(255) NOT NULL DEFAULT '',
+  TimeGen VARCHAR(50) NOT NULL DEFAULT '',
+  Message TEXT NOT NULL DEFAULT '',
+  EventID INT NOT NULL DEFAULT 0,
+  KEY (ComputerID)
+);
+
+CREATE TABLE autostartup (
+  ComputerID INT NOT NULL DEFAULT 0,
+  AutoDefID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(255) NOT NULL DEFAULT '',
+  `Value` TEXT NOT NULL DEFAULT '',
+  Filename VARCHAR(255) NOT NULL DEFAULT '',
+  KEY (ComputerID)
+);
+
+CREATE TABLE autostartupdefs (
+  AutoDefID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  LType INT NOT NULL DEFAULT 0,
+  Location VARCHAR(255) NOT NULL DEFAULT '',
+  RemoveMethod INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE network (
+  ComputerID INT NOT NULL PRIMARY KEY,
+  IP VARCHAR(50) NOT NULL DEFAULT '',
+  LastDate DATETIME NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,
+  ExternalName VARCHAR(255) NOT NULL DEFAULT '',
+  ExternalIP VARCHAR(50) NOT NULL DEFAULT '',
+  Router VARCHAR(50) NOT NULL DEFAULT '',
+  SecHop VARCHAR(50) NOT NULL DEFAULT '',
+  SecHopName VARCHAR(255) NOT NULL DEFAULT '',
+  ThirdHop VARCHAR(50) NOT NULL DEFAULT '',
+  ThirdHopName VARCHAR(255) NOT NULL DEFAULT '',
+  SecLastHop VARCHAR(50) NOT NULL DEFAULT '',
+  SecLastHopName VARCHAR(255) NOT NULL DEFAULT '',
+  LastHop VARCHAR(50) NOT NULL DEFAULT '',
+  LastHopName VARCHAR(255) NOT NULL DEFAULT '',
+  trace TEXT NOT NULL DEFAULT '',
+  localhosts TEXT NOT NULL DEFAULT '',
+  Hubhosts TEXT NOT NULL DEFAULT ''
+);
+
+CREATE TABLE networkdevices (
+  DeviceID INT AUTO_INCREMENT PRIMARY KEY,
+  LocationID INT NOT NULL DEFAULT 0,
+  IPAddress VARCHAR(50) NOT NULL DEFAULT '',
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Description VARCHAR(255) NOT NULL DEFAULT '',
+  OpenPorts TEXT NOT NULL DEFAULT '',
+  MACAddress VARCHAR(50) NOT NULL DEFAULT '',
+  SNMPComm VARCHAR(100) NOT NULL DEFAULT '',
+  Identity VARCHAR(255) NOT NULL DEFAULT '',
+  NETBIOS VARCHAR(100) NOT NULL DEFAULT '',
+  DeviceType INT NOT NULL DEFAULT 0,
+  KEY (LocationID)
+);
+
+-- Data the agents post that is kept compressed (COMPRESS) or as text.
+CREATE TABLE datacache (
+  ComputerID INT NOT NULL DEFAULT 0,
+  CacheType INT NOT NULL DEFAULT 0,
+  Data LONGBLOB NOT NULL DEFAULT '',
+  KEY (ComputerID, CacheType)
+);
+
+CREATE TABLE errorlogs (
+  ErrorID INT AUTO_INCREMENT PRIMARY KEY,
+  ComputerID INT NOT NULL DEFAULT 0,
+  Data TEXT NOT NULL DEFAULT '',
+  `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE logs (
+  LogID INT AUTO_INCREMENT PRIMARY KEY,
+  ComputerID INT NOT NULL DEFAULT 0,
+  `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE alerts (
+  AlertID INT AUTO_INCREMENT PRIMARY KEY,
+  AlertDate DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  Source VARCHAR(255) NOT NULL DEFAULT '',
+  Message TEXT NOT NULL DEFAULT '',
+  Severity INT NOT NULL DEFAULT 0,
+  LocationID INT NOT NULL DEFAULT 0,
+  ComputerID INT NOT NULL DEFAULT 0
+);
+
+-- Command queue between the control center and the agents: Status 0 new, 1 and 2 fetched,
+-- 3 done, 4 failed.
+CREATE TABLE commands (
+  CmdID INT AUTO_INCREMENT PRIMARY KEY,
+  ComputerID INT NOT NULL DEFAULT 0,
+  Command INT NOT NULL DEFAULT 0,
+  Parameters TEXT NOT NULL DEFAULT '',
+  Status INT NOT NULL DEFAULT 0,
+  Output TEXT NOT NULL DEFAULT '',
+  fasttalk INT NOT NULL DEFAULT 0,
+  KEY (ComputerID, Status)
+);
+
+CREATE TABLE customcommands (
+  ID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Command INT NOT NULL DEFAULT 0,
+  Parameters TEXT NOT NULL DEFAULT '',
+  AppID INT NOT NULL DEFAULT 0,
+  ExtraField INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE scheduledcommands (
+  ScheduledCommandID INT AUTO_INCREMENT PRIMARY KEY,
+  ClientID INT NOT NULL DEFAULT 0,
+  LocationID INT NOT NULL DEFAULT 0,
+  ComputerID INT NOT NULL DEFAULT 0,
+  GroupID INT NOT NULL DEFAULT 0,
+  Command INT NOT NULL DEFAULT 0,
+  Parameters TEXT NOT NULL DEFAULT '',
+  NextRun DATETIME NULL,
+  `Interval` INT NOT NULL DEFAULT 0,
+  `Repeat` INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE availableapps (
+  AppID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Filename VARCHAR(255) NOT NULL DEFAULT '',
+  Arguments VARCHAR(255) NOT NULL DEFAULT '',
+  postinstall VARCHAR(255) NOT NULL DEFAULT '',
+  Uninstall VARCHAR(255) NOT NULL DEFAULT '',
+  Description TEXT NOT NULL DEFAULT '',
+  AddReg LONGBLOB NOT NULL DEFAULT ''
+);
+
+-- Agents (monitors). Column 4 is read by position as ComputerID.
+CREATE TABLE agents (
+  AgentID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  ClientID INT NOT NULL DEFAULT 0,
+  LocID INT NOT NULL DEFAULT 0,
+  ComputerID INT NOT NULL DEFAULT 0,
+  DriveID INT NOT NULL DEFAULT 0,
+  CheckAction INT NOT NULL DEFAULT 0,
+  AlertAction INT NOT NULL DEFAULT 0,
+  AlertMessage TEXT NOT NULL DEFAULT '',
+  ContactID INT NOT NULL DEFAULT 0,
+  `interval` INT NOT NULL DEFAULT 0,
+  AlertStyle INT NOT NULL DEFAULT 0,
+  `Where` TEXT NOT NULL DEFAULT '',
+  `What` TEXT NOT NULL DEFAULT '',
+  DataOut TEXT NOT NULL DEFAULT '',
+  Comparor INT NOT NULL DEFAULT 1,
+  DataIn TEXT NOT NULL DEFAULT '',
+  IDField TEXT NOT NULL DEFAULT '',
+  LastScan DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  Changed INT NOT NULL DEFAULT 0,
+  FailCount INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE h_agents (
+  AgentID INT NOT NULL PRIMARY KEY,
+  Checks INT NOT NULL DEFAULT 0,
+  Fails INT NOT NULL DEFAULT 0,
+  LastSuccessDate DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  LastFailDate DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  LastSuccessData TEXT NOT NULL DEFAULT '',
+  LastFailData TEXT NOT NULL DEFAULT ''
+);
+
+CREATE TABLE agentalerts (
+  AgentAlertID INT AUTO_INCREMENT PRIMARY KEY,
+  AgentID INT NOT NULL DEFAULT 0,
+  Failed INT NOT NULL DEFAULT 0,
+  FailCount INT NOT NULL DEFAULT 0,
+  Data TEXT NOT NULL DEFAULT '',
+  `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE agentgroups (
+  GroupID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  ComputerID INT NOT NULL DEFAULT 0,
+  KEY (GroupID)
+);
+
+CREATE TABLE agentignore (
+  AgentID INT NOT NULL,
+  ComputerID INT NOT NULL,
+  PRIMARY KEY (AgentID, ComputerID)
+);
+
+CREATE TABLE autofixignore (
+  AgentID INT NOT NULL,
+  ComputerID INT NOT NULL,
+  PRIMARY KEY (AgentID, ComputerID)
+);
+
+CREATE TABLE agentcomputerdata (
+  ComputerID INT NOT NULL PRIMARY KEY,
+  Master INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE commandactions (
+  ActionID INT NOT NULL,
+  ActionName VARCHAR(100) NOT NULL DEFAULT '',
+  Sort INT NOT NULL DEFAULT 0,
+  KEY (ActionID)
+);
+
+-- History, written by the Dataserver and by the triggers below.
+CREATE TABLE h_apps (
+  ComputerID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(255) NOT NULL DEFAULT '',
+  Action INT NOT NULL DEFAULT 0,
+  LoggedInUser VARCHAR(100) NOT NULL DEFAULT '',
+  `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  KEY (ComputerID)
+);
+
+CREATE TABLE h_processes (
+  ComputerID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(255) NOT NULL DEFAULT '',
+  Action INT NOT NULL DEFAULT 0,
+  LoggedInUser VARCHAR(100) NOT NULL DEFAULT '',
+  `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  KEY (ComputerID)
+);
+
+CREATE TABLE h_commands (
+  CmdID INT NOT NULL PRIMARY KEY,
+  ComputerID INT NOT NULL DEFAULT 0,
+  Command INT NOT NULL DEFAULT 0,
+  Parameters TEXT NOT NULL DEFAULT '',
+  User VARCHAR(100) NOT NULL DEFAULT '',
+  Status INT NOT NULL DEFAULT 0,
+  DateExecuted DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  KEY (ComputerID)
+);
+
+CREATE TABLE h_computers (
+  ComputerID INT NOT NULL DEFAULT 0,
+  Device VARCHAR(50) NOT NULL DEFAULT '',
+  Removed TEXT NOT NULL DEFAULT '',
+  Added TEXT NOT NULL DEFAULT '',
+  `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  KEY (ComputerID)
+);
+
+CREATE TABLE h_drives (
+  DriveID INT NOT NULL DEFAULT 0,
+  Letter VARCHAR(10) NOT NULL DEFAULT '',
+  Model VARCHAR(100) NOT NULL DEFAULT '',
+  Size INT NOT NULL DEFAULT 0,
+  Missing INT NOT NULL DEFAULT 0,
+  `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  KEY (DriveID)
+);
+
+CREATE TABLE h_users (
+  HistoryID INT AUTO_INCREMENT PRIMARY KEY,
+  UserID INT NOT NULL DEFAULT 0,
+  Message TEXT NOT NULL DEFAULT '',
+  ID INT NOT NULL DEFAULT 0,
+  AuditAction INT NOT NULL DEFAULT 0,
+  `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP
+);
+
+-- Tickets, projects, time.
+CREATE TABLE tickets (
+  TicketID INT AUTO_INCREMENT PRIMARY KEY,
+  ClientID INT NOT NULL DEFAULT 0,
+  ComputerID INT NOT NULL DEFAULT 0,
+  ProjectID INT NOT NULL DEFAULT 0,
+  UserID INT NOT NULL DEFAULT 0,
+  Status INT NOT NULL DEFAULT 1,
+  Subject VARCHAR(255) NOT NULL DEFAULT '',
+  Time INT NOT NULL DEFAULT 0,
+  Priority INT NOT NULL DEFAULT 10,
+  DueDate DATETIME NULL,
+  StartedDate DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  ContactDate DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  UpdateDate DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  RequestorEmail VARCHAR(255) NOT NULL DEFAULT '',
+  CCEmail VARCHAR(255) NOT NULL DEFAULT '',
+  Level INT NOT NULL DEFAULT 0,
+  KEY (ClientID),
+  KEY (Status)
+);
+
+CREATE TABLE ticketdata (
+  TicketDataID INT AUTO_INCREMENT PRIMARY KEY,
+  TicketID INT NOT NULL DEFAULT 0,
+  DataType INT NOT NULL DEFAULT 0,
+  Data LONGTEXT NOT NULL DEFAULT '',
+  Attachment LONGBLOB NOT NULL DEFAULT '',
+  Address VARCHAR(255) NOT NULL DEFAULT '',
+  UserID INT NOT NULL DEFAULT 0,
+  TicketDataDate DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
+  KEY (TicketID)
+);
+
+CREATE TABLE ticketstatus (
+  TicketStatusID INT NOT NULL PRIMARY KEY,
+  TicketStatus VARCHAR(50) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE ticketdatatypes (
+  TicketDataID INT NOT NULL PRIMARY KEY,
+  TicketDataType VARCHAR(50) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE orderparts (
+  OrderPartID INT NOT NULL PRIMARY KEY,
+  OrderNo VARCHAR(100) NOT NULL DEFAULT '',
+  TrackingNo VARCHAR(100) NOT NULL DEFAULT '',
+  Status INT NOT NULL DEFAULT 1,
+  Distributor VARCHAR(100) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE quotes (
+  QuoteID INT NOT NULL PRIMARY KEY,
+  Status INT NOT NULL DEFAULT 1,
+  DocumentID INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE projects (
+  ProjectID INT AUTO_INCREMENT PRIMARY KEY,
+  ClientID INT NOT NULL DEFAULT 0,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Description TEXT NOT NULL DEFAULT '',
+  Leader INT NOT NULL DEFAULT 0,
+  Started DATETIME NULL,
+  DateDue DATETIME NULL,
+  Finished DATETIME NULL,
+  TicketID INT NOT NULL DEFAULT 0,
+  Last_Date DATETIME NULL,
+  Last_User VARCHAR(100) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE timers (
+  TimerID INT AUTO_INCREMENT PRIMARY KEY,
+  UserID INT NOT NULL DEFAULT 0,
+  TicketID INT NOT NULL DEFAULT 0,
+  StartTime DATETIME NULL,
+  Running INT NOT NULL DEFAULT 0,
+  TimerStart DATETIME NULL,
+  Minutes INT NOT NULL DEFAULT 0,
+  Notes TEXT NOT NULL DEFAULT ''
+);
+
+CREATE TABLE timeslips (
+  TimeSlipID INT AUTO_INCREMENT PRIMARY KEY,
+  UserID INT NOT NULL DEFAULT 0,
+  TicketID INT NOT NULL DEFAULT 0,
+  ClientID INT NOT NULL DEFAULT 0,
+  ProjectID INT NOT NULL DEFAULT 0,
+  Hours INT NOT NULL DEFAULT 0,
+  Mins INT NOT NULL DEFAULT 0,
+  Date DATETIME NULL,
+  Description TEXT NOT NULL DEFAULT '',
+  Category INT NOT NULL DEFAULT 0,
+  Billed INT NOT NULL DEFAULT 0,
+  Done INT NOT NULL DEFAULT 0,
+  OnSite INT NOT NULL DEFAULT 0,
+  Task VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE timecategory (
+  ID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Extra1 VARCHAR(100) NOT NULL DEFAULT '',
+  Extra2 VARCHAR(100) NOT NULL DEFAULT ''
+);
+
+-- Technicians. Password = AES_ENCRYPT(password, UserID); Permissions = one hex digit per
+-- Permissions enum value; ClientID and Secondary are client lists such as "3,7," or "0," (all).
+CREATE TABLE users (
+  UserID INT AUTO_INCREMENT PRIMARY KEY,
+  ClientID TEXT NOT NULL DEFAULT '',
+  Name VARCHAR(50) NOT NULL DEFAULT '',
+  Password VARBINARY(255) NOT NULL DEFAULT '',
+  Email VARCHAR(100) NOT NULL DEFAULT '',
+  Permissions VARCHAR(255) NOT NULL DEFAULT '',
+  Last_Date DATETIME NULL,
+  Last_User VARCHAR(100) NOT NULL DEFAULT '',
+  Flags INT NOT NULL DEFAULT 0,
+  TicketLevel INT NOT NULL DEFAULT 0,
+  OpenTickets INT NOT NULL DEFAULT 0,
+  NewTickets INT NOT NULL DEFAULT 0,
+  Secondary TEXT NOT NULL DEFAULT '',
+  MapiProfile VARCHAR(100) NOT NULL DEFAULT '',
+  CommandLevel INT NOT NULL DEFAULT 0,
+  Manager INT NOT NULL DEFAULT 0,
+  LoginReport INT NOT NULL DEFAULT 0,
+  LogoutReport INT NOT NULL DEFAULT 0,
+  AuditLevel INT NOT NULL DEFAULT 0,
+  TicketRouter INT NOT NULL DEFAULT 0,
+  UNIQUE KEY (Name)
+);
+
+-- Status 1 in, 2 busy, 3 out; Messages holds "|userID~date~text" pieces.
+CREATE TABLE users_extend (
+  UserID INT NOT NULL PRIMARY KEY,
+  Status INT NOT NULL DEFAULT 0,
+  ClientID INT NOT NULL DEFAULT 0,
+  StatusMSG VARCHAR(255) NOT NULL DEFAULT '',
+  Online INT NOT NULL DEFAULT 0,
+  Login DATETIME NULL,
+  Logout DATETIME NULL,
+  Messages TEXT NOT NULL DEFAULT ''
+);
+
+CREATE TABLE `groups` (
+  GroupID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Permissions VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE auditactions (
+  ActionID INT NOT NULL PRIMARY KEY,
+  Level INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE remotecommands (
+  ID INT NOT NULL PRIMARY KEY,
+  Name VARCHAR(50) NOT NULL DEFAULT '',
+  Level INT NOT NULL DEFAULT 0
+);
+
+-- Settings and lookups.
+CREATE TABLE config (
+  License TEXT NOT NULL DEFAULT '',
+  VerifierData TEXT NOT NULL DEFAULT '',
+  MajorVersion INT NOT NULL DEFAULT 1,
+  MinorVersion INT NOT NULL DEFAULT 0,
+  ClientVersion INT NOT NULL DEFAULT 0,
+  SystemPassword VARCHAR(100) NOT NULL DEFAULT '',
+  LTShare VARCHAR(255) NOT NULL DEFAULT '',
+  LocalLTshare VARCHAR(255) NOT NULL DEFAULT '',
+  SiteName VARCHAR(255) NOT NULL DEFAULT '',
+  AgentIP VARCHAR(50) NOT NULL DEFAULT '',
+  SupportEmail VARCHAR(100) NOT NULL DEFAULT '',
+  MailServer VARCHAR(100) NOT NULL DEFAULT '',
+  MailUser VARCHAR(100) NOT NULL DEFAULT '',
+  MailPass VARCHAR(100) NOT NULL DEFAULT '',
+  SubjectFilter VARCHAR(255) NOT NULL DEFAULT '',
+  SupportMSG TEXT NOT NULL DEFAULT '',
+  SupportFinish TEXT NOT NULL DEFAULT '',
+  MessageFooter TEXT NOT NULL DEFAULT '',
+  RedirectorHost VARCHAR(100) NOT NULL DEFAULT '',
+  RedirectorPort INT NOT NULL DEFAULT 0,
+  RedirectorPass VARCHAR(100) NOT NULL DEFAULT ''
+);
+
+-- Read by position: 1 system mailbox, 2-10 flags, 11 CRM URL.
+CREATE TABLE configoutlook (
+  ID INT AUTO_INCREMENT PRIMARY KEY,
+  SystemMailbox VARCHAR(255) NOT NULL DEFAULT '',
+  ShowInterface INT NOT NULL DEFAULT 0,
+  AppSystem INT NOT NULL DEFAULT 0,
+  TaskSystem INT NOT NULL DEFAULT 0,
+  TaskOpenEvery INT NOT NULL DEFAULT 0,
+  TaskOpenPri INT NOT NULL DEFAULT 0,
+  TaskOpenDue INT NOT NULL DEFAULT 0,
+  TaskFinEvery INT NOT NULL DEFAULT 0,
+  TaskFinPri INT NOT NULL DEFAULT 0,
+  TaskFinDue INT NOT NULL DEFAULT 0,
+  CRMURL VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE schedule (
+  ScheduleID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  Schedule INT NOT NULL DEFAULT 0,
+  SystemInv INT NOT NULL DEFAULT 0,
+  DriveInv INT NOT NULL DEFAULT 0,
+  ProcessInv INT NOT NULL DEFAULT 0,
+  SpywareScan INT NOT NULL DEFAULT 0,
+  SoftwareInv INT NOT NULL DEFAULT 0,
+  EventScan INT NOT NULL DEFAULT 0,
+  PrinterScan INT NOT NULL DEFAULT 0,
+  Propagate INT NOT NULL DEFAULT 0,
+  NetAnalisys INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE virusscanners (
+  VScanID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  DefLocation VARCHAR(255) NOT NULL DEFAULT '',
+  DefFilename VARCHAR(255) NOT NULL DEFAULT '',
+  ProgLocation VARCHAR(255) NOT NULL DEFAULT '',
+  AutoProtect VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE diskcleanup (
+  ID INT AUTO_INCREMENT PRIMARY KEY,
+  Path VARCHAR(255) NOT NULL DEFAULT '',
+  SubDir INT NOT NULL DEFAULT 0,
+  Keep INT NOT NULL DEFAULT 0,
+  `Match` VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE links (
+  LinkID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  URL VARCHAR(255) NOT NULL DEFAULT '',
+  Category VARCHAR(100) NOT NULL DEFAULT '',
+  UNIQUE KEY (Category, Name)
+);
+
+CREATE TABLE redirectionapps (
+  ID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  `Group` VARCHAR(100) NOT NULL DEFAULT '',
+  Filename VARCHAR(255) NOT NULL DEFAULT '',
+  Arguments VARCHAR(255) NOT NULL DEFAULT '',
+  Port INT NOT NULL DEFAULT 0
+);
+
+-- ProcName and ExeName are other names the code gives the Name column.
+CREATE TABLE processlist (
+  ID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(255) NOT NULL DEFAULT '',
+  Description VARCHAR(255) NOT NULL DEFAULT '',
+  Status INT NOT NULL DEFAULT 0,
+  ProcName VARCHAR(255) AS (Name) VIRTUAL,
+  ExeName VARCHAR(255) AS (Name) VIRTUAL
+);
+
+CREATE TABLE ipservices (
+  Name VARCHAR(100) NOT NULL DEFAULT '',
+  protocol INT NOT NULL DEFAULT 6,
+  port INT NOT NULL DEFAULT 0,
+  PRIMARY KEY (protocol, port)
+);
+
+CREATE TABLE reports (
+  ReportID INT AUTO_INCREMENT PRIMARY KEY,
+  Name VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+-- Views the agents and exports read. Nic and Processors hold "|"-separated rows of
+-- ":"-separated fields (Nic: adapter name, MAC, IP address, gateway; Processors: name first).
+CREATE VIEW v_processors AS
+  SELECT ComputerID, SUBSTRING_INDEX(SUBSTRING_INDEX(Processors, '|', 1), ':', 1) AS CPU
+  FROM computers;
+
+CREATE VIEW v_networkadapters AS
+  WITH RECURSIVE nics (ComputerID, Row, Rest) AS (
+    SELECT ComputerID, SUBSTRING_INDEX(Nic, '|', 1),
+           IF(LOCATE('|', Nic) > 0, SUBSTRING(Nic, LOCATE('|', Nic) + 1), '')
+    FROM computers WHERE Nic <> ''
+    UNION ALL
+    SELECT ComputerID, SUBSTRING_INDEX(Rest, '|', 1),
+           IF(LOCATE('|', Rest) > 0, SUBSTRING(Rest, LOCATE('|', Rest) + 1), '')
+    FROM nics WHERE Rest <> '')
+  SELECT ComputerID,
+         SUBSTRING_INDEX(Row, ':', 1) AS adaptername,
+         SUBSTRING_INDEX(SUBSTRING_INDEX(Row, ':', 2), ':', -1) AS mac,
+         SUBSTRING_INDEX(SUBSTRING_INDEX(Row, ':', 3), ':', -1) AS IPAddress,
+         SUBSTRING_INDEX(SUBSTRING_INDEX(Row, ':', 4), ':', -1) AS Gateway
+  FROM nics WHERE Row <> '';
+
+CREATE VIEW v_defragmentation AS
+  SELECT defragmentation.*, drives.Letter
+  FROM defragmentation JOIN drives ON drives.DriveID = defragmentation.DriveID;
+
+CREATE VIEW v_smartattributes AS
+  SELECT smartattributes.*, smartattributenames.Name, drives.Letter
+  FROM (smartattributes JOIN drives ON drives.DriveID = smartattributes.DriveID)
+       LEFT JOIN smartattributenames ON smartattributenames.AttributeID = smartattributes.AttributeID;
+
+DELIMITER //
+
+-- The agents' process and software scans: return the names last stored for the computer as a
+-- comma list and clear them, so that the scan's rows replace them and the caller can tell
+-- what started/stopped or was installed/removed.
+CREATE FUNCTION sp_AuditProcess(cid INT) RETURNS TEXT
+MODIFIES SQL DATA
+BEGIN
+  DECLARE names TEXT;
+  SELECT GROUP_CONCAT(DISTINCT Name SEPARATOR ',') INTO names FROM processes WHERE ComputerID = cid;
+  DELETE FROM processes WHERE ComputerID = cid;
+  RETURN IFNULL(names, '');
+END//
+
+CREATE FUNCTION sp_AuditApps(cid INT) RETURNS TEXT
+MODIFIES SQL DATA
+BEGIN
+  DECLARE names TEXT;
+  SELECT GROUP_CONCAT(DISTINCT Name SEPARATOR ',') INTO names FROM software WHERE ComputerID = cid;
+  DELETE FROM software WHERE ComputerID = cid;
+  RETURN IFNULL(names, '');
+END//
+
+-- Last_User/Last_Date show who changed a row ("user@host", from the MySQL login) and when.
+CREATE TRIGGER clients_bi BEFORE INSERT ON clients FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER clients_bu BEFORE UPDATE ON clients FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER locations_bi BEFORE INSERT ON locations FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER locations_bu BEFORE UPDATE ON locations FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER contacts_bi BEFORE INSERT ON contacts FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER contacts_bu BEFORE UPDATE ON contacts FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER passwords_bi BEFORE INSERT ON passwords FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER passwords_bu BEFORE UPDATE ON passwords FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER projects_bi BEFORE INSERT ON projects FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER projects_bu BEFORE UPDATE ON projects FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER users_bi BEFORE INSERT ON users FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER users_bu BEFORE UPDATE ON users FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER documents_bi BEFORE INSERT ON documents FOR EACH ROW SET NEW.Last_User = USER(), NEW.LastEdit = NOW()//
+CREATE TRIGGER documents_bu BEFORE UPDATE ON documents FOR EACH ROW SET NEW.Last_User = USER(), NEW.LastEdit = NOW()//
+
+-- Every technician has a users_extend row and every agent an h_agents row.
+CREATE TRIGGER users_ai AFTER INSERT ON users FOR EACH ROW INSERT IGNORE INTO users_extend (UserID) VALUES (NEW.UserID)//
+CREATE TRIGGER agents_ai AFTER INSERT ON agents FOR EACH ROW INSERT IGNORE INTO h_agents (AgentID) VALUES (NEW.AgentID)//
+
+-- A parts item (DataType 15) is an order to follow, a quote item (17) a quote.
+CREATE TRIGGER ticketdata_ai AFTER INSERT ON ticketdata FOR EACH ROW
+BEGIN
+  IF NEW.DataType = 15 THEN INSERT IGNORE INTO orderparts (OrderPartID) VALUES (NEW.TicketDataID); END IF;
+  IF NEW.DataType = 17 THEN INSERT IGNORE INTO quotes (QuoteID) VALUES (NEW.TicketDataID); END IF;
+END//
+
+-- History of commands (who sent them, what came of them), drives and hardware.
+CREATE TRIGGER commands_ai AFTER INSERT ON commands FOR EACH ROW
+  INSERT IGNORE INTO h_commands (CmdID, ComputerID, Command, Parameters, User, Status)
+  VALUES (NEW.CmdID, NEW.ComputerID, NEW.Command, NEW.Parameters, USER(), NEW.Status)//
+CREATE TRIGGER commands_au AFTER UPDATE ON commands FOR EACH ROW
+  UPDATE h_commands SET Status = NEW.Status, DateExecuted = NOW() WHERE CmdID = NEW.CmdID//
+
+CREATE TRIGGER drives_ai AFTER INSERT ON drives FOR EACH ROW
+  INSERT INTO h_drives (DriveID, Letter, Model, Size, Missing) VALUES (NEW.DriveID, NEW.Letter, NEW.Model, NEW.Size, NEW.Missing)//
+CREATE TRIGGER drives_au AFTER UPDATE ON drives FOR EACH ROW
+BEGIN
+  IF NEW.Missing <> OLD.Missing OR NEW.Model <> OLD.Model OR NEW.Letter <> OLD.Letter THEN
+    INSERT INTO h_drives (DriveID, Letter, Model, Size, Missing) VALUES (NEW.DriveID, NEW.Letter, NEW.Model, NEW.Size, NEW.Missing);
+  END IF;
+END//
+
+CREATE TRIGGER computers_au AFTER UPDATE ON computers FOR EACH ROW
+BEGIN
+  IF OLD.Processors <> '' AND NEW.Processors <> OLD.Processors THEN INSERT INTO h_computers (ComputerID, Device, Removed, Added) VALUES (NEW.ComputerID, 'Processors', OLD.Processors, NEW.Processors); END IF;
+  IF OLD.Memory <> '' AND NEW.Memory <> OLD.Memory THEN INSERT INTO h_computers (ComputerID, Device, Removed, Added) VALUES (NEW.ComputerID, 'Memory', OLD.Memory, NEW.Memory); END IF;
+  IF OLD.Video <> '' AND NEW.Video <> OLD.Video THEN INSERT INTO h_computers (ComputerID, Device, Removed, Added) VALUES (NEW.ComputerID, 'Video', OLD.Video, NEW.Video); END IF;
+  IF OLD.Sound <> '' AND NEW.Sound <> OLD.Sound THEN INSERT INTO h_computers (ComputerID, Device, Removed, Added) VALUES (NEW.ComputerID, 'Sound', OLD.Sound, NEW.Sound); END IF;
+  IF OLD.USB <> '' AND NEW.USB <> OLD.USB THEN INSERT INTO h_computers (ComputerID, Device, Removed, Added) VALUES (NEW.ComputerID, 'USB', OLD.USB, NEW.USB); END IF;
+  IF OLD.SCSI <> '' AND NEW.SCSI <> OLD.SCSI THEN INSERT INTO h_computers (ComputerID, Device, Removed, Added) VALUES (NEW.ComputerID, 'SCSI', OLD.SCSI, NEW.SCSI); END IF;
+  IF OLD.Modems <> '' AND NEW.Modems <> OLD.Modems THEN INSERT INTO h_computers (ComputerID, Device, Removed, Added) VALUES (NEW.ComputerID, 'Modems', OLD.Modems, NEW.Modems); END IF;
+  IF OLD.Nic <> '' AND NEW.Nic <> OLD.Nic THEN INSERT INTO h_computers (ComputerID, Device, Removed, Added) VALUES (NEW.ComputerID, 'Nic', OLD.Nic, NEW.Nic); END IF;
+END//
+
+DELIMITER ;
