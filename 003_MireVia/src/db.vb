@@ -561,6 +561,49 @@ Friend Class db
         End Try
     End Function
     ''' <summary>
+    ''' The forms of ExecuteDataTable, GetValue and Execute for SQL that takes its values as
+    ''' parameters, named in the text as @name. Errors are logged; the query then gives Nothing,
+    ''' NotFoundValue or no change.
+    ''' </summary>
+    Friend Function ExecuteDataTable(ByVal SQL As String, ByVal ParamArray Params() As MySqlParameter) As DataSet
+        Try
+            Return MySqlHelper.ExecuteDataset(OpenConn(), SQL, Params)
+        Catch exp As Exception
+            g_Logger.LogEvent(exp.Message & " " & SQL, Nothing)
+            Return Nothing
+        End Try
+    End Function
+
+    Friend Function GetValue(ByVal SQL As String, ByVal NotFoundValue As String, ByVal ParamArray Params() As MySqlParameter) As String
+        Try
+            Dim result As Object = MySqlHelper.ExecuteScalar(OpenConn(), SQL, Params)
+            If result Is Nothing OrElse TypeOf result Is DBNull Then Return NotFoundValue
+            Return result.ToString
+        Catch exp As Exception
+            g_Logger.LogEvent(exp.Message & " " & SQL, Nothing)
+            Return NotFoundValue
+        End Try
+    End Function
+
+    Friend Sub Execute(ByVal SQL As String, ByVal ParamArray Params() As MySqlParameter)
+        Try
+            MySqlHelper.ExecuteNonQuery(OpenConn(), SQL, Params)
+        Catch exp As Exception
+            g_Logger.LogEvent(exp.Message & " " & SQL, Nothing)
+        End Try
+    End Sub
+
+    Private Function OpenConn() As MySqlConnection
+        If m_dbConn Is Nothing Then
+            m_dbConn = New MySqlConnection(g_dbConn.Conn)
+        End If
+        If m_dbConn.State = ConnectionState.Closed Then
+            m_dbConn.Open()
+        End If
+        Return m_dbConn
+    End Function
+
+    ''' <summary>
     ''' After this, the next query reconnects from g_dbConn.Conn. Must not be called when the
     ''' connection is already Nothing.
     ''' </summary>

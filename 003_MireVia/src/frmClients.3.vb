@@ -12,6 +12,8 @@ Partial Public Class frmClients
     Dim mTempFiles As Hashtable
     Dim m_ShowFinishedProjects As Boolean
     Dim passclick As Integer
+    Dim tTip As ToolTip
+    Dim RecordDate As Date
     Friend WithEvents txtAddress1 As System.Windows.Forms.TextBox
     Friend WithEvents txtState As System.Windows.Forms.TextBox
     Friend WithEvents txtZip As System.Windows.Forms.TextBox

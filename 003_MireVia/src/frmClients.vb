@@ -3,6 +3,52 @@ Partial Public Class frmClients
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New(ByVal ClientID As Integer)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        m_ClientID = ClientID
+        m_GUID = ""
+        objDB = New db
+        mTempFiles = New Hashtable
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents txtFirstName As System.Windows.Forms.TextBox
+    Friend WithEvents txtLastName As System.Windows.Forms.TextBox
+    Friend WithEvents txtCompany As System.Windows.Forms.TextBox
+    Friend WithEvents txtAddress2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCity As System.Windows.Forms.TextBox
+    Friend WithEvents txtFax As System.Windows.Forms.TextBox
+    Friend WithEvents txtComment As System.Windows.Forms.TextBox
+    Friend WithEvents txtName As System.Windows.Forms.TextBox
+    Friend WithEvents lblName As System.Windows.Forms.Label
+    Friend WithEvents lblFName As System.Windows.Forms.Label
+    Friend WithEvents lblLName As System.Windows.Forms.Label
+    Friend WithEvents lblCompany As System.Windows.Forms.Label
+    Friend WithEvents lblAddress1 As System.Windows.Forms.Label
+    Friend WithEvents lblAddress2 As System.Windows.Forms.Label
+    Friend WithEvents lblLastedit As System.Windows.Forms.Label
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnAddNew As System.Windows.Forms.Button
+    Friend WithEvents boxClients As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlCompany As System.Windows.Forms.Panel
+    Friend WithEvents pnlDspName As System.Windows.Forms.Panel
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
