@@ -197,7 +197,7 @@ CREATE TABLE drives (
   FileSystem VARCHAR(20) NOT NULL DEFAULT '',
   Model VARCHAR(100) NOT NULL DEFAULT '',
   Missing INT NOT NULL DEFAULT 0,
-  SmartStatus VARCHAR(50) NOT NULL DEFAULT '',
+  SmartStatus TEXT NOT NULL DEFAULT '',
   Last_date DATETIME NULL DEFAULT CURRENT_TIMESTAMP ON UPDATE CURRENT_TIMESTAMP,
   KEY (ComputerID)
 );
@@ -557,7 +557,6 @@ CREATE TABLE h_drives (
   Letter VARCHAR(10) NOT NULL DEFAULT '',
   Model VARCHAR(100) NOT NULL DEFAULT '',
   Size INT NOT NULL DEFAULT 0,
-  Missing INT NOT NULL DEFAULT 0,
   `When` DATETIME NULL DEFAULT CURRENT_TIMESTAMP,
   KEY (DriveID)
 );
@@ -758,19 +757,20 @@ CREATE TABLE config (
   RedirectorPass VARCHAR(100) NOT NULL DEFAULT ''
 );
 
--- Read by position: 1 system mailbox, 2-10 flags, 11 CRM URL.
+-- Read by position: 1 system mailbox, 2-10 flags (4-6 task on open: every ticket, high
+-- priority, with due date; 7-9 the same on finish), 11 CRM URL.
 CREATE TABLE configoutlook (
   ID INT AUTO_INCREMENT PRIMARY KEY,
   SystemMailbox VARCHAR(255) NOT NULL DEFAULT '',
   ShowInterface INT NOT NULL DEFAULT 0,
   AppSystem INT NOT NULL DEFAULT 0,
-  TaskSystem INT NOT NULL DEFAULT 0,
   TaskOpenEvery INT NOT NULL DEFAULT 0,
   TaskOpenPri INT NOT NULL DEFAULT 0,
   TaskOpenDue INT NOT NULL DEFAULT 0,
   TaskFinEvery INT NOT NULL DEFAULT 0,
   TaskFinPri INT NOT NULL DEFAULT 0,
   TaskFinDue INT NOT NULL DEFAULT 0,
+  TaskSystem INT NOT NULL DEFAULT 0,
   CRMURL VARCHAR(255) NOT NULL DEFAULT ''
 );
 
@@ -926,7 +926,7 @@ BEGIN
   IF NEW.DataType = 17 THEN INSERT IGNORE INTO quotes (QuoteID) VALUES (NEW.TicketDataID); END IF;
 END//
 
--- History of commands (who sent them, what came of them), drives and hardware.
+-- History of commands (who sent them, what came of them), drives added and hardware changed.
 CREATE TRIGGER commands_ai AFTER INSERT ON commands FOR EACH ROW
   INSERT IGNORE INTO h_commands (CmdID, ComputerID, Command, Parameters, User, Status)
   VALUES (NEW.CmdID, NEW.ComputerID, NEW.Command, NEW.Parameters, USER(), NEW.Status)//
@@ -934,13 +934,7 @@ CREATE TRIGGER commands_au AFTER UPDATE ON commands FOR EACH ROW
   UPDATE h_commands SET Status = NEW.Status, DateExecuted = NOW() WHERE CmdID = NEW.CmdID//
 
 CREATE TRIGGER drives_ai AFTER INSERT ON drives FOR EACH ROW
-  INSERT INTO h_drives (DriveID, Letter, Model, Size, Missing) VALUES (NEW.DriveID, NEW.Letter, NEW.Model, NEW.Size, NEW.Missing)//
-CREATE TRIGGER drives_au AFTER UPDATE ON drives FOR EACH ROW
-BEGIN
-  IF NEW.Missing <> OLD.Missing OR NEW.Model <> OLD.Model OR NEW.Letter <> OLD.Letter THEN
-    INSERT INTO h_drives (DriveID, Letter, Model, Size, Missing) VALUES (NEW.DriveID, NEW.Letter, NEW.Model, NEW.Size, NEW.Missing);
-  END IF;
-END//
+  INSERT INTO h_drives (DriveID, Letter, Model, Size) VALUES (NEW.DriveID, NEW.Letter, NEW.Model, NEW.Size)//
 
 CREATE TRIGGER computers_au AFTER UPDATE ON computers FOR EACH ROW
 BEGIN
