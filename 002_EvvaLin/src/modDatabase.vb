@@ -51,10 +51,10 @@ Module modDatabase
 
     ''' <summary>
     ''' A value as a quoted, escaped SQL string literal followed by Suffix: CheckString("O'Neil", ",")
-    ''' gives 'O\'Neil', . Callers pass True or nothing as the third argument; it changes nothing.
+    ''' gives 'O\'Neil', ; Nothing gives ''. Callers pass True or nothing as the third argument; it changes nothing.
     ''' </summary>
     Friend Function CheckString(ByVal Value As Object, ByVal Suffix As String, Optional ByVal Flag As Boolean = True) As String
-        Return "'" & MySqlHelper.EscapeString(CStr(Value)) & "'" & Suffix
+        Return "'" & MySqlHelper.EscapeString(If(CStr(Value), "")) & "'" & Suffix
     End Function
 
     ''' <summary>

@@ -126,14 +126,14 @@ Public Class DataserverTests
     <Fact>
     Public Sub LoginFailuresGetTheRepliesTheCodeGives()
         Dim pc As New Agent
-        Dim form As Specialized.NameValueCollection = pc.Form(1, "f=0")
+        Dim form As Specialized.NameValueCollection = pc.Form(1, "f=0&u=intruder")
         Assert.Equal("||||||" & Version, Agent.Post(form, "wrong key"))
-        form("i") = "999999999"
-        Assert.Equal("911911911|||911911911|||" & Version, Agent.Post(form, pc.Password))
-        form = pc.Form(1, "f=0")
-        Agent.Post(form, pc.Password)
+        form("p") = New cSecurity(pc.Password).PSEncrypt(Agent.KeyHash(form))
         form.Add("extra", "1")
         Assert.Equal("||||||" & Version, Post(form))
+        Assert.Equal("", Agent.Scalar("Select Username From computers Where ComputerID=@0", pc.ComputerID))
+        form("i") = "999999999"
+        Assert.Equal("911911911|||911911911|||" & Version, Agent.Post(form, pc.Password))
     End Sub
 
     <Fact>
