@@ -121,11 +121,11 @@ Module EventLogs
                     EntryLogs = Nothing
                     EntryLogs = New NameValueCollection
                 Next
-                AgentEntry.Dispose()
+                AgentEntry?.Dispose()
                 AgentEntry = Nothing
                 AvailableLogs = Nothing
-                logEvents.Close()
-                logEvents.Dispose()
+                logEvents?.Close()
+                logEvents?.Dispose()
                 logEvents = Nothing
                 ' The Update log and the syslog use a fixed 24-hour window, whatever EventFilter
                 ' is set to.

@@ -10,7 +10,7 @@ Module modCompression
             Dim bytes() As Byte = System.Text.Encoding.ASCII.GetBytes(Data.ToCharArray)
             bzStream.Write(bytes, 0, bytes.Length)
             bzStream.Flush()
-            bzStream.Finalize()
+            bzStream.Close()
             ' Output form is "<length>-<base64>", e.g. "5-..." for "hello". Under ASCII the
             ' character count equals the byte count.
             Return CStr(Len(Data)) & "-" & Convert.ToBase64String(mStream.ToArray())
@@ -28,7 +28,7 @@ Module modCompression
             Dim mStream As New MemoryStream(Convert.FromBase64String(Data.Substring(Data.IndexOf("-") + 1)))
             Dim bzStream As New BZip2InputStream(mStream)
             Dim bytesize As Long = CLng(Data.Substring(0, Data.IndexOf("-")))
-            Dim bytes(CInt(bytesize)) As Byte
+            Dim bytes(CInt(bytesize) - 1) As Byte
             bzStream.Read(bytes, 0, CInt(bytesize))
             bzStream.Close()
             mStream.Close()
