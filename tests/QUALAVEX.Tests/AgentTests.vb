@@ -1,0 +1,104 @@
+Imports System.Collections.Specialized
+Imports System.IO
+Imports Microsoft.Win32
+Imports QUALAVEX
+
+''' <summary>The agent's jobs; one class, as they share the agent's GlobalSettings.</summary>
+Public Class AgentTests
+    Private Shared Function Agent(ByVal Server As FormRecorder) As FormRecorder
+        GlobalSettings.Clear()
+        GlobalSettings(GSettings.ServerAddress) = Server.Url
+        GlobalSettings(GSettings.ComputerID) = "5"
+        GlobalSettings(GSettings.Password) = "computer password"
+        GlobalSettings(GSettings.SystemPassword) = "system password"
+        Return Server
+    End Function
+
+    Private Shared Function TempFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "qvtest-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    Private Shared Sub WriteFile(ByVal FilePath As String, ByVal Size As Integer, ByVal DaysOld As Integer)
+        File.WriteAllBytes(FilePath, New Byte(Size - 1) {})
+        File.SetLastWriteTime(FilePath, Now.AddDays(-DaysOld))
+    End Sub
+
+    <Fact>
+    Public Sub StartupScanSendsTheEntriesItsDefinitionsDescribe()
+        Dim keyName As String = "Software\EvvaLinTests\" & Guid.NewGuid.ToString("N") & "\Run"
+        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(keyName)
+            key.SetValue("Updater", "C:\Tools\updater.exe /quiet")
+            key.SetValue("Blank", "")
+        End Using
+        Using server As FormRecorder = Agent(New FormRecorder(8091))
+            GlobalSettings(GSettings.StartupDefs) = New ArrayList From {
+                New StartupScanner.AutoStartupDef(7, AutoStartExec.HKEY_CURRENT_USER, keyName & "\", 5),
+                New StartupScanner.AutoStartupDef(8, AutoStartExec.HKEY_CURRENT_USER, keyName & "\Missing", 5)}
+            Assert.True(StartupScanner.StartupScan())
+            Dim form As NameValueCollection = server.Forms.Single()
+            Assert.Equal({"3", "5", "7", "Updater", "C:\Tools\updater.exe /quiet"}, {form("CMD"), form("SCMD"), form("ssi1"), form("ssn1"), form("ssv1")})
+            Assert.Null(form("ssi2"))
+        End Using
+        Registry.CurrentUser.DeleteSubKeyTree(keyName.Substring(0, keyName.Length - 4))
+    End Sub
+
+    <Fact>
+    Public Sub CleanDiskMeasuresAndDeletesOnlyOldMatchingFiles()
+        Dim folder As String = TempFolder()
+        Directory.CreateDirectory(Path.Combine(folder, "sub"))
+        WriteFile(Path.Combine(folder, "old.tmp"), 100, 10)
+        WriteFile(Path.Combine(folder, "new.tmp"), 50, 1)
+        WriteFile(Path.Combine(folder, "old.log"), 70, 10)
+        WriteFile(Path.Combine(folder, "sub", "deep.tmp"), 30, 10)
+        GlobalSettings.Clear()
+        GlobalSettings(GSettings.TempLoc) = New ArrayList From {New modDiskCleanUp.DiskCleanUp(1, folder, 0, 7, "\.tmp$")}
+        Assert.Equal("100", modDiskCleanUp.CleanDisk(False))
+        Assert.True(File.Exists(Path.Combine(folder, "old.tmp")))
+        Assert.Equal("100", modDiskCleanUp.CleanDisk(True))
+        Assert.Equal({"new.tmp", "old.log"}, Directory.GetFiles(folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray())
+        Assert.True(File.Exists(Path.Combine(folder, "sub", "deep.tmp")))
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub UncompressReturnsWhatCompressTook()
+        Assert.Equal("hello world", modCompression.Uncompress(modCompression.Compress("hello world")))
+    End Sub
+
+    <Fact>
+    Public Sub SendInfoPassesTheHashCheckOfDataserver()
+        Using server As FormRecorder = Agent(New FormRecorder(8092))
+            Dim status As New NameValueCollection
+            For Each name As String In {"f", "u", "cpu", "tm", "Mem", "IP", "netm", "netmf"}
+                status.Add(name, "1")
+            Next
+            Assert.Equal("||||||1.0", AgentCommunications.SendInfo(1, status, ""))
+            GlobalSettings(GSettings.ComputerID) = "0"
+            AgentCommunications.SendInfo(1, status, "")
+            ' Dataserver: the key names sorted as ArrayList.Sort does ("cCMDcpufiIPlMemnetmnetmfptmuv"), SHA1, Base64.
+            Const hash As String = "iXPl+W1rBkaYVVgv3q2Vk4g0YrE="
+            Assert.Equal(hash, New cSecurity("computer password").PSDecrypt(server.Forms(0)("p")))
+            Assert.Equal("5", server.Forms(0)("i"))
+            Assert.Equal(hash, New cSecurity("system password").PSDecrypt(server.Forms(1)("p")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncomingCommandsRunAndAnUnknownOneIsReportedFailed()
+        Dim folder As String = TempFolder()
+        WriteFile(Path.Combine(folder, "a.tmp"), 10, 0)
+        Using server As FormRecorder = Agent(New FormRecorder(8093))
+            GlobalSettings(GSettings.TempLoc) = New ArrayList From {New modDiskCleanUp.DiskCleanUp(1, folder, 0, 0, "\.tmp$")}
+            Dim reply As String = "|||" & modCompression.Compress("11*!*204*!*!|!12*!*9999*!*x!|!") & "|||1.0"
+            Assert.True(AgentCommands.ProcessIncomingCommands(reply))
+            Assert.Equal(2, server.Forms.Count)
+            Dim done As NameValueCollection = server.Forms(0), failed As NameValueCollection = server.Forms(1)
+            Assert.Equal({"2", "11", "0", "204", "10"}, {done("CMD"), done("D"), done("E"), done("R"), modCompression.Uncompress(done("O"))})
+            Assert.Equal({"2", "12", "1", "9999"}, {failed("CMD"), failed("D"), failed("E"), failed("R")})
+            Assert.False(File.Exists(Path.Combine(folder, "a.tmp")))
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+End Class
