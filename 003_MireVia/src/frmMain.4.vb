@@ -74,6 +74,54 @@ Partial Public Class frmMain
         Process.Start(objMenu.Text.Substring(objMenu.Text.IndexOf(ChrW(0)) + 1))
     End Sub
 
+    ''' <summary>
+    ''' Items of the report menu run their report. Items of the install menu queue the install of
+    ''' that distributed app on the computers selected in the list or the tree.
+    ''' </summary>
+    Private Sub MenuHandler(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim mnuItem As MenuItem = CType(sender, MenuItem)
+        If mnuItem.Parent Is mnuReportGen Then
+            OpenWindow_ReportGen(sender, e)
+        ElseIf mnuItem.Parent Is mnuInstallApp Then
+            Dim AppID As Integer = 0
+            For Each objEntry As DictionaryEntry In g_AvailableApps
+                Dim objTable As Hashtable = CType(objEntry.Value, Hashtable)
+                If objTable("Name").ToString = mnuItem.Text Then AppID = CInt(objTable("AppID"))
+            Next
+            Dim lstComputers As New ArrayList
+            Dim ctxMenu As ContextMenu = mnuItem.GetContextMenu
+            If ctxMenu IsNot Nothing AndAlso TypeOf ctxMenu.SourceControl Is ListView Then
+                For Each lvItem As ListViewItem In CType(ctxMenu.SourceControl, ListView).SelectedItems
+                    lstComputers.Add(CInt(lvItem.Tag))
+                Next
+            Else
+                Dim selectedNode As TreeNode = getSelectedNode(sender, e)
+                If selectedNode IsNot Nothing AndAlso selectedNode.FullPath.StartsWith("Clients\") AndAlso NodeDepth(selectedNode.FullPath) = 4 Then
+                    lstComputers.Add(CInt(selectedNode.Tag))
+                End If
+            End If
+            For Each ComputerID As Integer In lstComputers
+                sendCommand(ComputerID, modEnums.RemoteCommandIDs.RemoteControl, CStr(AppID), -1, False, 0, "")
+            Next
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The Out of Office menus and "Set Techs Location" carry the text, ChrW(0) and a ClientID: the
+    ''' technician is marked OUT (status 3) at that client, or at none for an item without one.
+    ''' </summary>
+    Private Sub OutOfOfficeClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim strText As String = CType(sender, MenuItem).Text
+        Dim ClientID As Integer = 0
+        If strText.IndexOf(ChrW(0)) > -1 Then ClientID = CInt(strText.Substring(strText.IndexOf(ChrW(0)) + 1))
+        objDB.Execute("Update Users_Extend Set Status=3, ClientID=@client Where UserID=@user", New MySql.Data.MySqlClient.MySqlParameter("@client", ClientID), New MySql.Data.MySqlClient.MySqlParameter("@user", g_Permissions.UserID))
+        If ClientID > 0 Then
+            barStatus.Panels(0).Text = "OUT at " & getClientName(ClientID, objDB)
+        Else
+            barStatus.Panels(0).Text = "OUT"
+        End If
+    End Sub
+
     Private Sub MenuItem28_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
         OpenWindow_TimeSheet(sender, e)
     End Sub
@@ -204,6 +252,61 @@ Partial Public Class frmMain
             tmrStatus_Tick(Me, Nothing)
         End If
         Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub setStatus()
+        barStatus.Panels(0).Text = m_ClientCount & " Clients, " & m_LocationCount & " Locations, " & m_ComputerCount & " Computers"
+    End Sub
+
+    ''' <summary>
+    ''' Between tree fills: tells of alerts newer than lastalert and of messages for this user,
+    ''' refreshes an open alerts window, and recolours the computers that went offline or whose
+    ''' tray started or stopped, as FillNodes colours them.
+    ''' </summary>
+    Private Sub tmrStatus_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            Dim intAlerts As Integer = 0, intMessages As Integer = 0
+            Dim dsAlerts As DataSet = objDBTmr.ExecuteDataTable("Select Count(*), DATE_FORMAT(Max(AlertDate),'%Y-%m-%d %H:%i:%s') From Alerts Where AlertDate > @last", New MySql.Data.MySqlClient.MySqlParameter("@last", lastalert))
+            If dsAlerts IsNot Nothing AndAlso CInt(dsAlerts.Tables(0).Rows(0)(0)) > 0 Then
+                intAlerts = CInt(dsAlerts.Tables(0).Rows(0)(0))
+                lastalert = dsAlerts.Tables(0).Rows(0)(1).ToString
+            End If
+            ' Messages are "userID~date~text" pieces separated by "|".
+            For Each strMessage As String In objDBTmr.GetValue("Select Messages From Users_Extend Where UserID=@user", "", New MySql.Data.MySqlClient.MySqlParameter("@user", g_Permissions.UserID)).Split("|"c)
+                If strMessage.IndexOf("~") > -1 Then intMessages += 1
+            Next
+            If intAlerts > 0 Or intMessages > 0 Then
+                barStatus.Panels(0).Text = intAlerts & " New Alerts, " & intMessages & " Messages"
+                If objFrmAlerts IsNot Nothing AndAlso Not objFrmAlerts.IsDisposed Then objFrmAlerts.displayData()
+            End If
+
+            getOfflinePCs(objDBTmr)
+            getRunningTrays(objDBTmr)
+            If treeMain.GetNodeCount(False) > 5 Then
+                For Each nodeClient As TreeNode In treeMain.Nodes(5).Nodes
+                    For Each nodeLocation As TreeNode In nodeClient.Nodes
+                        For Each nodeComputer As TreeNode In nodeLocation.Nodes
+                            ' Computer nodes have image 11 or 40; the network node has 64.
+                            If nodeComputer.ImageIndex = 11 Or nodeComputer.ImageIndex = 40 Then
+                                If g_OfflinePCs.Contains(CStr(nodeComputer.Tag)) Then
+                                    nodeComputer.ForeColor = Color.FromArgb(CInt(g_configColors("NavOffline")))
+                                Else
+                                    nodeComputer.ForeColor = Color.Black
+                                End If
+                                If g_RunningTray.Contains(CStr(nodeComputer.Tag)) Then
+                                    nodeComputer.ImageIndex = 40
+                                Else
+                                    nodeComputer.ImageIndex = 11
+                                End If
+                                nodeComputer.SelectedImageIndex = nodeComputer.ImageIndex
+                            End If
+                        Next
+                    Next
+                Next
+            End If
+        Catch ex As Exception
+            g_Logger.LogEvent("Status Timer " & ex.Message, Nothing)
+        End Try
     End Sub
 
     Private Sub FillNodes(ByRef dbConn As db)

@@ -306,7 +306,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Friend Sub OpenWindow_Location(ByVal sender As Object, ByVal e As System.EventArgs, Optional ByVal ID As Integer = 0)
+    Friend Sub OpenWindow_Location(Optional ByVal sender As Object = Nothing, Optional ByVal e As System.EventArgs = Nothing, Optional ByVal ID As Integer = 0)
         Dim selectedNode As TreeNode = getSelectedNode(sender, e)
         Dim WinName As String
 
@@ -425,7 +425,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Friend Sub OpenWindow_Clients(ByVal sender As Object, ByVal e As System.EventArgs, Optional ByVal ClientID As Integer = 0)
+    Friend Sub OpenWindow_Clients(Optional ByVal sender As Object = Nothing, Optional ByVal e As System.EventArgs = Nothing, Optional ByVal ClientID As Integer = 0)
         Dim selectedNode As TreeNode = getSelectedNode(sender, e)
         Dim WinName As String
 
@@ -600,6 +600,229 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    Friend Sub OpenWindow_Options(ByVal NodeKey As String)
+        ShowWindow(NodeKey, Function() New frmOptions(Me))
+    End Sub
+
+    Friend Sub Openwindow_Help(ByVal NodeKey As String)
+        ShowWindow(NodeKey, Function() New frmHelp(Me))
+    End Sub
+
+    Friend Sub OpenWindow_Search()
+        ShowWindow("Search\Search", Function() New frmDataMine)
+    End Sub
+
+    Friend Sub OpenWindow_Parts(ByVal sender As Object, ByVal e As System.EventArgs)
+        ShowWindow("Parts\Parts", Function() New frmQuoteParts(True), "Tickets")
+    End Sub
+
+    Friend Sub OpenWindow_Quotes(ByVal sender As Object, ByVal e As System.EventArgs)
+        ShowWindow("Quotes\Quotes", Function() New frmQuoteParts(False), "Tickets")
+    End Sub
+
+    Friend Sub OpenWindow_Export()
+        ShowWindow("Export\Export", Function() New frmExport)
+    End Sub
+
+    Friend Sub OpenWindow_DistributedApps(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim selectedNode As TreeNode = getItemNode(sender, e, "Admin\Distributed Apps", 3)
+        If selectedNode Is Nothing Then
+            ShowWindow("Distributed Apps\New App", Function() New frmDistributedApps(Me))
+        Else
+            ShowWindow(selectedNode.FullPath, Function() New frmDistributedApps(Me, CInt(selectedNode.Tag)))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' No window edits schedules, so the schedule table opens in the SQL result window.
+    ''' </summary>
+    Friend Sub OpenWindow_Schedules(ByVal sender As Object, ByVal e As System.EventArgs)
+        OpenWindow_Config("Select * From Schedule")
+    End Sub
+
+    Friend Sub OpenWindow_Reports(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' The tree shows report names with spaces for underscores.
+        Dim selectedNode As TreeNode = getItemNode(sender, e, "Admin\Reports", 3)
+        Dim strReport As String = ""
+        If selectedNode IsNot Nothing Then strReport = selectedNode.Text.Replace(" ", "_")
+        ShowWindow("Reports\Reports", Function() New frmReports(Me, strReport), "Reports")
+    End Sub
+
+    Friend Sub OpenWindow_CustomCommands(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim selectedNode As TreeNode = getItemNode(sender, e, "Admin\Custom Commands", 3)
+        If selectedNode Is Nothing Then
+            ShowWindow("Custom Commands\New Command", Function() New frmCustomCommands(Me))
+        Else
+            ShowWindow(selectedNode.FullPath, Function() New frmCustomCommands(Me, CInt(selectedNode.Tag)))
+        End If
+    End Sub
+
+    Friend Sub OpenWindow_Users(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim selectedNode As TreeNode = getItemNode(sender, e, "Admin\Users and Groups", 4)
+        If selectedNode Is Nothing Then
+            ShowWindow("Users\New User", Function() New frmUsers(0), "Users")
+        Else
+            ShowWindow(selectedNode.FullPath, Function() New frmUsers(CInt(selectedNode.Tag)), "Users")
+        End If
+    End Sub
+
+    Friend Sub OpenWindow_Alerts(ByVal sender As Object, ByVal e As System.EventArgs)
+        objFrmAlerts = CType(ShowWindow("Alerts\Alerts", Function() New frmAlerts), frmAlerts)
+    End Sub
+
+    ''' <summary>
+    ''' An agent that exists opens in the agent editor. Anything else, such as "Create Agent" on a
+    ''' device's port, starts the agent wizard.
+    ''' </summary>
+    Friend Sub OpenWindow_Agent(ByVal sender As Object, ByVal e As System.EventArgs)
+        If getAgentID(sender, e) > 0 Then
+            OpenWindow_DAgent(sender, e)
+        Else
+            ShowWindow("Agent\New Agent", Function() New frmAgentWizard, "Agents")
+        End If
+    End Sub
+
+    Friend Sub OpenWindow_DAgent(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim AgentID As Integer = getAgentID(sender, e)
+        Dim ComputerID As Integer = 0
+        Dim WinName As String = "DAgent\" & AgentID
+        If AgentID = 0 Then
+            ' A new agent starts on the computer selected in the tree, if any.
+            Dim selectedNode As TreeNode = getSelectedNode(sender, e)
+            If selectedNode IsNot Nothing AndAlso NodeDepth(selectedNode.FullPath) = 4 AndAlso Not selectedNode.Text.StartsWith("Network") Then
+                ComputerID = CInt(selectedNode.Tag)
+            End If
+            WinName = "DAgent\New Agent"
+        End If
+        Dim bOpen As Boolean = g_OpenWindows.List.ContainsKey(WinName)
+        Dim frmAgent As frmDAgents = CType(ShowWindow(WinName, Function() New frmDAgents(ComputerID, AgentID), "Agents"), frmDAgents)
+        If bOpen And AgentID > 0 Then frmAgent.LoadData(AgentID)
+    End Sub
+
+    Friend Sub OpenWindow_NetDevice(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim selectedNode As TreeNode = getSelectedNode(sender, e)
+        If selectedNode Is Nothing Then Exit Sub
+        ShowWindow(selectedNode.FullPath, Function() New frmNetDevice(CInt(selectedNode.Tag)), "Locations")
+    End Sub
+
+    Friend Sub OpenWindow_History(ByVal NodeKey As String, ByVal ComputerID As Object)
+        ShowWindow(NodeKey, Function() New frmHistory(CInt(ComputerID)), "History")
+    End Sub
+
+    ''' <summary>
+    ''' Focuses the window kept under WinName, or makes one with NewWindow, keeps it under that
+    ''' name, gives it a task button and shows it. It opens inside this window when the window
+    ''' setting ConfigKey is on, or always when ConfigKey is "".
+    ''' </summary>
+    Private Function ShowWindow(ByVal WinName As String, ByVal NewWindow As Func(Of Form), Optional ByVal ConfigKey As String = "") As Form
+        Dim frmWindow As Form
+        If g_OpenWindows.List.ContainsKey(WinName) Then
+            frmWindow = CType(g_OpenWindows.List.Item(WinName), Form)
+            frmWindow.Focus()
+        Else
+            frmWindow = NewWindow()
+            g_OpenWindows.List.Add(WinName, frmWindow)
+            frmWindow.Tag = WinName
+            add_TaskButton(frmWindow, pnlTaskBar)
+            If ConfigKey = "" OrElse CBool(g_configWindows(ConfigKey)) Then frmWindow.MdiParent = Me
+            frmWindow.Show()
+        End If
+        Return frmWindow
+    End Function
+
+    ''' <summary>
+    ''' The node of an existing item: the selected node when it lies at Depth under BranchPath.
+    ''' Nothing asks for a new item, as does the first ("new") item of a menu.
+    ''' </summary>
+    Private Function getItemNode(ByVal sender As Object, ByVal e As System.EventArgs, ByVal BranchPath As String, ByVal Depth As Integer) As TreeNode
+        If TypeOf sender Is MenuItem AndAlso CType(sender, MenuItem).Index = 0 Then Return Nothing
+        Dim selectedNode As TreeNode = getSelectedNode(sender, e)
+        If selectedNode IsNot Nothing AndAlso selectedNode.FullPath.StartsWith(BranchPath & "\") AndAlso NodeDepth(selectedNode.FullPath) = Depth Then
+            Return selectedNode
+        End If
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' The AgentID that sender names: a list row's Tag, the Tag of a list's selected row, or an
+    ''' agent node of the tree (a computer's agent at depth 5, a database agent at depth 3). 0
+    ''' when there is none.
+    ''' </summary>
+    Private Function getAgentID(ByVal sender As Object, ByVal e As System.EventArgs) As Integer
+        Try
+            If TypeOf sender Is ListViewItem Then Return CInt(CType(sender, ListViewItem).Tag)
+            If TypeOf sender Is ListView Then Return CInt(CType(sender, ListView).SelectedItems(0).Tag)
+            Dim selectedNode As TreeNode = getSelectedNode(sender, e)
+            If selectedNode IsNot Nothing AndAlso selectedNode.FullPath.StartsWith("Agents\") Then
+                Dim intDepth As Integer = NodeDepth(selectedNode.FullPath)
+                If intDepth = 5 OrElse (intDepth = 3 AndAlso selectedNode.Parent.Text = "Database") Then Return CInt(selectedNode.Tag)
+            End If
+        Catch
+        End Try
+        Return 0
+    End Function
+
+#End Region
+
+#Region " Task Bar "
+    ''' <summary>
+    ''' Each open window gets a button on the task bar, kept in m_Buttons under the window's key
+    ''' (its Tag). A click brings the window back; the caption follows the window's title.
+    ''' </summary>
+    Friend Sub add_TaskButton(ByVal frmWindow As Form, ByVal pnl As Panel)
+        If frmWindow.Tag Is Nothing OrElse m_Buttons.ContainsKey(CStr(frmWindow.Tag)) Then Exit Sub
+        Dim strKey As String = CStr(frmWindow.Tag)
+        Dim btnTask As New Button
+        btnTask.Text = strKey.Substring(strKey.LastIndexOf("\") + 1)
+        btnTask.Tag = frmWindow
+        btnTask.FlatStyle = FlatStyle.Flat
+        btnTask.TextAlign = ContentAlignment.MiddleLeft
+        btnTask.Dock = DockStyle.Left
+        AddHandler btnTask.Click, AddressOf TaskButton_Click
+        AddHandler frmWindow.TextChanged, AddressOf TaskWindow_TextChanged
+        m_Buttons.Add(strKey, btnTask)
+        pnl.Controls.Add(btnTask)
+        ' The newest button docks last, so it stands right of the others.
+        btnTask.BringToFront()
+        layoutTaskButtons(pnl)
+    End Sub
+
+    ''' <summary>
+    ''' A window that has no button (such as the dashboard) is left alone.
+    ''' </summary>
+    Friend Sub del_TaskButton(ByVal frmWindow As Form, ByVal pnl As Panel)
+        If frmWindow.Tag Is Nothing OrElse Not m_Buttons.ContainsKey(CStr(frmWindow.Tag)) Then Exit Sub
+        Dim btnTask As Button = CType(m_Buttons.Item(CStr(frmWindow.Tag)), Button)
+        RemoveHandler frmWindow.TextChanged, AddressOf TaskWindow_TextChanged
+        m_Buttons.Remove(CStr(frmWindow.Tag))
+        pnl.Controls.Remove(btnTask)
+        btnTask.Dispose()
+        layoutTaskButtons(pnl)
+    End Sub
+
+    ''' <summary>
+    ''' Shares the panel's width among the buttons, at most 150 pixels each.
+    ''' </summary>
+    Private Sub layoutTaskButtons(ByVal pnl As Panel)
+        If m_Buttons.Count = 0 Then Exit Sub
+        Dim intWidth As Integer = Math.Min(150, pnl.Width \ m_Buttons.Count)
+        For Each btnTask As Button In m_Buttons.Values
+            btnTask.Width = intWidth
+        Next
+    End Sub
+
+    Private Sub TaskButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim frmWindow As Form = CType(CType(sender, Button).Tag, Form)
+        If frmWindow.WindowState = FormWindowState.Minimized Then frmWindow.WindowState = FormWindowState.Normal
+        frmWindow.Activate()
+    End Sub
+
+    Private Sub TaskWindow_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim frmWindow As Form = CType(sender, Form)
+        If frmWindow.Text <> "" AndAlso m_Buttons.ContainsKey(CStr(frmWindow.Tag)) Then
+            CType(m_Buttons.Item(CStr(frmWindow.Tag)), Button).Text = frmWindow.Text
+        End If
+    End Sub
 #End Region
 
 
