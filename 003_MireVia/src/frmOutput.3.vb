@@ -37,6 +37,25 @@ Partial Public Class frmOutput
 
 #Region " Windows Form Designer generated code "
 
+    Public Sub New(ByVal ComputerID As Integer)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        m_intComputerID = ComputerID
+        objDB = New db
+        objDBTimer = New db
+        computersHash = New Hashtable : processesHash = New Hashtable : softwareHash = New Hashtable
+        startupHash = New Hashtable : serviceHash = New Hashtable : logsHash = New Hashtable
+        drivesHash = New Hashtable : drivesFrag = New Hashtable : printersHash = New Hashtable
+        m_printerAttribs = New Hashtable : m_videoDetails = New Hashtable : m_nicDetails = New Hashtable
+        m_nicIPs = New Hashtable : m_nicGateways = New Hashtable : m_networkDrives = New Hashtable
+        usersHash = New Hashtable : m_ActiveCommands = New Hashtable : m_PendingCommands = New Hashtable
+        m_DriveSmartStatus = New Hashtable
+    End Sub
+
 #End Region
 
 End Class

@@ -197,6 +197,65 @@ Partial Public Class frmOutput
 
         End Select
     End Sub
+    ''' <summary>
+    ''' Reloads the computer's data into every tab; a click while a reload runs is ignored.
+    ''' </summary>
+    Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If m_Refreshing Then Exit Sub
+        m_Refreshing = True
+        Try
+            displayData(m_intComputerID)
+            filldisplay()
+        Finally
+            m_Refreshing = False
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Asks the agent, through its registry setting, to start or stop FastTalk; the command is
+    ''' itself sent FastTalk. The Flags the agent reports then show the new state.
+    ''' </summary>
+    Private Sub btnFastTalk_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim strOn As String = "1"
+        If m_bFastTalk Then strOn = "0"
+        If sendCommand(m_intComputerID, modEnums.RemoteCommandIDs.SetRegistry, "HKLM\SOFTWARE\EvvaLin\Service:FastTalk:" & strOn, -1, True, 0, "") > 0 Then
+            barStatus.Text = "FastTalk " & If(strOn = "1", "requested", "stop requested")
+        End If
+    End Sub
+    Private Sub btnShowHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' The history node has the computer node's path, with History for Clients.
+        Dim strKey As String = getnodekey(m_intComputerID, objDB)
+        If strKey = "" Then Exit Sub
+        objFrmMain.OpenWindow_History("History" & strKey.Substring(strKey.IndexOf("\")), m_intComputerID)
+    End Sub
+    ''' <summary>
+    ''' Moves the window into the main window or out of it.
+    ''' </summary>
+    Private Sub btnDockWindow_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If MdiParent Is Nothing Then
+            MdiParent = objFrmMain
+        Else
+            MdiParent = Nothing
+        End If
+    End Sub
+    ''' <summary>
+    ''' Shows the next picture of the FastTalk animation on its button.
+    ''' </summary>
+    Private Sub cycleFastTalkIMG()
+        If imgFastTalk.Images.Count = 0 Then Exit Sub
+        m_FastTalkIMG = (m_FastTalkIMG + 1) Mod imgFastTalk.Images.Count
+        btnFastTalk.Image = imgFastTalk.Images(m_FastTalkIMG)
+    End Sub
+    ''' <summary>
+    ''' Shows the tab whose Tag is TabName (Welcome, Processes, System, Software, Drives ...).
+    ''' </summary>
+    Friend Sub selectTab(ByVal TabName As String)
+        For Each tabPage As TabPage In tabClients.TabPages
+            If CStr(tabPage.Tag) = TabName Then
+                tabClients.SelectedTab = tabPage
+                Exit Sub
+            End If
+        Next
+    End Sub
 #End Region
     Private Sub lstPrinters_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         fillPrinterAttribs()

@@ -472,4 +472,474 @@ Partial Public Class frmOutput
         setColumnWidth(lstProcessors)
         lstProcessors.EndUpdate()
     End Sub
+
+    ''' <summary>
+    ''' The computer's ID as the @id value of the queries below.
+    ''' </summary>
+    Private Function idParam() As MySql.Data.MySqlClient.MySqlParameter
+        Return New MySql.Data.MySqlClient.MySqlParameter("@id", m_intComputerID)
+    End Function
+    ''' <summary>
+    ''' Fills a list box with the pieces of a computers column, empty pieces left out.
+    ''' </summary>
+    Private Sub fillListBox(ByVal list As ListBox, ByVal column As String, ByVal delimiter As String)
+        list.Items.Clear()
+        For Each strItem As String In Split(computersHash(column).ToString, delimiter)
+            If strItem.Trim <> "" Then list.Items.Add(strItem)
+        Next
+    End Sub
+    Private Sub fillComments()
+        txtComment.Text = computersHash("Comment").ToString
+    End Sub
+    ''' <summary>
+    ''' Client, location and asset tag, and the client's contacts: the one named after this
+    ''' computer comes first, then those of its location.
+    ''' </summary>
+    Private Sub fillPCID()
+        txtClientID.Tag = CInt(computersHash("ClientID"))
+        txtClientID.Text = getClientName(CInt(computersHash("ClientID")), objDB)
+        txtLocationID.Tag = CInt(computersHash("LocationID"))
+        txtLocationID.Text = getLocationName(CInt(computersHash("LocationID")), objDB)
+        txtAssetTag.Text = computersHash("AssetTag").ToString
+        cbxContacts.Items.Clear()
+        Dim dsContacts As DataSet = objDB.ExecuteDataTable("Select CONCAT(contacts.FirstName,' ',contacts.LastName,CHAR(0),contacts.ContactID) From contacts, computers " & _
+            "Where computers.ComputerID=@id And contacts.ClientID=computers.ClientID " & _
+            "Order By contacts.NetBiosName=computers.Name Desc, contacts.LocationID=computers.LocationID Desc, contacts.LastName", idParam)
+        If dsContacts IsNot Nothing AndAlso dsContacts.Tables(0).Rows.Count > 0 Then
+            For Each row As DataRow In dsContacts.Tables(0).Rows
+                cbxContacts.Items.Add(row(0).ToString)
+            Next
+            cbxContacts.SelectedIndex = 0
+            fillContact(GetIDFromCombo(cbxContacts))
+        End If
+    End Sub
+    ''' <summary>
+    ''' Shows one contact in the contact boxes.
+    ''' </summary>
+    Private Sub fillContact(ByVal ContactID As Integer)
+        Dim dsContact As DataSet = objDB.ExecuteDataTable("Select FirstName,LastName,Phone,Cell,Email,Fax From contacts Where ContactID=@contact", _
+            New MySql.Data.MySqlClient.MySqlParameter("@contact", ContactID))
+        If dsContact Is Nothing OrElse dsContact.Tables(0).Rows.Count = 0 Then Exit Sub
+        With dsContact.Tables(0).Rows(0)
+            txtCFN.Text = .Item(0).ToString
+            txtCLN.Text = .Item(1).ToString
+            txtCPhone.Text = .Item(2).ToString
+            txtCCell.Text = .Item(3).ToString
+            txtCEmail.Text = .Item(4).ToString
+            txtCFax.Text = .Item(5).ToString
+        End With
+    End Sub
+    ''' <summary>
+    ''' The users logged on ("|" separated), in the order the screen shots are numbered, and the
+    ''' computer's accounts (":" separated).
+    ''' </summary>
+    Private Sub fillPCLogin()
+        txtName.Text = computersHash("Name").ToString
+        txtDomain.Text = computersHash("Domain").ToString
+        cbxUserName.Items.Clear()
+        For Each strUser As String In Split(computersHash("Username").ToString, "|")
+            If strUser.Trim <> "" Then cbxUserName.Items.Add(strUser)
+        Next
+        If cbxUserName.Items.Count > 0 Then cbxUserName.SelectedIndex = 0
+        fillListBox(lstUsers, "UserAccounts", ":")
+    End Sub
+    ''' <summary>
+    ''' The memory meter: the part of TotalMemory (MB) not available.
+    ''' </summary>
+    Private Sub fillUsage()
+        Dim intTotal As Integer = CInt(Val(computersHash("TotalMemory").ToString))
+        barMemory.Total = 100
+        If intTotal > 0 Then
+            barMemory.Value = CInt(100 * (intTotal - CInt(Val(computersHash("MemoryAvail").ToString))) / intTotal)
+        Else
+            barMemory.Value = 0
+        End If
+        barMemory.Caption = "Memory Usage " & barMemory.Value & "%" & "/" & intTotal & "mb"
+        barMemory.FillColor = Color.FromArgb(CType(g_configColors("MEMBar"), Integer))
+        barMemory.HatchColor = Color.Black
+    End Sub
+    ''' <summary>
+    ''' Also reads the status interval (minutes) of the location's schedule, which the status
+    ''' timer counts down from LastContact.
+    ''' </summary>
+    Private Sub fillSysInfo()
+        txtOS.Text = computersHash("OS").ToString
+        txtVersion.Text = computersHash("Version").ToString
+        txtWinDir.Text = computersHash("WinDir").ToString
+        txtTimeZone.Text = computersHash("TimeZone").ToString
+        txtPCDate.Text = computersHash("PCDate").ToString
+        txtServiceVersion.Text = computersHash("ServiceVersion").ToString
+        txtLastContact.Text = computersHash("LastContact").ToString
+        txtWindowsUpdate.Text = computersHash("WindowsUpdate").ToString
+        fillDeviceList(lvLicenses, computersHash("Licenses").ToString)
+        m_intUpdateInterval = CInt(objDB.GetValue("Select schedule.Schedule From schedule, locations, computers Where locations.LocationID=computers.LocationID " & _
+            "And locations.Schedule=schedule.ScheduleID And computers.ComputerID=@id", "0", idParam))
+    End Sub
+    Private Sub fillBios()
+        txtBiosName.Text = computersHash("BiosName").ToString
+        txtBiosVer.Text = computersHash("BiosVer").ToString
+        txtBiosMFG.Text = computersHash("BiosMFG").ToString
+        txtBiosFlash.Text = computersHash("BiosFlash").ToString
+    End Sub
+    Private Sub fillLTOptions()
+        getFlags()
+    End Sub
+    ''' <summary>
+    ''' Count is how many other computers run the same program; the Tag keeps the loaded modules
+    ''' for the details list.
+    ''' </summary>
+    Private Sub fillProcesses()
+        lstProcesses.BeginUpdate()
+        lstProcesses.Items.Clear()
+        lstProcesses.ListViewItemSorter = Nothing
+        Dim dsProcesses As DataSet = objDB.ExecuteDataTable("Select p.Name,p.ProcID,p.Priority,p.CreationDate,p.CPUTime,p.MemSize,p.ProcPath," & _
+            "(Select Count(Distinct o.ComputerID) From processes o Where o.Name=p.Name And o.ComputerID<>p.ComputerID),p.Args,p.Modules " & _
+            "From processes p Where p.ComputerID=@id Order By p.Name", idParam)
+        If dsProcesses IsNot Nothing Then
+            Dim rowColor As Color = Color.WhiteSmoke
+            For Each row As DataRow In dsProcesses.Tables(0).Rows
+                rowColor = swapColor(rowColor)
+                Dim li As ListViewItem = lstProcesses.Items.Add(row(0).ToString)
+                For i As Integer = 1 To 8
+                    li.SubItems.Add(row(i).ToString)
+                Next
+                li.Tag = row(9).ToString
+                li.BackColor = rowColor
+            Next
+        End If
+        setColumnWidth(lstProcesses)
+        lstProcesses.EndUpdate()
+    End Sub
+    ''' <summary>
+    ''' The computer's printers by name, each a Hashtable of its printers row.
+    ''' </summary>
+    Private Function getPrinters() As Hashtable
+        Dim htPrinters As New Hashtable
+        Dim dsPrinters As DataSet = objDB.ExecuteDataTable("Select Name,Attributes,PortName,Resolution,PaperTypes,User From printers Where ComputerID=@id Order By Name", idParam)
+        If dsPrinters IsNot Nothing Then
+            For Each row As DataRow In dsPrinters.Tables(0).Rows
+                Dim htPrinter As New Hashtable
+                For Each col As DataColumn In dsPrinters.Tables(0).Columns
+                    htPrinter(col.ColumnName) = row(col).ToString
+                Next
+                htPrinters(row("Name").ToString) = htPrinter
+            Next
+        End If
+        Return htPrinters
+    End Function
+    Private Sub fillPrinters()
+        lstPrinters.BeginUpdate()
+        lstPrinters.Items.Clear()
+        m_printerAttribs.Clear()
+        For Each htPrinter As Hashtable In printersHash.Values
+            Dim li As ListViewItem = lstPrinters.Items.Add(htPrinter("Name").ToString)
+            li.SubItems.Add(htPrinter("PortName").ToString)
+            li.SubItems.Add(htPrinter("Resolution").ToString)
+            li.SubItems.Add(htPrinter("PaperTypes").ToString)
+            li.Tag = htPrinter("Name").ToString
+            m_printerAttribs(li.Tag) = htPrinter("Attributes").ToString
+        Next
+        lstPrinters.Sorting = SortOrder.Ascending
+        setColumnWidth(lstPrinters)
+        lstPrinters.EndUpdate()
+    End Sub
+    ''' <summary>
+    ''' Ticks what the selected printer can do. Attributes lists the printer's capabilities as
+    ''' the numbers Windows gives them (1 Other, 2 Color ... 21 Quality Low), comma separated.
+    ''' </summary>
+    Private Sub fillPrinterAttribs()
+        Dim chkCapabilities() As CheckBox = {Nothing, chkOther, chkColor, chkDuplex, chkCopies, chkCollation, chkStapling, chkTransparency, chkPunch, chkCover, chkBind, _
+            chkBlack_and_White, chkOne_Sided, chkTwo_Sided_Long, chkTwo_Sided_Short, chkPortrait, chkReverse_Portrait, chkLandscape, chkReverse_Landscape, _
+            chkQuality_High, chkQuality_Normal, chkQuality_Low}
+        For i As Integer = 1 To chkCapabilities.Length - 1
+            chkCapabilities(i).Checked = False
+        Next
+        If lstPrinters.SelectedItems.Count = 0 Then Exit Sub
+        For Each strCapability As String In CStr(m_printerAttribs(lstPrinters.SelectedItems(0).Tag)).Split(","c)
+            Dim intCapability As Integer
+            If Integer.TryParse(strCapability.Trim, intCapability) AndAlso intCapability > 0 AndAlso intCapability < chkCapabilities.Length Then
+                chkCapabilities(intCapability).Checked = True
+            End If
+        Next
+    End Sub
+    ''' <summary>
+    ''' The computer's startup items with their definition, keyed by their position, which is the
+    ''' Tag of their row in lstStartup.
+    ''' </summary>
+    Private Function getStartup() As Hashtable
+        Dim htStartup As New Hashtable
+        Dim dsStartup As DataSet = objDB.ExecuteDataTable("Select a.Name,a.`Value`,a.Filename,IFNULL(d.Name,''),IFNULL(d.LType,0),IFNULL(d.RemoveMethod,0),IFNULL(d.Location,'') " & _
+            "From autostartup a Left Join autostartupdefs d On d.AutoDefID=a.AutoDefID Where a.ComputerID=@id Order By d.Name,a.Name", idParam)
+        If dsStartup IsNot Nothing Then
+            For Each row As DataRow In dsStartup.Tables(0).Rows
+                htStartup.Add(htStartup.Count, New clsStartup(row(0).ToString, row(1).ToString, row(2).ToString, row(3).ToString, CInt(row(4)), CInt(row(5)), row(6).ToString))
+            Next
+        End If
+        Return htStartup
+    End Function
+    Private Sub fillStartup()
+        lstStartup.BeginUpdate()
+        lstStartup.Items.Clear()
+        lstStartup.ListViewItemSorter = Nothing
+        For i As Integer = 0 To startupHash.Count - 1
+            Dim objStartup As clsStartup = CType(startupHash(i), clsStartup)
+            Dim li As ListViewItem = lstStartup.Items.Add(objStartup.DefName)
+            li.SubItems.Add(objStartup.Name)
+            li.SubItems.Add(objStartup.Value)
+            li.SubItems.Add(objStartup.Filename)
+            li.Tag = i
+        Next
+        setColumnWidth(lstStartup)
+        lstStartup.EndUpdate()
+    End Sub
+    Private Sub fillServices()
+        lstServices.BeginUpdate()
+        lstServices.Items.Clear()
+        lstServices.ListViewItemSorter = Nothing
+        Dim dsServices As DataSet = objDB.ExecuteDataTable("Select Name,Display,State,Startup From services Where ComputerID=@id Order By Display", idParam)
+        If dsServices IsNot Nothing Then
+            Dim rowColor As Color = Color.WhiteSmoke
+            For Each row As DataRow In dsServices.Tables(0).Rows
+                rowColor = swapColor(rowColor)
+                Dim li As ListViewItem = lstServices.Items.Add(row(0).ToString)
+                li.SubItems.Add(row(1).ToString)
+                li.SubItems.Add(row(2).ToString)
+                li.SubItems.Add(row(3).ToString)
+                li.BackColor = rowColor
+            Next
+        End If
+        setColumnWidth(lstServices)
+        lstServices.EndUpdate()
+    End Sub
+    ''' <summary>
+    ''' The event log entries, each in the list of its log: Application, System, Security,
+    ''' Windows Update, Syslog and the others.
+    ''' </summary>
+    Private Sub fillLogs()
+        Dim lstLogs() As ListView = {lstLogsApps, lstLogsSystem, lstLogsSecurity, lstLogsUpdate, lstLogsSyslog, lstLogsOther}
+        For Each lst As ListView In lstLogs
+            lst.BeginUpdate()
+            lst.Items.Clear()
+            lst.ListViewItemSorter = Nothing
+        Next
+        Dim dsLogs As DataSet = objDB.ExecuteDataTable("Select LogName,Source,TimeGen,Message,EventID,EventType From eventlogs Where ComputerID=@id " & _
+            "Order By STR_TO_DATE(TimeGen,'%m/%d/%Y %H:%i:%S') Desc", idParam)
+        If dsLogs IsNot Nothing Then
+            For Each row As DataRow In dsLogs.Tables(0).Rows
+                Dim lst As ListView
+                Select Case row(0).ToString.ToLower
+                    Case "application" : lst = lstLogsApps
+                    Case "system" : lst = lstLogsSystem
+                    Case "security" : lst = lstLogsSecurity
+                    Case "windowsupdate", "windows update" : lst = lstLogsUpdate
+                    Case "syslog" : lst = lstLogsSyslog
+                    Case Else : lst = lstLogsOther
+                End Select
+                Dim li As ListViewItem = lst.Items.Add(row(0).ToString)
+                For i As Integer = 1 To 4
+                    li.SubItems.Add(row(i).ToString)
+                Next
+                ' Event type 1 is an error, 2 a warning.
+                If row(5).ToString = "1" Then
+                    li.ForeColor = Color.Red
+                ElseIf row(5).ToString = "2" Then
+                    li.ForeColor = Color.DarkOrange
+                End If
+            Next
+        End If
+        For Each lst As ListView In lstLogs
+            setColumnWidth(lst)
+            lst.EndUpdate()
+        Next
+    End Sub
+    ''' <summary>
+    ''' The computer's tickets, newest first; the Tag is the TicketID the ticket window opens.
+    ''' </summary>
+    Private Sub fillIncidents()
+        lstIncidents.BeginUpdate()
+        lstIncidents.Items.Clear()
+        Dim dsTickets As DataSet = objDB.ExecuteDataTable("Select tickets.TicketID,tickets.Subject,tickets.Priority,tickets.RequestorEmail,tickets.StartedDate,IFNULL(users.Name,''),tickets.DueDate " & _
+            "From tickets Left Join users On users.UserID=tickets.UserID Where tickets.ComputerID=@id Order By tickets.TicketID Desc", idParam)
+        If dsTickets IsNot Nothing Then
+            For Each row As DataRow In dsTickets.Tables(0).Rows
+                Dim li As ListViewItem = lstIncidents.Items.Add(row(0).ToString)
+                For i As Integer = 1 To 6
+                    li.SubItems.Add(row(i).ToString)
+                Next
+                li.Tag = CInt(row(0))
+            Next
+        End If
+        setColumnWidth(lstIncidents)
+        lstIncidents.EndUpdate()
+    End Sub
+    ''' <summary>
+    ''' The distributed apps; those installed on this computer (its DistributedApps, "3,7,") are
+    ''' checked and bold.
+    ''' </summary>
+    Private Sub fillAvailableApps()
+        Dim strInstalled As String = "," & computersHash("DistributedApps").ToString
+        lstAvailableApps.BeginUpdate()
+        lstAvailableApps.Items.Clear()
+        Dim dsApps As DataSet = objDB.ExecuteDataTable("Select AppID,Name,Filename,Arguments,Description From availableapps Order By Name")
+        If dsApps IsNot Nothing Then
+            For Each row As DataRow In dsApps.Tables(0).Rows
+                Dim li As ListViewItem = lstAvailableApps.Items.Add(row(1).ToString)
+                For i As Integer = 2 To 4
+                    li.SubItems.Add(row(i).ToString)
+                Next
+                li.Tag = CInt(row(0))
+                If strInstalled.Contains("," & row(0).ToString & ",") Then
+                    li.Checked = True
+                    li.Font = New Font(lstAvailableApps.Font, FontStyle.Bold)
+                End If
+            Next
+        End If
+        setColumnWidth(lstAvailableApps)
+        lstAvailableApps.EndUpdate()
+    End Sub
+    ''' <summary>
+    ''' The redirected applications by group; each starts the application with its arguments and
+    ''' the computer's address and the application's port.
+    ''' </summary>
+    Private Sub fillReDirectorMenu()
+        mnuReDirectors.MenuItems.Clear()
+        Dim htGroups As New Hashtable
+        For Each htApp As Hashtable In g_RedirectedApps.Values
+            Dim strGroup As String = htApp("Group").ToString
+            If Not htGroups.ContainsKey(strGroup) Then htGroups(strGroup) = mnuReDirectors.MenuItems.Add(strGroup)
+            CType(htGroups(strGroup), MenuItem).MenuItems.Add(htApp("Name").ToString, AddressOf RedirectorClick)
+        Next
+    End Sub
+    Private Sub RedirectorClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim htApp As Hashtable = CType(g_RedirectedApps(CType(sender, MenuItem).Text), Hashtable)
+        Try
+            Process.Start(htApp("Filename").ToString, (htApp("Arguments").ToString & " " & computersHash("LocalAddress").ToString & ":" & htApp("Port").ToString).Trim)
+        Catch ex As Exception
+            MsgBox("Unable to start " & htApp("Filename").ToString & ". " & ex.Message, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' The computer's commands, newest first, with their state: Pending until the agent fetches
+    ''' them (m_PendingCommands), Waiting and Executing while it runs them (m_ActiveCommands),
+    ''' then Success or Fail with the output.
+    ''' </summary>
+    Private Sub fillPendingCommands()
+        Dim strStatus() As String = {"Pending", "Waiting", "Executing", "Success", "Fail"}
+        mFillingCommands = True
+        lstCommands.BeginUpdate()
+        lstCommands.Items.Clear()
+        m_PendingCommands.Clear()
+        m_ActiveCommands.Clear()
+        Dim dsCommands As DataSet = objDB.ExecuteDataTable("Select CmdID,Command,Status,Output,Parameters From commands Where ComputerID=@id Order By CmdID Desc", idParam)
+        If dsCommands IsNot Nothing Then
+            For Each row As DataRow In dsCommands.Tables(0).Rows
+                Dim intStatus As Integer = CInt(row(2))
+                Dim li As ListViewItem = lstCommands.Items.Add(getCommandName(CInt(row(1))))
+                If intStatus >= 0 And intStatus < strStatus.Length Then li.SubItems.Add(strStatus(intStatus)) Else li.SubItems.Add(intStatus.ToString)
+                li.SubItems.Add(row(3).ToString)
+                li.SubItems.Add("")
+                li.SubItems.Add(row(4).ToString)
+                li.Tag = CInt(row(0))
+                If intStatus = 0 Then
+                    m_PendingCommands(CInt(row(0))) = CInt(row(1))
+                ElseIf intStatus < 3 Then
+                    m_ActiveCommands(CInt(row(0))) = CInt(row(1))
+                End If
+            Next
+        End If
+        lstCommands.EndUpdate()
+        mFillingCommands = False
+    End Sub
+    ''' <summary>
+    ''' The virus scanner, its definitions' date and whether its auto-protect runs (VirusAP).
+    ''' </summary>
+    Private Sub fillVirusScanner()
+        txtVirusScanner.Text = computersHash("VirusScanner").ToString
+        txtVirusScannerDate.Text = computersHash("VirusDefs").ToString
+        IND_VirusScanner.isON = Val(computersHash("VirusAP").ToString) > 0
+    End Sub
+    Private Sub fillDevices_Memory()
+        fillDeviceList(lstMemory, computersHash("Memory").ToString)
+    End Sub
+    ''' <summary>
+    ''' Nic holds a "|" separated row per network card, its fields ":" separated: name, MAC,
+    ''' IP addresses, gateways and subnet masks (each "," separated), type, driver date, driver
+    ''' version, manufacturer and PCI vendor. The addresses stay in m_nicIPs and m_nicGateways
+    ''' under the row's position, its Tag.
+    ''' </summary>
+    Private Sub fillNIC()
+        lstNic.BeginUpdate()
+        lstNic.Items.Clear()
+        m_nicIPs.Clear()
+        m_nicGateways.Clear()
+        For Each strRow As String In Split(computersHash("Nic").ToString, "|")
+            If strRow.Trim <> "" Then
+                Dim arFields() As String = (strRow & "::::::::::").Split(":"c)
+                Dim li As ListViewItem = lstNic.Items.Add(arFields(5))
+                li.SubItems.Add(arFields(0))
+                li.SubItems.Add(arFields(1))
+                li.SubItems.Add(arFields(6))
+                li.SubItems.Add(arFields(7))
+                li.SubItems.Add(arFields(8))
+                li.SubItems.Add(arFields(9))
+                li.Tag = lstNic.Items.Count - 1
+                m_nicIPs(li.Tag) = arFields(2) & ":" & arFields(4)
+                m_nicGateways(li.Tag) = arFields(3)
+            End If
+        Next
+        setColumnWidth(lstNic)
+        lstNic.EndUpdate()
+        If lstNic.Items.Count > 0 Then lstNic.Items(0).Selected = True
+    End Sub
+    ''' <summary>
+    ''' Shows the addresses and gateways of the selected network card.
+    ''' </summary>
+    Private Sub fillNicIps(ByVal sender As Object, ByVal e As System.EventArgs)
+        lstNicIps.Items.Clear()
+        lstNicGateways.Items.Clear()
+        If lstNic.SelectedItems.Count = 0 Then Exit Sub
+        Dim arAddresses() As String = CStr(m_nicIPs(lstNic.SelectedItems(0).Tag)).Split(":"c)
+        Dim arIPs() As String = arAddresses(0).Split(","c), arMasks() As String = arAddresses(1).Split(","c)
+        For i As Integer = 0 To arIPs.Length - 1
+            If arIPs(i).Trim <> "" Then
+                Dim li As ListViewItem = lstNicIps.Items.Add(arIPs(i))
+                If i < arMasks.Length Then li.SubItems.Add(arMasks(i))
+            End If
+        Next
+        For Each strGateway As String In CStr(m_nicGateways(lstNic.SelectedItems(0).Tag)).Split(","c)
+            If strGateway.Trim <> "" Then lstNicGateways.Items.Add(strGateway)
+        Next
+    End Sub
+    Private Sub fillDNS()
+        fillListBox(lstDNS, "DNSInfo", ":")
+    End Sub
+    Private Sub fillIPs()
+        txtLocalAddress.Text = computersHash("LocalAddress").ToString
+        txtRouterAddress.Text = computersHash("RouterAddress").ToString
+    End Sub
+    Private Sub fillPorts()
+        fillListBox(lstPorts, "Ports", ":")
+    End Sub
+    Private Sub fillNicShares()
+        fillListBox(lstShares, "Shares", "|")
+    End Sub
+    ''' <summary>
+    ''' The network as the computer sees it, under Network Neighborhood: BrowseList is in the
+    ''' format of modMainHelper.SaveCache, with N before a node and C before its content.
+    ''' </summary>
+    Private Sub fillNicBrowseList()
+        txtHostDomain.Text = computersHash("Domain").ToString
+        treeBrowseList.Nodes(0).Nodes.Clear()
+        LoadCache(treeBrowseList, "N", "C", computersHash("BrowseList").ToString, treeBrowseList.Nodes(0))
+        treeBrowseList.Nodes(0).Expand()
+    End Sub
+    Private Sub fillAddresses()
+        fillListBox(lstAddresses, "Address", ":")
+    End Sub
+    Private Sub fillIRQs()
+        fillListBox(lstIRQ, "IRQ", ":")
+    End Sub
+    Private Sub fillDMAs()
+        fillListBox(lstDMA, "DMA", ":")
+    End Sub
 End Class
