@@ -1,6 +1,12 @@
 Class clsAuditing
     Private Actions As Hashtable
 
+    ''' <summary>The session's audit actions, h_users.AuditAction 1 and 2; modEnums.AuditCat numbers the others.</summary>
+    Friend Enum ActionType
+        LogIn = 1
+        LogOut = 2
+    End Enum
+
     ''' <summary>
     ''' Loads each action's required level once. A duplicate ActionID makes Hashtable.Add throw, and
     ''' a Nothing result leaves the table empty.

@@ -87,7 +87,7 @@ Public Class clsDefragDisplay : Inherits PictureBox
         FreeFrag = FreeFrag * m_FreeFrag
         AutoDefrag.FillRectangle(Brushes.White, New Rectangle(0, 0, Height, Width))
         ' Seeded from the timer, so each redraw gives a different pattern.
-        Randomize(Timer)
+        Randomize(DateAndTime.Timer)
         ' Each cell takes the first rule that applies, in order: MFT run, pagefile run, random
         ' free cell, file cell (red if picked as fragmented), then white.
         For i = 1 To BoxCount

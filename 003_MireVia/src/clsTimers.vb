@@ -150,15 +150,15 @@ Public Class clsTimers
                     ' item with the note is added. -9999 is the fallback when no row matches.
                     If m_frmTimer.chkFinishTicket.Checked Then
                         intTicketID = CType(objdb.GetValue("Select TicketID From Timers where TimerID=" & intSelection, "-9999"), Integer)
-                        intTicketID = CreateTicketItem(intTicketID, TicketStatus.Finished, m_frmTimer.txtNotes.Text, "", g_Permissions.UserID, CType(objdb.GetValue("Select Tickets.ClientID From Timers Join Tickets on  Timers.Ticketid=Tickets.TicketID where Timers.TimerID=" & intSelection, "-9999"), Integer), m_frmTimer.txtMinutes.Text, objdb.Conn, Nothing, "", "", GetIDFromCombo(m_frmTimer.cbxTimeCategory))
+                        intTicketID = CreateTicketItem(intTicketID, TicketDataTypes.Completed, m_frmTimer.txtNotes.Text, "", g_Permissions.UserID, CType(objdb.GetValue("Select Tickets.ClientID From Timers Join Tickets on  Timers.Ticketid=Tickets.TicketID where Timers.TimerID=" & intSelection, "-9999"), Integer), m_frmTimer.txtMinutes.Text, objdb.Conn, Nothing, "", "", GetIDFromCombo(m_frmTimer.cbxTimeCategory))
                     ElseIf m_frmTimer.chkSendResponse.Checked Then
                         intTicketID = CType(objdb.GetValue("Select TicketID From Timers where TimerID=" & intSelection, "-9999"), Integer)
-                        intTicketID = CreateTicketItem(intTicketID, TicketStatus.SentToClient, m_frmTimer.txtNotes.Text, "", g_Permissions.UserID, CType(objdb.GetValue("Select Tickets.ClientID From Timers Join Tickets on  Timers.Ticketid=Tickets.TicketID where Timers.TimerID=" & intSelection, "-9999"), Integer), m_frmTimer.txtMinutes.Text, objdb.Conn, Nothing, "", "", GetIDFromCombo(m_frmTimer.cbxTimeCategory))
+                        intTicketID = CreateTicketItem(intTicketID, TicketDataTypes.Reply, m_frmTimer.txtNotes.Text, "", g_Permissions.UserID, CType(objdb.GetValue("Select Tickets.ClientID From Timers Join Tickets on  Timers.Ticketid=Tickets.TicketID where Timers.TimerID=" & intSelection, "-9999"), Integer), m_frmTimer.txtMinutes.Text, objdb.Conn, Nothing, "", "", GetIDFromCombo(m_frmTimer.cbxTimeCategory))
                     Else
                         intTicketID = CType(objdb.GetValue("Select TicketID From Timers where TimerID=" & intSelection, "-9999"), Integer)
-                        intTicketID = CreateTicketItem(intTicketID, TicketStatus.AddChiveTimeItemLeftNote, m_frmTimer.txtNotes.Text, "", g_Permissions.UserID, CType(objdb.GetValue("Select Tickets.ClientID From Timers Join Tickets on  Timers.Ticketid=Tickets.TicketID where Timers.TimerID=" & intSelection, "-9999"), Integer), m_frmTimer.txtMinutes.Text, objdb.Conn, Nothing, "", "", GetIDFromCombo(m_frmTimer.cbxTimeCategory))
+                        intTicketID = CreateTicketItem(intTicketID, TicketDataTypes.AddChiveTimeItemLeftNote, m_frmTimer.txtNotes.Text, "", g_Permissions.UserID, CType(objdb.GetValue("Select Tickets.ClientID From Timers Join Tickets on  Timers.Ticketid=Tickets.TicketID where Timers.TimerID=" & intSelection, "-9999"), Integer), m_frmTimer.txtMinutes.Text, objdb.Conn, Nothing, "", "", GetIDFromCombo(m_frmTimer.cbxTimeCategory))
                     End If
-                    g_Audit.AuditAction("", AuditActions.CreateTicketItem, intTicketID, objdb)
+                    g_Audit.AuditAction("", AuditCat.CreateTicketItem, intTicketID, objdb)
                     ' The timer row is deleted only after the ticket item is written and audited.
                     objdb.Execute("Delete From Timers Where TimerID=" & intSelection)
                     RefreshMenus(objdb)

@@ -88,8 +88,8 @@ Public Class frmTicketDialog
             ' ID.
             For Each myTixID In m_Tickets.Split(","c)
                 Dim MyTixItemID As Integer
-                MyTixItemID = CreateTicketItem(CInt(myTixID), TicketItemAction.Reassign, modDBaseHelper.getUserName(GetIDFromCombo(cbxUsers), objdb) & " by " & g_UserName, "", g_Permissions.UserID, 0, 0, objdb.Conn, Nothing, "", "", 1)
-                g_Audit.AuditAction(myTixID, AuditAction.Reassigned, MyTixItemID, objdb)
+                MyTixItemID = CreateTicketItem(CInt(myTixID), TicketDataTypes.Pulled_Force, modDBaseHelper.getUserName(GetIDFromCombo(cbxUsers), objdb) & " by " & g_UserName, "", GetIDFromCombo(cbxUsers), 0, 0, objdb.Conn, Nothing, "", "", 1)
+                g_Audit.AuditAction(myTixID, AuditCat.Reassigned, MyTixItemID, objdb)
             Next
         End If
         Me.DialogResult = DialogResult.OK

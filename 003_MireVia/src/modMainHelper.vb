@@ -331,7 +331,7 @@ Module modMainHelper
         freefrgCtr = (max - (blocks + pagefile + mft)) * m_FreeFrag
         g.FillRectangle(Brushes.White, New Rectangle(0, 0, pb.Height, pb.Width))
         ' Seeds from the clock, so each call draws a different map.
-        Randomize(Timer)
+        Randomize(DateAndTime.Timer)
         For i = 1 To max
             ' The branch order sets priority: MFT, then pagefile, then random free gaps, then used
             ' data, then trailing free space.
