@@ -178,10 +178,10 @@ Partial Public Class frmMain
                         mnuTreeMain.MenuItems.Clear() : mnuTreeMain.MenuItems.Add(mnuCommands) : mnuTreeMain.MenuItems.Add(mnuClients) : mnuTreeMain.MenuItems.Add(mnuLocations)
                         mnuTreeMain.MenuItems.Add(mnuAdmin) : mnuTreeMain.MenuItems.Add(mnuAgents) : mnuBlank01.Text = "-" : mnuTreeMain.MenuItems.Add(mnuBlank01)
                         mnuTreeMain.MenuItems.Add(mnuInstallApp) : mnuTreeMain.MenuItems.Add(mnuReportGen)
-                        ' The screenshot request is offered only for a node whose text is in
+                        ' The screenshot request is offered only for a computer whose ID is in
                         ' g_RunningTray. Without it, the report item is last and is the one
                         ' enabled below.
-                        If g_RunningTray.Contains(SelectedNode.Text) Then
+                        If Depth = 4 AndAlso g_RunningTray.Contains(CStr(SelectedNode.Tag)) Then
                             mnuBlank02.Text = "-" : mnuTreeMain.MenuItems.Add(mnuBlank02) : mnuTreeMain.MenuItems.Add(mnuRequestSS)
                         End If
                         mnuCommands.Enabled = True : mnuInstallApp.Enabled = True : mnuReportGen.Enabled = True : mnuCCommands.Enabled = True
