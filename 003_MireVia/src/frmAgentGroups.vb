@@ -87,7 +87,7 @@ Public Class frmAgentGroups
             ' -9999, this gives -9998, which the next line raises to 1.
             Dim gID As Integer = CInt(objDB.GetValue("SELECT max(groupID) FROM(agentgroups)", "-9999")) + 1
             If gID < 1 Then gID = 1
-            objDB.Execute("Insert Into AgentGroups (GroupID,Name,ComputerID) Values(" & gID & ",'" & CheckString(gName, "") & "'," & compID & ");")
+            objDB.Execute("Insert Into AgentGroups (GroupID,Name,ComputerID) Values(" & gID & "," & CheckString(gName, ",") & compID & ");")
             lbxGroups.Items.Clear()
             lbxGroups.Items.AddRange(objDB.GetValues("Select DISTINCT CONCAT(Name,CHAR(0),GroupID) From AgentGroups;").ToArray())
 
@@ -113,7 +113,7 @@ Public Class frmAgentGroups
 
             ' The group name is the selected item's text before the Chr(0) separator, so the new
             ' row carries the same name as the group's other rows.
-            objDB.Execute("Insert Into AgentGroups (GroupID,Name,ComputerID) Values(" & gID & ",'" & CheckString(lbxGroups.SelectedItem.ToString.Substring(0, lbxGroups.SelectedItem.ToString.IndexOf(Chr(0))), "") & "'," & compID & ");")
+            objDB.Execute("Insert Into AgentGroups (GroupID,Name,ComputerID) Values(" & gID & "," & CheckString(lbxGroups.SelectedItem.ToString.Substring(0, lbxGroups.SelectedItem.ToString.IndexOf(Chr(0))), ",") & compID & ");")
         Next
         DisplayData()
     End Sub
@@ -185,7 +185,7 @@ Public Class frmAgentGroups
         If newGname <> lbxGroups.SelectedItems(0).ToString() And newGname.Length > 0 Then
             ' Every row of the group is renamed so the DISTINCT name list stays one entry per
             ' group.
-            objDB.Execute("Update AgentGroups set Name='" & CheckString(newGname, "") & "' Where GroupID=" & gID)
+            objDB.Execute("Update AgentGroups set Name=" & CheckString(newGname, " Where GroupID=") & gID)
         End If
         lbxGroups.Items.Clear()
         lbxGroups.Items.AddRange(objDB.GetValues("Select DISTINCT CONCAT(Name,CHAR(0),GroupID) From AgentGroups;").ToArray())

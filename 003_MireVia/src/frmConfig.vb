@@ -197,7 +197,7 @@ Public Class frmConfig
 
                 c1 = swapColor(c1)
                 li = Me.lstTickets.Items.Add(rs.GetString(1))
-                li.Tag = "Update " & TableName & " Set %ColName%='%Value%' Where " & rs.GetName(0) & "='" & rs.GetInt32(0) & "';"
+                li.Tag = "Update " & TableName & " Set %ColName%=%Value% Where " & rs.GetName(0) & "='" & rs.GetInt32(0) & "';"
                 li.UseItemStyleForSubItems = True
                 For i As Integer = 2 To (rs.FieldCount - 1)
                     ' Find out what kind of field we're dealing with - Use the conventional .NET Types here
@@ -223,7 +223,7 @@ Public Class frmConfig
                 Me.lstTickets.Columns.Add("Value", 50, HorizontalAlignment.Left)
                 For i As Integer = 0 To (rs.FieldCount - 1)
                     Dim li As ListViewItem = Me.lstTickets.Items.Add(rs.GetName(i))
-                    li.Tag = "Update " & TableName & " Set " & rs.GetName(i) & "='%Value%';"
+                    li.Tag = "Update " & TableName & " Set " & rs.GetName(i) & "=%Value%;"
                     temp = rs.GetFieldType(i).ToString
                     If temp = "System.Int32" Then
                         li.SubItems.Add(rs.GetInt32(i).ToString)

@@ -210,7 +210,7 @@ Public Class frmExport
             ' The header text is used as the field name, so editable columns must carry real
             ' column names of TableName. For time slips, edit columns 0, 1 and 2 are Description,
             ' Hours and Mins. %Value% is replaced when Enter is pressed.
-            txtEditField.Tag = "Update " & TableName & " Set " & ch.Text & "='%Value%' Where " & UpdateField & "='" & CType(lstData.SelectedItems(0).Tag, String) & "';"
+            txtEditField.Tag = "Update " & TableName & " Set " & ch.Text & "=%Value% Where " & UpdateField & "='" & CType(lstData.SelectedItems(0).Tag, String) & "';"
             txtEditField.Focus()
         End If
     End Sub
