@@ -25,7 +25,7 @@ Public Class frmDataMine
             "From computers Join clients On clients.ClientID=computers.ClientID Join locations On locations.LocationID=computers.LocationID " & _
             "Where CONCAT_WS(' ', computers.Name, computers.Username, computers.Domain, computers.OS, computers.LocalAddress, computers.RouterAddress, " & _
             "computers.AssetTag, computers.Comment, clients.Name, locations.Name) Like @find" & ClientWhere("And", False, "computers", True) & _
-            "Order By clients.Name, locations.Name, computers.Name", New MySqlParameter("@find", "%" & txtSearch.Text.Trim & "%"))
+            " Order By clients.Name, locations.Name, computers.Name", New MySqlParameter("@find", "%" & txtSearch.Text.Trim & "%"))
         lvMain.BeginUpdate()
         lvMain.Items.Clear()
         If dsFound IsNot Nothing Then
@@ -64,7 +64,7 @@ Public Class frmDataMine
     Private Sub frmDataMine_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Settings.setObjectBounds(Me)
         g_OpenWindows.Close(sender, e)
-        objDB.Close()
+        If objDB.Conn IsNot Nothing Then objDB.Close()
     End Sub
 
 End Class

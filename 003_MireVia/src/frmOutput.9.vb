@@ -889,7 +889,7 @@ Partial Public Class frmOutput
         Next
         setColumnWidth(lstNic)
         lstNic.EndUpdate()
-        If lstNic.Items.Count > 0 Then lstNic.Items(0).Selected = True
+        fillNicIps(lstNic, EventArgs.Empty)
     End Sub
     ''' <summary>
     ''' Shows the addresses and gateways of the selected network card.
@@ -897,8 +897,11 @@ Partial Public Class frmOutput
     Private Sub fillNicIps(ByVal sender As Object, ByVal e As System.EventArgs)
         lstNicIps.Items.Clear()
         lstNicGateways.Items.Clear()
-        If lstNic.SelectedItems.Count = 0 Then Exit Sub
-        Dim arAddresses() As String = CStr(m_nicIPs(lstNic.SelectedItems(0).Tag)).Split(":"c)
+        If lstNic.Items.Count = 0 Then Exit Sub
+        ' Until a card is selected, the first one is shown.
+        Dim liNic As ListViewItem = lstNic.Items(0)
+        If lstNic.SelectedItems.Count > 0 Then liNic = lstNic.SelectedItems(0)
+        Dim arAddresses() As String = CStr(m_nicIPs(liNic.Tag)).Split(":"c)
         Dim arIPs() As String = arAddresses(0).Split(","c), arMasks() As String = arAddresses(1).Split(","c)
         For i As Integer = 0 To arIPs.Length - 1
             If arIPs(i).Trim <> "" Then
@@ -906,7 +909,7 @@ Partial Public Class frmOutput
                 If i < arMasks.Length Then li.SubItems.Add(arMasks(i))
             End If
         Next
-        For Each strGateway As String In CStr(m_nicGateways(lstNic.SelectedItems(0).Tag)).Split(","c)
+        For Each strGateway As String In CStr(m_nicGateways(liNic.Tag)).Split(","c)
             If strGateway.Trim <> "" Then lstNicGateways.Items.Add(strGateway)
         Next
     End Sub

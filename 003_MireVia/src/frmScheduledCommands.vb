@@ -55,7 +55,7 @@ Public Class frmScheduledCommands
     Private Sub frmScheduledCommands_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Settings.setObjectBounds(Me)
         g_OpenWindows.Close(sender, e)
-        objDB.Close()
+        If objDB.Conn IsNot Nothing Then objDB.Close()
     End Sub
 
 End Class
