@@ -46,7 +46,7 @@ Public Class Computer
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
 
-        If Session("ComputerID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/Main.aspx")
+        If Session("ComputerID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
 
         If Session("Action") = 1 Then   'Save
             Session("Action") = 0
@@ -79,6 +79,6 @@ Public Class Computer
         Session("Action") = 1
         Session("Param") = CheckString(Request("txtAssetTag"), ",", True) & "Comment=" & CheckString(Request("txtComment"), " ", True)
 
-        RedirectToMobilePage("/EvvaLin/Mobile/computer.aspx")
+        RedirectToMobilePage("/EvvaLin/Mobile/Computer.aspx")
     End Sub
 End Class

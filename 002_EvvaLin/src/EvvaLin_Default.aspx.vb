@@ -25,11 +25,11 @@ Public Class _Default
 #End Region
 
     Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If System.Web.HttpContext.Current.Session("LoggedIN") = "True" Then RedirectToMobilePage("/Evvalin/Mobile/Main.aspx")
+        If System.Web.HttpContext.Current.Session("LoggedIN") = "True" Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
 
         If Not Request.Cookies("Username") Is Nothing And Not Request.Cookies("Password") Is Nothing Then
             If LoginWebUser(Request.Cookies("Username").Value, Request.Cookies("Password").Value) Then
-                RedirectToMobilePage("/Evvalin/Mobile/Main.aspx")
+                RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
             Else
                 txtUser.Text = Request.Cookies("Username").Value
             End If
@@ -46,7 +46,7 @@ Public Class _Default
             cokPassword.Expires = DateAdd(DateInterval.Year, 1, Now)
             Response.SetCookie(cokPassword)
 
-            RedirectToMobilePage("/Evvalin/Mobile/Main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         End If
     End Sub
 End Class

@@ -45,7 +45,7 @@ Public Class client
         ' A ClientID of 0 means no client has been chosen, so the user is sent back to the main
         ' page.
         If Session("ClientID") = 0 Then
-            RedirectToMobilePage("/EvvaLin/Mobile/Main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         End If
         ' Action 1 means "make this client the user's current one". It is reset to 0 first so the
         ' next load of this page shows details instead of updating again.
@@ -53,7 +53,7 @@ Public Class client
             Session("Action") = 0
             modDatabase.ExecuteSQL("Update Users_Extend Set ClientID=" & Session("ClientID") & " Where UserID=" & Session("UserID"), SQLConn)
             SQLConn.Close()
-            RedirectToMobilePage("/Evvalin/Mobile/Main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         Else
 
             ' Column ordinals used below: 7 Name (status bar), 8 SupportMins, 9 Country, 10 State,

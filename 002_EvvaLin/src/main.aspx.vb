@@ -75,10 +75,10 @@ Public Class Main
 
         ' A WhereClause of a single space means no client filter; otherwise it is used as the list
         ' inside IN (...). Names are cut to 20 characters for small screens.
-        GetMobileValues("Select Left(Clients.Name,20),Clients.ClientID From Clients " & IIf(Session("WhereClause") = " ", "", "Where ClientID in (" & Session("WhereClause") & ")") & " Order by Name", SQLConn, lstClients, False)
+        GetMobileValues("Select Left(Clients.Name,20),Clients.ClientID From Clients " & IIf(Session("WhereClause") = " ", "", "Where ClientID in (" & Session("WhereClause").TrimEnd(","c) & ")") & " Order by Name", SQLConn, lstClients, False)
         ' This adds an "In Office" entry with ClientID 0 ahead of the other clients. UNION drops
         ' rows that are exact duplicates.
-        GetMobileValues("Select Left(Clients.Name,20),Clients.ClientID from Clients,Users_extend where Users_extend.ClientID=Clients.ClientID and Users_extend.UserID=" & Session("UserID") & " UNION Select 'In Office',0 UNION Select Name,Clients.ClientID From Clients " & IIf(Session("WhereClause") = " ", "", "Where ClientID in (" & Session("WhereClause") & ")"), SQLConn, lstAtClients, True)
+        GetMobileValues("Select Left(Clients.Name,20),Clients.ClientID from Clients,Users_extend where Users_extend.ClientID=Clients.ClientID and Users_extend.UserID=" & Session("UserID") & " UNION Select 'In Office',0 UNION Select Name,Clients.ClientID From Clients " & IIf(Session("WhereClause") = " ", "", "Where ClientID in (" & Session("WhereClause").TrimEnd(","c) & ")"), SQLConn, lstAtClients, True)
         GetMobileValues("Select Left(Tickets.Subject,20),Tickets.TicketID From Tickets Where tickets.Subject<>'' and Tickets.Status=2 and Tickets.UserID=" & Session("UserID") & " Order By Tickets.ContactDate", SQLConn, lstTickets, False)
         GetMobileValues("Select Left(Tickets.Subject,20),Tickets.TicketID From Tickets Where tickets.Subject<>'' and Tickets.Status=2 and Tickets.UserID=" & Session("UserID") & " Order By Tickets.ContactDate", SQLConn, lstFTickets, False)
         ' Only stopped timers (Running=0) are offered for starting; the next query offers only
@@ -87,7 +87,7 @@ Public Class Main
         GetMobileValues("Select Left(Tickets.Subject,20),Timers.TimerID From Tickets,Timers where Timers.Running=1 and Tickets.TicketID=Timers.TicketID and Timers.UserID=" & Session("UserID"), SQLConn, lstStopTimers, False)
         ' These are the user's own tickets plus tickets in projects of the clients the user may
         ' see.
-        GetMobileValues("Select Left(Tickets.Subject,20),Tickets.TicketID From Tickets where Tickets.Status=2 and tickets.Subject<>'' and (tickets.UserID=" & Session("UserID") & " or Tickets.TicketID in (Select TicketID  From Tickets Where ProjectID IN (Select ProjectID From Projects " & IIf(Session("WhereClause") = " ", "", "Where Projects.ClientID in (" & Session("WhereClause") & ")") & " )))", SQLConn, lstNewTimers, False)
+        GetMobileValues("Select Left(Tickets.Subject,20),Tickets.TicketID From Tickets where Tickets.Status=2 and tickets.Subject<>'' and (tickets.UserID=" & Session("UserID") & " or Tickets.TicketID in (Select TicketID  From Tickets Where ProjectID IN (Select ProjectID From Projects " & IIf(Session("WhereClause") = " ", "", "Where Projects.ClientID in (" & Session("WhereClause").TrimEnd(","c) & ")") & " )))", SQLConn, lstNewTimers, False)
         GetMobileValues("Select Left(Tickets.Subject,20),Timers.TimerID From Tickets,Timers where Tickets.TicketID=Timers.TicketID and Timers.UserID=" & Session("UserID"), SQLConn, lstTimers, False)
 
         ' The messages link is shown whenever the stored messages have a length other than "0".
@@ -161,7 +161,7 @@ Public Class Main
         System.Web.HttpContext.Current.Session("ConnString") = ""
         System.Web.HttpContext.Current.Session("State") = 0
         System.Web.HttpContext.Current.Session("LoggedIN") = "False"
-        RedirectToMobilePage("/Evvalin/Mobile/default.aspx")
+        RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
     End Sub
 
 

@@ -71,7 +71,7 @@ Public Class msg
                 lblFrom.Text = getUserName(CType(msg(0), Integer), con)
                 lblWhen.Text = msg(1)
                 txtMSG.Text = msg(2)
-                lnkReply.NavigateUrl = "/Evvalin/Mobile/msg.aspx?UserID=" & msg(0)
+                lnkReply.NavigateUrl = "/EvvaLin/Mobile/msg.aspx?UserID=" & msg(0)
             End If
             txtNewMSG.Visible = False
             btnSend.Visible = False

@@ -54,7 +54,7 @@ Public Class msgs
             RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         Else
 
-            If Session("UserID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/Main.aspx")
+            If Session("UserID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
 
             msgs = GetSQL("Select Messages From Users_extend where userid=" & Session("UserID"), con)
             If msgs.IndexOf("|") = -1 Then
@@ -66,7 +66,7 @@ Public Class msgs
                     msg = j.Split(CType("~", Char))
 
                     lnk = New Link
-                    lnk.NavigateUrl = "/EvvaLin/Mobile/msg.aspx?msgID=" & i
+                    lnk.NavigateUrl = "/EvvaLin/Mobile/msg.aspx?msgID=" & Array.IndexOf(txta, j)
                     lnk.Text = getUserName(CType(msg(0), Integer), con) & " - " & Left(msg(2), 25)
                     Me.pnMsgs.Controls.Add(lnk)
                     i += 1

@@ -45,7 +45,7 @@ Public Class NewTickets
         dtr = ExecuteSQLRR("Select TicketID,Left(Subject,20),ContactDate From Tickets Where Status=1 " & Session("TicketWhere"), con)
         Do While dtr.Read
             lnk = New Link
-            lnk.NavigateUrl = "/EvvaLin/Mobile/Ticket.aspx?TicketID=" & dtr.GetString(0)
+            lnk.NavigateUrl = "/EvvaLin/Mobile/ticket.aspx?TicketID=" & dtr.GetString(0)
             lnk.Text = "#" & dtr.GetString(0) & "  " & dtr.GetDateTime(2).Date & " - " & dtr.GetString(1)
             Me.pnTickets.Controls.Add(lnk)
         Loop

@@ -41,7 +41,7 @@ Public Class ticket
         End If
 
         If Session("TicketID") = 0 Then
-            RedirectToMobilePage("/EvvaLin/Mobile/Main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         End If
 
         rsTicket = ExecuteSQLRR("Select Tickets.TicketID,Left(Tickets.Subject,30),Tickets.ContactDate,Tickets.Status,Tickets.Priority,Tickets.RequestorEmail,Tickets.ClientID From Tickets Where TicketID=" & CLng(Val(Session("TicketID"))), tempConnection)
@@ -95,7 +95,7 @@ Public Class ticket
 
     Private Sub Command1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Command1.Click
         Session("Action") = 2
-        RedirectToMobilePage("/Evvalin/Mobile/ticketdata.aspx")
+        RedirectToMobilePage("/EvvaLin/Mobile/ticketdata.aspx")
     End Sub
 
 End Class

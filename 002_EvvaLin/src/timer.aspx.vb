@@ -50,14 +50,14 @@ Public Class timer
             Session("Action") = 0
             ExecuteSQL("Update Timers Set TimerStart=Now(),Running=1 where TimerID=" & Session("TimerID"), cnT)
             cnT.Close()
-            RedirectToMobilePage("/Evvalin/Mobile/Main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         ElseIf Session("Action") = 2 Then   'Stopped
             Session("Action") = 0
             ExecuteSQL("Update Timers Set Minutes=Minutes+(TIME_TO_SEC(TIMEDIFF(Now(),TimerStart))/60),Running=0 where Running=1 and TimerID=" & Session("TimerID"), cnT)
             cnT.Close()
-            RedirectToMobilePage("/Evvalin/Mobile/Main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         ElseIf Session("Action") = 3 Then   'New Quick
-            If Session("TicketID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/Main.aspx")
+            If Session("TicketID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
             DR = ExecuteSQLRR("Select Left(Tickets.Subject,30) From Tickets where Tickets.TicketID=" & Session("TicketID"), cnT)
             If DR.Read() Then
                 With Me
@@ -73,7 +73,7 @@ Public Class timer
             Session("Action") = 0
             ExecuteSQL("Update Timers Set " & Session("Param") & " where TimerID=" & Session("TimerID"), cnT)
             cnT.Close()
-            RedirectToMobilePage("/Evvalin/Mobile/main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         ElseIf Session("Action") = 5 Then   'Finish
             Session("Action") = 0
             ExecuteSQL("Update Timers Set " & Session("Param") & " where TimerID=" & Session("TimerID"), cnT)
@@ -82,14 +82,14 @@ Public Class timer
             ExecuteSQL("Insert Into TicketData (UserID,TicketID,DataType,Address,Data) (SELECT Timers.UserID,Tickets.TicketID,9,'',Timers.Notes FROM Tickets,Timers WHERE Tickets.TicketID=Timers.TicketID AND Timers.TimerID=" & Session("TimerID") & ");", cnT)
             ExecuteSQL("Delete From Timers Where TimerID=" & Session("TimerID"), cnT)
             cnT.Close()
-            RedirectToMobilePage("/Evvalin/Mobile/main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         ElseIf Session("Action") = 6 Then   'New
             Session("Action") = 0
             ExecuteSQL("Insert Into Timers (UserID,StartTime,Running,Minutes,Notes,TicketID) Values(" & Session("UserID") & ",NOW(),0," & Session("Param") & "," & Session("TicketID") & ");", cnT)
             cnT.Close()
-            RedirectToMobilePage("/Evvalin/Mobile/main.aspx")
+            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         Else
-            If Session("TimerID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/Main.aspx")
+            If Session("TimerID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
             DR = ExecuteSQLRR("Select Left(Tickets.Subject,30),Timers.`Minutes`,Timers.Notes From Tickets,Timers where Tickets.TicketID=Timers.TicketID and Timers.TimerID=" & Session("TimerID"), cnT)
             If DR.Read() Then
                 With Me
@@ -107,18 +107,18 @@ Public Class timer
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Session("Action") = 4
         Session("Param") = "Minutes=" & CLng(Val(Request("txtmins"))) & ",Notes='" & Replace(Replace(Request("tvNotes"), "\", "\\"), "'", "''") & "' "
-        RedirectToMobilePage("/Evvalin/Mobile/timer.aspx")
+        RedirectToMobilePage("/EvvaLin/Mobile/timer.aspx")
     End Sub
 
     Private Sub btnFinish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFinish.Click
         Session("Action") = 5
         Session("Param") = "Minutes=" & CLng(Val(Request("txtmins"))) & ",Notes='" & Replace(Replace(Request("tvNotes"), "\", "\\"), "'", "''") & "' "
-        RedirectToMobilePage("/Evvalin/Mobile/timer.aspx")
+        RedirectToMobilePage("/EvvaLin/Mobile/timer.aspx")
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Session("Action") = 6
         Session("Param") = CLng(Val(Request("txtmins"))) & ",'" & Replace(Replace(Request("tvNotes"), "\", "\\"), "'", "''") & "'"
-        RedirectToMobilePage("/Evvalin/Mobile/timer.aspx")
+        RedirectToMobilePage("/EvvaLin/Mobile/timer.aspx")
     End Sub
 End Class

@@ -42,13 +42,32 @@ Public Class Panel
     Inherits WebControls.Panel
 End Class
 
-''' <summary>A list the user picks from; its items have Text and Value.</summary>
+''' <summary>
+''' A list the user picks from; its items have Text and Value. Each option posts its item's index,
+''' which the pages read from the form.
+''' </summary>
 Public Class SelectionList
     Inherits DropDownList
+
+    Protected Overrides Sub RenderContents(ByVal writer As HtmlTextWriter)
+        For n As Integer = 0 To Items.Count - 1
+            writer.AddAttribute(HtmlTextWriterAttribute.Value, n.ToString)
+            If n = SelectedIndex Then writer.AddAttribute(HtmlTextWriterAttribute.Selected, "selected")
+            writer.RenderBeginTag(HtmlTextWriterTag.Option)
+            writer.WriteEncodedText(Items(n).Text)
+            writer.RenderEndTag()
+        Next
+    End Sub
 End Class
 
+''' <summary>A link on a line of its own.</summary>
 Public Class Link
     Inherits HyperLink
+
+    Protected Overrides Sub Render(ByVal writer As HtmlTextWriter)
+        MyBase.Render(writer)
+        writer.WriteBreak()
+    End Sub
 
     Private m_Font As FontInfo
 

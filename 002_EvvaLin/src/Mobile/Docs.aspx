@@ -1,0 +1,1 @@
+<%@ Page Language="C#" AutoEventWireup="false" Inherits="EvvaLin.DocumentPage" %><mobile:Form id="Form1" runat="server" Visible="false"><mobile:Label id="lblStatus" runat="server" /></mobile:Form>
