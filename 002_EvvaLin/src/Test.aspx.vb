@@ -96,11 +96,11 @@ Public Class Test
             End If
             If Session("State") > 0 Then
                 If CBool(Request.Item("Attach") = "True") And Session("LocationID") > 0 Then
-                    SqlDataReader = ExecuteSQLRR("Select Attachment,length(Attachment),Data from documents where documentid=" & Session("DocumentID"), Me.SqlConn)
+                    SqlDataReader = ExecuteSQLRR("Select Attachment,length(Attachment),Data from ticketdata where TicketDataID=" & Session("LocationID"), Me.SqlConn)
                     If SqlDataReader.Read Then
                         FileName = SqlDataReader.GetString(2).Substring(SqlDataReader.GetString(2).IndexOf("<-Attachment->") + 16)
                         FileName = FileName.Substring(0, FileName.IndexOf(vbCrLf))
-                        ReDim FileData(SqlDataReader.GetInt32(1))
+                        ReDim FileData(SqlDataReader.GetInt32(1) - 1)
                         SqlDataReader.GetBytes(0, 0, FileData, 0, FileData.Length)
                         Response.ContentType = GetMIMEType(FileName)
                         Response.AddHeader("content-disposition", "attachment; filename=" & FileName)
@@ -124,7 +124,7 @@ Public Class Test
                     ExecuteSQL(SQL, Me.SqlConn)
                 End If
                 If CBool(Request.Form("ticketdata") = "True") Then
-                    LocationID = CreateTicketItem(Session("ComputerID"), CInt(Request.Form("DataType")), Request.Form("tikdata"), "", Session("UserID"), CInt(Request.Form("ClientID")), CInt(Request.Form("tikMins")), Me.SqlConn, Nothing, "", "", 1)
+                    LocationID = CreateTicketItem(Session("ComputerID"), CInt(Request.Form("DataType")), Request.Form("tikdata"), "", Session("UserID"), CInt(Request.Form("ClientID")), CInt(Request.Form("txtMins")), Me.SqlConn, Nothing, "", "", 1)
                     Session("LocationID") = 0
                 End If
                 If CBool(Request.Form("timesheet") = "True") Then
@@ -542,9 +542,9 @@ Public Class Test
                     Response.Write("<TR style='Background-Color:Gray;Font-Weight:Bold;Border:solid 1 black;'><TH>Ticket</th><th width=100>Client</th><th width=150>Subject</th><th align=center>Priority</th><th>Email</th><th width=150>Recieved</th></tr>")
                     While SqlDataReader.Read
                         If SqlDataReader.GetInt32(11) = 1 Then
-                            Response.Write("<a onclick='onNavClick(32,0,0," & SqlDataReader.GetString(0) & ")'><tr  class='nonhreflinks' style='Font-weight:bold;background-color:")
+                            Response.Write("<tr onclick='onNavClick(32,0,0," & SqlDataReader.GetString(0) & ")' class='nonhreflinks' style='Font-weight:bold;background-color:")
                         Else
-                            Response.Write("<a onclick='onNavClick(32,0,0," & SqlDataReader.GetString(0) & ")'><tr class='nonhreflinks' style='background-color:")
+                            Response.Write("<tr onclick='onNavClick(32,0,0," & SqlDataReader.GetString(0) & ")' class='nonhreflinks' style='background-color:")
                         End If
                         If RowClass = "White" Then
                             RowClass = "#DDDDDD"
@@ -608,11 +608,12 @@ Public Class Test
                         Else
                             Response.Write(SqlDataReader.GetString(5) & "</nobr></td>")
                         End If
-                        Response.Write("</tr></a>")
+                        Response.Write("</tr>")
 
 
                     End While
                     SqlDataReader.Close()
+                    Response.Write("</table></div>")
 
                 Case 32
                     RowClass = "White"
@@ -655,7 +656,7 @@ Public Class Test
                     SqlDataReader.Close()
                     If Session("LocationID") < 0 Then
                         Response.Write("<form id=TicketDataForm method=post class=TimeForm><input type=hidden name='ticketdata' value='True'><input type=hidden name='ClientID' value='" & RecordCount & "'>  " & _
-                             "<table  width='95%' cellpadding=4 cellspacing=0 border=0 style='Border:solid 1 black;'><tr style='Background-Color:Gray;Font-Weight:Bold;Border:solid 1 black;'><th align=left><a onclick='TicketForm.submit();' class='nonhreflinks'><b><u>Save</u></b></a></th><th colspan=2>Ticket Item</th></tr>")
+                             "<table  width='95%' cellpadding=4 cellspacing=0 border=0 style='Border:solid 1 black;'><tr style='Background-Color:Gray;Font-Weight:Bold;Border:solid 1 black;'><th align=left><a onclick='TicketDataForm.submit();' class='nonhreflinks'><b><u>Save</u></b></a></th><th colspan=2>Ticket Item</th></tr>")
                         Response.Write("<tr><td><nobr><b>")
                         Select Case Session("LocationID")
                             Case -1
@@ -695,10 +696,10 @@ Public Class Test
                             End If
                             Response.Write("</td><td align=right>")
                             If SqlDataReader.GetString(4).IndexOf("<-Attachment->") > -1 Then
-                                FileName = SqlDataReader.GetString(4).Substring(SqlDataReader.GetString(4).IndexOf("<-Attachment->") + 14)
+                                FileName = SqlDataReader.GetString(4).Substring(SqlDataReader.GetString(4).IndexOf("<-Attachment->") + 16)
                                 If FileName.IndexOf(vbCrLf) > -1 Then
                                     FileName = FileName.Substring(0, FileName.IndexOf(vbCrLf))
-                                    Response.Write("<a href='default.aspx?Attach=True'>" & FileName & "</a>")
+                                    Response.Write("<a href='Test.aspx?Attach=True'>" & FileName & "</a>")
                                 End If
                             End If
 
@@ -719,7 +720,7 @@ Public Class Test
                     Response.Write("<table  width='95%' cellpadding=4 cellspacing=0 border=0 style='Border:solid 1 black;'>")
                     Response.Write("<TR style='Background-Color:Gray;Font-Weight:Bold;Border:solid 1 black;'><TH>Contact</th><th>Type</th><th>Summary</th><th>Date</th></tr>")
                     While SqlDataReader.Read
-                        Response.Write("<a onclick='onNavClick(32," & SqlDataReader.GetString(0) & ",0," & SqlDataReader.GetString(1) & ")'><tr  class='nonhreflinks' style='Font-weight:bold;background-color:")
+                        Response.Write("<tr onclick='onNavClick(32," & SqlDataReader.GetString(0) & ",0," & SqlDataReader.GetString(1) & ")' class='nonhreflinks' style='Font-weight:bold;background-color:")
 
                         If RowClass = "White" Then
                             RowClass = "#DDDDDD"
@@ -738,7 +739,7 @@ Public Class Test
                             Menutext = Menutext.Substring(0, Menutext.IndexOf("<-Message Headers->"))
                         End If
                         Response.Write(Menutext.Substring(0, Math.Min(Menutext.Length, 40)) & "</nobr></td><td ><nobr>" & SqlDataReader.GetString(9) & "</nobr></td>")
-                        Response.Write("</tr></a>")
+                        Response.Write("</tr>")
 
                     End While
                     SqlDataReader.Close()
@@ -930,7 +931,7 @@ Public Class Test
         End If
     End Sub
 
-    Private Sub Button3_ServerClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Protected Sub Button3_ServerClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If Session("SinglePage") = "1" Then
             Session("SinglePage") = "2"
         Else
