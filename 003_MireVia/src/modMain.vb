@@ -179,6 +179,7 @@ Module modMain
                             MsgBox("You do not have a license. The server cannot connect to www.vendor.example to obtain a licence.")
                             odb.Close()
                             Application.Exit()
+                            Exit Sub
                         ElseIf RSAc.VerifySignature(g_LTConfig.Item("License").ToString) Then
                             'begin license
                             Dim Sec As New cSecurity(g_LTConfig.Item("License").ToString.Substring(30, g_LTConfig.Item("License").ToString.Length - 100))
