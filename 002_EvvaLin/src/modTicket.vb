@@ -73,4 +73,13 @@ Module modTicket
         End If
         Return TicketDataID
     End Function
+
+    ''' <summary>Stores the file at FullPathName as the attachment of ticket item TicketDataID.</summary>
+    Friend Sub UpdateAttachment(ByVal FullPathName As String, ByVal TicketDataID As Integer, ByVal conn As MySqlConnection)
+        Using cmd As New MySqlCommand("Update ticketdata Set Attachment=@Attachment Where TicketDataID=@TicketDataID", conn)
+            cmd.Parameters.AddWithValue("@Attachment", IO.File.ReadAllBytes(FullPathName))
+            cmd.Parameters.AddWithValue("@TicketDataID", TicketDataID)
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
 End Module
