@@ -20,7 +20,7 @@ INSERT INTO ticketstatus VALUES (1, 'New'), (2, 'Open'), (3, 'Stalled'), (4, 'Co
 INSERT INTO ticketdatatypes VALUES (1, 'Original'), (2, 'Response'), (3, 'Comment'), (4, 'Reassigned'),
   (5, 'Taken'), (6, 'Finished'), (7, 'Appointment'), (9, 'Work'), (12, 'Equipment In'),
   (13, 'Equipment Out'), (15, 'Parts'), (16, 'Parts Arrived'), (17, 'Quote'), (18, 'Quote Sent'),
-  (19, 'Quote Approved');
+  (19, 'Quote Approved'), (10, 'Escalated');
 
 INSERT INTO auditactions (ActionID, Level) VALUES (1, 0), (2, 0), (3, 0), (4, 0), (5, 0), (6, 0),
   (7, 0), (8, 0), (9, 0), (10, 0);
@@ -30,7 +30,8 @@ INSERT INTO remotecommands (ID, Name, Level) VALUES (2, 'Run Command', 0), (16, 
   (17, 'Run Hardware Inventory', 0), (18, 'Update Processes', 0), (21, 'Run Software Inventory', 0),
   (24, 'Set Registry Value', 0), (58, 'Restart Service', 0), (67, 'Logoff User', 0),
   (68, 'Reboot', 0), (83, 'Update Services', 0), (85, 'Agent Alert', 0), (86, 'Defragment Drive', 0),
-  (87, 'Scan Drive', 0), (204, 'Clean Temp Files', 0);
+  (87, 'Scan Drive', 0), (204, 'Clean Temp Files', 0), (6, 'Update Agent', 0), (25, 'Run Agent', 0),
+  (26, 'Push Agent', 0);
 
 INSERT INTO commandactions (ActionID, ActionName, Sort) VALUES (1, 'Restart Service', 1);
 
