@@ -10,7 +10,7 @@ Partial Public Class frmMain
         ' The update check runs only when branding entry 8 is false.
         If CBool(Settings.Branding(8)) = False Then
             Try
-                Dim WebReq As System.Net.WebRequest = System.Net.WebRequest.Create("http://www.vendor.example/Version/version.asp")
+                Dim WebReq As System.Net.WebRequest = System.Net.WebRequest.Create(If(System.Configuration.ConfigurationManager.AppSettings("VersionURL"), "http://www.vendor.example/Version/version.asp"))
                 Dim WebResp As System.Net.WebResponse = WebReq.GetResponse
                 ' An update is reported if the WKSVersion header is above this assembly's minor
                 ' version, or if SVCVersion is above the Config MinorVersion, which falls back to
@@ -110,7 +110,7 @@ Partial Public Class frmMain
     ''' The Out of Office menus and "Set Techs Location" carry the text, ChrW(0) and a ClientID: the
     ''' technician is marked OUT (status 3) at that client, or at none for an item without one.
     ''' </summary>
-    Private Sub OutOfOfficeClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OutOfOfficeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles mniOUTOffice.Click, MenuItem63.Click
         Dim strText As String = CType(sender, MenuItem).Text
         Dim ClientID As Integer = 0
         If strText.IndexOf(ChrW(0)) > -1 Then ClientID = CInt(strText.Substring(strText.IndexOf(ChrW(0)) + 1))
@@ -263,7 +263,7 @@ Partial Public Class frmMain
     ''' refreshes an open alerts window, and recolours the computers that went offline or whose
     ''' tray started or stopped, as FillNodes colours them.
     ''' </summary>
-    Private Sub tmrStatus_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tmrStatus_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrStatus.Tick
         Try
             Dim intAlerts As Integer = 0, intMessages As Integer = 0
             Dim dsAlerts As DataSet = objDBTmr.ExecuteDataTable("Select Count(*), DATE_FORMAT(Max(AlertDate),'%Y-%m-%d %H:%i:%s') From Alerts Where AlertDate > @last", New MySql.Data.MySqlClient.MySqlParameter("@last", lastalert))
@@ -632,7 +632,7 @@ Partial Public Class frmMain
                     ' Only the primary Clients list is checked here, not SecClients. A trimmed
                     ' value of 0 admits every client.
                     If InStr(g_Permissions.Clients, rsData("clientID").ToString) <= 0 Then
-                        If CInt(g_Permissions.Clients.TrimEnd(CStr(","c))) <> 0 Then
+                        If g_Permissions.Clients.TrimEnd(CStr(","c)) <> "0" Then
                             Continue While
                         End If
                     End If
