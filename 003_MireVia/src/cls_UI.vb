@@ -22,7 +22,8 @@ Public Class clsWinControl
     Public Sub CloseAll()
         Dim frmTemp As Form
 
-        For Each frmTemp In m_WindowList.Values
+        ' A copy, because each form's Closing takes it out of the list.
+        For Each frmTemp In New ArrayList(m_WindowList.Values)
             frmTemp.Close()
         Next
     End Sub

@@ -16,4 +16,8 @@ Public Class frmHelp
 
     End Sub
 
+    Private Sub frmHelp_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        g_OpenWindows.Close(sender, e)
+    End Sub
+
 End Class
