@@ -115,10 +115,10 @@ Public Class clsTimers
                     End Select
                     Dim TicketID As Integer
                     ' Index 0 means no ticket, so nothing is inserted. The id is what follows the
-                    ' displayed text plus one separator: Text "Printer down" (12 chars) and item
-                    ' "Printer down 482" give Substring(13) = "482".
+                    ' ChrW(0) of the item "Printer down" & ChrW(0) & "482" (under Mono the box's Text
+                    ' keeps the part after ChrW(0), so its length can't be used).
                     If m_frmTimer.cbxTicket.SelectedIndex <> 0 Then
-                        TicketID = CType(CType(m_frmTimer.cbxTicket.Items.Item(m_frmTimer.cbxTicket.SelectedIndex), String).Substring(m_frmTimer.cbxTicket.Text.Length + 1), Integer)
+                        TicketID = GetIDFromCombo(m_frmTimer.cbxTicket)
                         ' Val reads the leading number and ignores the rest ("12.5 min" gives
                         ' 12.5, "" gives 0). InvariantCulture keeps '.' as the decimal point in
                         ' the SQL.
@@ -182,10 +182,10 @@ Public Class clsTimers
 
                 ' OK saves and also sets Running=1. Yes saves and leaves Running unchanged.
                 If intResponse = DialogResult.OK Then
-                    Dim intTicketID As Integer = CType(CType(m_frmTimer.cbxTicket.Items.Item(m_frmTimer.cbxTicket.SelectedIndex), String).Substring(m_frmTimer.cbxTicket.Text.Length + 1), Integer)
+                    Dim intTicketID As Integer = GetIDFromCombo(m_frmTimer.cbxTicket)
                     objdb.Execute("Update Timers Set Running=1,Notes=" & CheckString(m_frmTimer.txtNotes.Text, ",") & "Minutes=" & Val(m_frmTimer.txtMinutes.Text).ToString(CultureInfo.InvariantCulture) & ",TicketID=" & intTicketID & " Where TimerID=" & intSelection)
                 ElseIf intResponse = DialogResult.Yes Then
-                    Dim intTicketID As Integer = CType(CType(m_frmTimer.cbxTicket.Items.Item(m_frmTimer.cbxTicket.SelectedIndex), String).Substring(m_frmTimer.cbxTicket.Text.Length + 1), Integer)
+                    Dim intTicketID As Integer = GetIDFromCombo(m_frmTimer.cbxTicket)
                     objdb.Execute("Update Timers Set Notes=" & CheckString(m_frmTimer.txtNotes.Text, ",") & "Minutes=" & Val(m_frmTimer.txtMinutes.Text).ToString(CultureInfo.InvariantCulture) & ",TicketID=" & intTicketID & " Where TimerID=" & intSelection)
                 Else
                     GoTo ExitHere
