@@ -75,7 +75,8 @@ Partial Public Class frmMain
         mnuBlank01 = New MenuItem("-")
         mnuBlank02 = New MenuItem("-")
         mnuBlank03 = New MenuItem("-")
-        mnuTreeMain = New ContextMenu(New MenuItem() {mnuAdmin, mnuAgents, mnuClients, mnuLocations})
+        ' The first right-click disables the menu's last item, here the separator.
+        mnuTreeMain = New ContextMenu(New MenuItem() {mnuAdmin, mnuAgents, mnuClients, mnuLocations, mnuBlank01})
     End Sub
 
     ''' <summary>

@@ -636,7 +636,7 @@ Partial Public Class frmMain
         'frmMain
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(1016, 698)
+        Me.ClientSize = New System.Drawing.Size(792, 553)
         Me.Controls.Add(Me.NavSplitter)
         Me.Controls.Add(Me.pnlTree)
         Me.Controls.Add(Me.pnlTaskBar)
