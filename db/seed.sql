@@ -31,7 +31,7 @@ INSERT INTO remotecommands (ID, Name, Level) VALUES (2, 'Run Command', 0), (16, 
   (24, 'Set Registry Value', 0), (58, 'Restart Service', 0), (67, 'Logoff User', 0),
   (68, 'Reboot', 0), (83, 'Update Services', 0), (85, 'Agent Alert', 0), (86, 'Defragment Drive', 0),
   (87, 'Scan Drive', 0), (204, 'Clean Temp Files', 0), (6, 'Update Agent', 0), (25, 'Run Agent', 0),
-  (26, 'Push Agent', 0);
+  (26, 'Push Agent', 0), (27, 'Remove Startup Item', 0), (28, 'Delete Startup File at Boot', 0);
 
 INSERT INTO commandactions (ActionID, ActionName, Sort) VALUES (1, 'Restart Service', 1);
 
@@ -99,8 +99,8 @@ VALUES (1, 'Spooler', 'Print Spooler', 'Running', 'Auto');
 INSERT INTO eventlogs (ComputerID, LogName, EventType, Source, TimeGen, Message, EventID)
 VALUES (1, 'System', 1, 'Disk', DATE_FORMAT(NOW(), '%m/%d/%Y %H:%i:%S'), 'Sample disk error.', 7);
 
-INSERT INTO tickets (TicketID, ClientID, ComputerID, UserID, Status, Subject, Priority, RequestorEmail)
-VALUES (1, 1, 1, 1, 2, 'Printer does not print', 10, 'jane@sample.example');
+INSERT INTO tickets (TicketID, ClientID, ComputerID, UserID, Status, Subject, Priority, RequestorEmail, Level)
+VALUES (1, 1, 1, 1, 2, 'Printer does not print', 10, 'jane@sample.example', 1);
 
 INSERT INTO ticketdata (TicketID, DataType, Data, UserID)
 VALUES (1, 1, 'The office printer stopped printing this morning.', 1);

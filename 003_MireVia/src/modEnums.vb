@@ -60,6 +60,8 @@ Module modEnums
         SetRegistry = 24
         RunAgent = 25
         PushAgent = 26
+        RemoveStartupItem = 27
+        DeleteStartupFileAtBoot = 28
         RestartService = 58
         LogoffUser = 67
         Reboot = 68

@@ -9,6 +9,9 @@ Imports System.Web
 Friend Module AgentCommands
     Friend Const UpdateEventLogs As Integer = 16
     Friend Const CleanTempFiles As Integer = 204
+    ' Startup items: "Mode|path" for AutoStartupDelete; a file to delete at the next boot.
+    Friend Const RemoveStartupItem As Integer = 27
+    Friend Const DeleteStartupFileAtBoot As Integer = 28
 
     ''' <summary>Runs the commands of a reply; True when the server accepted the login.</summary>
     Friend Function ProcessIncomingCommands(ByVal Reply As String) As Boolean
@@ -34,6 +37,10 @@ Friend Module AgentCommands
                     If Not SendEventLogs() Then exitCode = NATExitCode.Failure
                 Case CleanTempFiles
                     output = CleanDisk(True)
+                Case RemoveStartupItem
+                    exitCode = AutoStartupDelete(Fields(2).Substring(Fields(2).IndexOf("|") + 1), CInt(Fields(2).Substring(0, Fields(2).IndexOf("|"))))
+                Case DeleteStartupFileAtBoot
+                    exitCode = AutoStartupDeleteBoot(Fields(2))
                 Case Else
                     exitCode = NATExitCode.Failure
                     output = "Command " & Fields(1) & " is not served by this agent."

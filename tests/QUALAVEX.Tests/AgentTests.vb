@@ -101,4 +101,23 @@ Public Class AgentTests
         End Using
         Directory.Delete(folder, True)
     End Sub
+
+    <Fact>
+    Public Sub StartupRemovalCommandDeletesTheEntryAndReportsSuccess()
+        Dim keyName As String = "Software\EvvaLinTests\" & Guid.NewGuid.ToString("N") & "\Run"
+        Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(keyName)
+            key.SetValue("Updater", "C:\Tools\updater.exe /quiet")
+            key.SetValue("Keep", "C:\Tools\keep.exe")
+        End Using
+        Using server As FormRecorder = Agent(New FormRecorder(8094))
+            Dim reply As String = "|||" & modCompression.Compress("13*!*27*!*1|HKCU\" & keyName & "\Updater!|!") & "|||1.0"
+            Assert.True(AgentCommands.ProcessIncomingCommands(reply))
+            Dim done As NameValueCollection = server.Forms.Single()
+            Assert.Equal({"2", "13", "0", "27"}, {done("CMD"), done("D"), done("E"), done("R")})
+        End Using
+        Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(keyName)
+            Assert.Equal({"Keep"}, key.GetValueNames)
+        End Using
+        Registry.CurrentUser.DeleteSubKeyTree(keyName.Substring(0, keyName.Length - 4))
+    End Sub
 End Class
