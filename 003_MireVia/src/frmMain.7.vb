@@ -125,7 +125,7 @@ Partial Public Class frmMain
                 g_OpenWindows.List.Add(WinName, New frmTicket(TicketID, intUserID))
                 frmTicket = CType(g_OpenWindows.List.Item(WinName), frmTicket)
                 frmTicket.Tag = WinName
-                If CType(g_configWindows("Ticket"), Boolean) Then
+                If CType(g_configWindows("Tickets"), Boolean) Then
                     frmTicket.MdiParent = Me
                 End If
 
