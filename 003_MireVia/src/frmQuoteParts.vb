@@ -19,7 +19,7 @@ Public Class frmQuoteParts
         InitializeComponent()
 
 
-        mParts = Parts = False
+        mParts = Parts
     End Sub
 
 
