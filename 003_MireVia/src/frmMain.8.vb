@@ -130,6 +130,8 @@ Partial Public Class frmMain
     ''' The tray leaves the screen shot where the computer's window shows it.
     ''' </summary>
     Private Sub mnuRequestSS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuRequestSS.Click
+        Dim node As TreeNode = getSelectedNode(sender, e)
+        If node Is Nothing OrElse Not node.FullPath.StartsWith("Clients\") OrElse modMainHelper.NodeDepth(node.FullPath) <> 4 Then Exit Sub
         OpenWindow_Computer(sender, e)
     End Sub
 #End Region
