@@ -546,10 +546,10 @@ Public Class frmTicket
 
     Private Sub cbxClient_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxClients.SelectedIndexChanged
         Try
-            ' The combo's Text ends at the Chr(0), so skipping its length plus one leaves only the
-            ' ID. For "Acme" & Chr(0) & "42", Substring(5) gives "42". Any failure here, such as
-            ' having no selection, is swallowed and the dependent lists stay as they were.
-            LoadComputers(CType(cbxClients.Items.Item(cbxClients.SelectedIndex), String).Substring(cbxClients.Text.Length + 1))
+            ' The ID follows the item's Chr(0): "Acme" & Chr(0) & "42" gives 42 (under Mono the
+            ' box's Text keeps the part after Chr(0), so its length can't be used). Any failure
+            ' here is swallowed and the dependent lists stay as they were.
+            LoadComputers(GetIDFromCombo(cbxClients))
 
         Catch ex As Exception
         End Try

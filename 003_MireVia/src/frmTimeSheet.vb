@@ -262,7 +262,7 @@ Public Class frmTimeSheet
                 Dim InsertID As Integer
                 Dim TicketDataID As Integer
 
-                TicketID = CType(cbxClients.Items(cbxClients.SelectedIndex), String).Substring(cbxClients.Text.Length + 1)
+                TicketID = GetIDFromCombo(cbxClients)
                 If CType(txtDesc.Tag, String) = "" Then
                     sSQl = "Insert Into TimeSlips (UserID,TicketID,ClientID,Hours,Mins,Date,Category,Description) Values("
                     sSQl = sSQl & m_userid & ","
