@@ -2,7 +2,7 @@
 # Starts the evvalin database: Debian's MariaDB on 127.0.0.1:3306 with its own data folder
 # (EVVALIN_DB_DIR, default /tmp/evvalin-db). Does nothing when the server already answers.
 # A new data folder is initialised, and the schema (evvalin.sql) and seed rows (seed.sql) are
-# loaded into it. Also makes the LTShare folders that config names.
+# loaded into it. Also makes the LTShare folders that config names, with the control center's reports.
 # `db/start.sh stop` stops the server.
 set -euo pipefail
 here="$(cd "$(dirname "$0")" && pwd)"
@@ -16,6 +16,7 @@ if [ "${1:-}" = stop ]; then
 fi
 
 mkdir -p "$share/Reports" "$share/ScreenShots" "$share/Transfer/Apps" "$share/WksInstall"
+cp -n "$here/../003_MireVia/Reports/"*.rpt "$share/Reports/"
 
 if mariadb --no-defaults -h127.0.0.1 -P3306 -uroot -ppassword -e 'select 1' evvalin >/dev/null 2>&1; then
   exit 0
