@@ -513,9 +513,6 @@ Partial Public Class frmOutput
             fillContact(GetIDFromCombo(cbxContacts))
         End If
     End Sub
-    Private Sub cbxContacts_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxContacts.SelectedIndexChanged
-        fillContact(GetIDFromCombo(cbxContacts))
-    End Sub
     ''' <summary>
     ''' Shows one contact in the contact boxes.
     ''' </summary>
