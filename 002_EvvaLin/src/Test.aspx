@@ -2,13 +2,18 @@
 <%@ Register TagPrefix="CR" Namespace="CrystalDecisions.Web" Assembly="CrystalReports" %>
 <%-- Web reporting (class Test): the code writes the login form, the header, the navigation tree and
      the report headers; the server form holds the report viewer and its export buttons. --%>
+<script runat="server">
+// Under Mono a Catch now and then keeps Response.End's abort from going on, and the page would be
+// written after a download or an export: a response that is no longer HTML stays as it is.
+protected override void Render(HtmlTextWriter writer) { if (Response.ContentType == "text/html") base.Render(writer); }
+</script>
 <html>
 <head>
 <title>Web Reporting</title>
 <style type="text/css">
 body { font-family: Arial, sans-serif; font-size: 10pt; margin: 0; }
 .Header, .NavHeaderForm, .TimeFormTable th, .LoginFormTable th { background-color: Gray; color: Black; }
-.NavHeaderForm { margin: 0; padding: 4px; }
+.NavHeaderForm { display: inline-block; margin: 0; padding: 4px 12px 4px 4px; }
 .NavCell { width: 220px; border-right: solid 1px Gray; }
 .NavTree a, .nonhreflinks, .treeview li.submenu > img { cursor: pointer; }
 .treeview, .treeview ul { list-style: none; padding-left: 14px; margin: 0; }
@@ -70,7 +75,8 @@ var ddtreemenu = {
 </head>
 <body>
 <table width="100%" cellpadding="0" cellspacing="0" border="0">
-<tr><td colspan="2" class="Header"><% DoNavHeader(); %></td></tr>
+<tr><td colspan="2" class="Header"><% DoNavHeader(); %>
+<% if (!Equals(Convert.ToString(Session["State"]), "0")) { %><form method="post" class="NavHeaderForm"><input type="hidden" name="Navigation" value="True">Reports <select name="State" onchange="this.form.submit()"><% OptionGroup(MenuString, Convert.ToString(Session["State"])); %></select></form><% } %></td></tr>
 <tr><td valign="top" class="NavCell"><% DoNav(); %></td>
 <td valign="top">
 <% LoginForm(); %>
