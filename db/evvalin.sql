@@ -287,10 +287,11 @@ CREATE TABLE services (
   KEY (ComputerID)
 );
 
+-- Attributes: the printer's capabilities (Win32_Printer codes 1-21), comma separated.
 CREATE TABLE printers (
   ComputerID INT NOT NULL DEFAULT 0,
   Name VARCHAR(255) NOT NULL DEFAULT '',
-  Attributes INT NOT NULL DEFAULT 0,
+  Attributes VARCHAR(255) NOT NULL DEFAULT '',
   PortName VARCHAR(255) NOT NULL DEFAULT '',
   Resolution VARCHAR(50) NOT NULL DEFAULT '',
   PaperTypes TEXT NOT NULL DEFAULT '',

@@ -893,7 +893,7 @@ Partial Public Class frmOutput
         '
         'pieDrive
         '
-        Me.pieDrive.Colors = New System.Drawing.Color() {System.Drawing.Color.Maroon, System.Drawing.Color.MidnightBlue}
+        Me.pieDrive.Colors = New System.Drawing.Color() {System.Drawing.Color.MidnightBlue, System.Drawing.Color.Maroon}
         Me.pieDrive.Location = New System.Drawing.Point(45, 57)
         Me.pieDrive.Mode = MireVia.LT_3dPieChart.modes.Normal
         Me.pieDrive.Name = "pieDrive"

@@ -427,7 +427,7 @@ Partial Public Class frmOutput
         Me.tabSpyware.Name = "tabSpyware"
         Me.tabSpyware.Size = New System.Drawing.Size(711, 462)
         Me.tabSpyware.TabIndex = 5
-        Me.tabSpyware.Tag = "Software"
+        Me.tabSpyware.Tag = "Startup"
         Me.tabSpyware.Text = "Startup"
         Me.tabSpyware.ToolTipText = "Commonly Infected  Registry Values and Files"
         Me.tabSpyware.Visible = False

@@ -170,12 +170,13 @@ Partial Public Class frmOutput
                     OrElse (m_NextUpdateSeconds = "1" OrElse m_NextUpdateSeconds = "-1" OrElse m_NextUpdateSeconds = "-5" OrElse m_NextUpdateSeconds = "-15" OrElse m_NextUpdateSeconds = "15" OrElse m_NextUpdateSeconds = "30" OrElse m_NextUpdateSeconds = "45") Then
                     tHash = objDBTimer.GetValuesTable("select LastContact,Flags from computers where computerID = '" & m_intComputerID & "'")
                     Me.txtLastContact.Text = tHash.Item("LastContact").ToString
-                    computersHash.Item("flags") = CInt(tHash.Item("Flags"))
+                    computersHash.Item("Flags") = CInt(tHash.Item("Flags"))
                     ' Flag bits are 1 = FastTalk, 4 = lock-down and 16 = master. These must match
                     ' the decoding in doPostEvents.
                     m_bLockDown = CBool(CInt(tHash.Item("Flags")) And 4)
                     m_bFastTalk = CBool(CInt(tHash.Item("Flags")) And 1)
                     m_bMaster = CBool(CInt(tHash.Item("Flags")) And 16)
+                    checkCommands()
                 End If
                 barStatus.Text = "Next Update " & m_NextUpdateMinutes & " minute(s) : " & addZero(m_NextUpdateSeconds) & " seconds"
                 ' This covers the whole first minute overdue (-1 to -59 seconds), because the
@@ -380,7 +381,7 @@ bottom:
 
     ''' <summary>
     ''' This must run after filldisplay. It reads the comment box and the "Name", "ClientID",
-    ''' "LocationID" and "flags" entries of computersHash, which displayData filled.
+    ''' "LocationID" and "Flags" entries of computersHash, which displayData filled.
     ''' </summary>
     Private Sub doPostEvents()
         barStatus.Text = "Base Data Load Complete, Starting Timer"
@@ -394,14 +395,15 @@ bottom:
             m_strTitle = getClientName(m_intClientID, objDB) & " \ " & m_strComputerName & " ( " & m_intComputerID & " )                Phone: " & objDB.GetValue("Select Phone From Locations where LocationID=" & CStr(CInt(computersHash.Item("LocationID"))), "-9999")
             Me.Text = m_strTitle
 
-            m_bLockDown = CType(CInt(computersHash.Item("flags")) And 4, Boolean)
-            m_bFastTalk = CType(CInt(computersHash.Item("flags")) And 1, Boolean)
-            m_bMaster = CType(CInt(computersHash.Item("flags")) And 16, Boolean)
+            m_bLockDown = CType(CInt(computersHash.Item("Flags")) And 4, Boolean)
+            m_bFastTalk = CType(CInt(computersHash.Item("Flags")) And 1, Boolean)
+            m_bMaster = CType(CInt(computersHash.Item("Flags")) And 16, Boolean)
             ' The timer is created only once, so repeated loads do not stack status timers.
             If tmrStatus Is Nothing Then
                 barStatus.Text = "Starting Timer"
                 Dim tState As New clsTimerState
-                Dim timerDelegate As New System.Threading.TimerCallback(AddressOf Update_Status)
+                ' The timer ticks on a pool thread; the status is shown on the window's thread.
+                Dim timerDelegate As New System.Threading.TimerCallback(AddressOf statusTick)
 
                 tmrStatus = New System.Threading.Timer(timerDelegate, tState, 1000, 1000)
                 ' The timer is stored only after it starts. The first tick is 1000 ms away, and
@@ -409,8 +411,8 @@ bottom:
                 tState.MyTimer = tmrStatus
 
             End If
-            Dim strPath As String = g_LTConfig.Item("LTShare").ToString & "\ScreenShots\"
-            If Directory.Exists(g_LTConfig.Item("LTShare").ToString & "\ScreenShots\") Then
+            Dim strPath As String = IO.Path.Combine(g_LTConfig.Item("LTShare").ToString, "ScreenShots")
+            If Directory.Exists(IO.Path.Combine(g_LTConfig.Item("LTShare").ToString, "ScreenShots")) Then
                 Try
                     m_ssWatcher = New clsFileWatcher
                     m_ssWatcher.Watch(strPath, "*.jpg")

@@ -28,21 +28,20 @@ Partial Public Class frmOutput
         getFlags()
     End Sub
     Private Sub getFlags()
-        ' Flags bits: 1 FastTalk, 2 ProcessFilter, 4 BetaUpdate, 8 EventFilter, 16 Propagate,
-        ' 32 MonitorEnabled. Example: 21 = 1+4+16 checks FastTalk, BetaUpdate and Propagate,
-        ' disables process menu item 3, enables item 4 and sets m_bMaster. An empty value
-        ' changes nothing.
-        If computersHash.Item("flags").ToString <> "" Then
+        ' Flags bits: 1 FastTalk, 2 ProcessFilter, 4 lock-down (as Update_Status reads it), 8
+        ' EventFilter, 16 Propagate, 32 MonitorEnabled. Example: 21 = 1+4+16 checks FastTalk and
+        ' Propagate, disables process menu item 3 (Lock Down), enables item 4 and sets
+        ' m_bMaster. An empty value changes nothing.
+        If computersHash.Item("Flags").ToString <> "" Then
             Dim intFlags As Integer
             ' The string is converted to Integer implicitly, so a non-numeric value throws
             ' here.
-            intFlags = computersHash.Item("flags").ToString
+            intFlags = computersHash.Item("Flags").ToString
             chkFastTalk.Checked = CBool(intFlags And 1)
             ' The checkboxes only display the stored flags and are locked against edits.
             chkFastTalk.Enabled = False
             chkProcessFilter.Checked = CBool(intFlags And 2)
             chkProcessFilter.Enabled = False
-            chkBetaUpdate.Checked = CBool(intFlags And 4)
             chkBetaUpdate.Enabled = False
             chkEventFilter.Checked = CBool(intFlags And 8)
             chkEventFilter.Enabled = False
@@ -91,15 +90,15 @@ Partial Public Class frmOutput
     Private Sub txtLocationID_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLocationID.DoubleClick
         objFrmMain.OpenWindow_Location(, , txtLocationID.Tag)
     End Sub
-    Private Sub txtRouterAddress_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtRouterAddress_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRouterAddress.DoubleClick
         ' The port comes from the location's RouterPort, with "-9999" passed as the fallback.
         ' A non-numeric LocationID becomes 0 through Val.
         Process.Start("http://" & txtRouterAddress.Text & ":" & objDB.GetValue("Select RouterPort from locations where LocationID=" & CLng(Val(computersHash.Item("LocationID").ToString)), "-9999"))
     End Sub
-    Private Sub lst_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lstUSB.ColumnClick, lstSound.ColumnClick, lstSCSI.ColumnClick, lstSmart.ColumnClick, lstModems.ColumnClick, lstCommands.ColumnClick, lstLogsApps.ColumnClick, lstLogsOther.ColumnClick, lstLogsUpdate.ColumnClick, lstLogsSyslog.ColumnClick
+    Private Sub lst_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lstUSB.ColumnClick, lstSound.ColumnClick, lstSCSI.ColumnClick, lstSmart.ColumnClick, lstModems.ColumnClick, lstCommands.ColumnClick, lstLogsApps.ColumnClick, lstLogsOther.ColumnClick, lstLogsUpdate.ColumnClick, lstLogsSyslog.ColumnClick, lstLogsSystem.ColumnClick, lstLogsSecurity.ColumnClick
         modUtil.SetListViewSorter(sender, e)
     End Sub
-    Private Sub lstServices_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstServices_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstServices.SelectedIndexChanged
         lstServices.ContextMenu.MenuItems(0).Enabled = False
         If lstServices.SelectedItems.Count > 0 Then
             ' Item 0 is enabled only when column 2 reads exactly "Running".
@@ -108,7 +107,7 @@ Partial Public Class frmOutput
             End If
         End If
     End Sub
-    Private Sub lstStartup_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstStartup_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstStartup.SelectedIndexChanged
         ' Any failure, such as a Tag with no entry in startupHash, leaves the menu in whatever
         ' state it had reached.
         Try
@@ -164,13 +163,13 @@ Partial Public Class frmOutput
 
 
     End Sub
-    Private Sub lstStartup_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstStartup_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstStartup.DoubleClick
         Dim lstStartup As ListView = CType(sender, ListView)
         If lstStartup.SelectedItems.Count > 0 Then
             Process.Start("http://www.google.com/custom?q=" & HttpUtility.UrlEncode(lstStartup.SelectedItems(0).SubItems(2).Text))
         End If
     End Sub
-    Private Sub lstDrives_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstDrives_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstDrives.SelectedIndexChanged
         Try
             Dim lst As ListView = CType(sender, ListView)
             ' When the selection clears, SelectedItems(0) throws, the error is caught, and the
@@ -180,7 +179,7 @@ Partial Public Class frmOutput
 
         End Try
     End Sub
-    Private Sub frmOutput_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmOutput_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 
         ' F5 to F8 reuse the toolbar handlers, passing the key arguments as plain EventArgs.
         Select Case e.KeyCode
@@ -200,7 +199,7 @@ Partial Public Class frmOutput
     ''' <summary>
     ''' Reloads the computer's data into every tab; a click while a reload runs is ignored.
     ''' </summary>
-    Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         If m_Refreshing Then Exit Sub
         m_Refreshing = True
         Try
@@ -214,14 +213,14 @@ Partial Public Class frmOutput
     ''' Asks the agent, through its registry setting, to start or stop FastTalk; the command is
     ''' itself sent FastTalk. The Flags the agent reports then show the new state.
     ''' </summary>
-    Private Sub btnFastTalk_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnFastTalk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFastTalk.Click
         Dim strOn As String = "1"
         If m_bFastTalk Then strOn = "0"
         If sendCommand(m_intComputerID, modEnums.RemoteCommandIDs.SetRegistry, "HKLM\SOFTWARE\EvvaLin\Service:FastTalk:" & strOn, -1, True, 0, "") > 0 Then
             barStatus.Text = "FastTalk " & If(strOn = "1", "requested", "stop requested")
         End If
     End Sub
-    Private Sub btnShowHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnShowHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnShowHistory.Click
         ' The history node has the computer node's path, with History for Clients.
         Dim strKey As String = getnodekey(m_intComputerID, objDB)
         If strKey = "" Then Exit Sub
@@ -230,7 +229,7 @@ Partial Public Class frmOutput
     ''' <summary>
     ''' Moves the window into the main window or out of it.
     ''' </summary>
-    Private Sub btnDockWindow_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnDockWindow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDockWindow.Click
         If MdiParent Is Nothing Then
             MdiParent = objFrmMain
         Else
@@ -257,7 +256,7 @@ Partial Public Class frmOutput
         Next
     End Sub
 #End Region
-    Private Sub lstPrinters_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstPrinters_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstPrinters.SelectedIndexChanged
         fillPrinterAttribs()
     End Sub
     Private Sub lstVideo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstVideo.SelectedIndexChanged
@@ -266,7 +265,7 @@ Partial Public Class frmOutput
     Private Sub lstNic_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstNic.SelectedIndexChanged
         fillNicIps(sender, e)
     End Sub
-    Private Sub lstProcesses_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstProcesses_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstProcesses.SelectedIndexChanged
         Dim lst As ListView = CType(sender, ListView)
         Dim strPathing As String
         Dim intPathingTotal As String()
@@ -289,7 +288,7 @@ Partial Public Class frmOutput
             End Try
         End If
     End Sub
-    Private Sub lstProcesses_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstProcesses_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstProcesses.DoubleClick
         Dim lst As ListView = CType(sender, ListView)
         If lst.SelectedItems.Count > 0 Then
             Process.Start("http://search.freefind.com/find.html?pageid=r&id=6940792&mode=ALL&n=0&query=" & HttpUtility.UrlEncode(lst.SelectedItems(0).Text))
@@ -301,7 +300,7 @@ Partial Public Class frmOutput
             Process.Start("http://www.google.com/custom?domains=windll.com&q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).Text) & "&sitesearch=windll.com")
         End If
     End Sub
-    Private Sub lstDrives_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lstDrives_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstDrives.MouseDown
         Dim lst As ListView = CType(sender, ListView)
         Dim it As ListViewItem = lst.GetItemAt(e.X, e.Y) ' Get the item clicked
         Dim btn As MouseButtons = e.Button ' Get the button 
@@ -340,17 +339,17 @@ Partial Public Class frmOutput
             End If
         End If
     End Sub
-    Private Sub txtBiosMFG_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBiosMFG_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBiosMFG.DoubleClick
         Dim bioMfg As TextBox = CType(sender, TextBox)
         ' "+%2BBIOS" adds the term "+BIOS" to the query.
         Process.Start("http://www.google.com/search?q=" & HttpUtility.UrlEncode(bioMfg.Text) & "+%2BBIOS")
     End Sub
-    Private Sub txtBiosMFG_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBiosMFG_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBiosMFG.MouseEnter
         Dim bioMfg As TextBox = CType(sender, TextBox)
         ' The hand cursor marks the field as double-clickable for a lookup.
         bioMfg.Cursor = System.Windows.Forms.Cursors.Hand
     End Sub
-    Private Sub txtBiosMFG_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBiosMFG_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBiosMFG.MouseLeave
         Dim bioMfg As TextBox = CType(sender, TextBox)
         bioMfg.Cursor = System.Windows.Forms.Cursors.Default
 
@@ -368,7 +367,7 @@ Partial Public Class frmOutput
             End Select
         End If
     End Sub
-    Private Sub frmOutput_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub frmOutput_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseWheel
         Dim objTabs As TabControl, intDelta As Integer
         objTabs = tabClients
         intDelta = e.Delta
@@ -389,7 +388,7 @@ Partial Public Class frmOutput
             End If
         End If
     End Sub
-    Private Sub lstLogs_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstLogsApps.MouseLeave, lstLogsOther.MouseLeave, lstLogsUpdate.MouseLeave, lstLogsSyslog.MouseLeave
+    Private Sub lstLogs_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstLogsApps.MouseLeave, lstLogsOther.MouseLeave, lstLogsUpdate.MouseLeave, lstLogsSyslog.MouseLeave, lstLogsSystem.MouseLeave, lstLogsSecurity.MouseLeave
         logclick = -1
     End Sub
     ''' <summary>
@@ -397,7 +396,7 @@ Partial Public Class frmOutput
     ''' logclick, and a second release on the same row acts on it. MouseLeave resets logclick to
     ''' -1, so leaving the list cancels a pending first click.
     ''' </summary>
-    Private Sub lstLogs_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstLogsApps.MouseUp, lstLogsOther.MouseUp, lstLogsUpdate.MouseUp, lstLogsSyslog.MouseUp
+    Private Sub lstLogs_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstLogsApps.MouseUp, lstLogsOther.MouseUp, lstLogsUpdate.MouseUp, lstLogsSyslog.MouseUp, lstLogsSystem.MouseUp, lstLogsSecurity.MouseUp
         Dim btn As MouseButtons = e.Button
         If btn = MouseButtons.Left Then
             Dim lst As ListView = CType(sender, ListView)
@@ -452,10 +451,10 @@ Partial Public Class frmOutput
 
         End If
     End Sub
-    Private Sub lstAlerts_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lstAlerts_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lstProcesses.ColumnClick, lstServices.ColumnClick, lstSoftware.ColumnClick, lstStartup.ColumnClick, lstDrives.ColumnClick, lstPrinters.ColumnClick, lstIncidents.ColumnClick, lstVideo.ColumnClick, lstProcessors.ColumnClick, lstTapes.ColumnClick, lstNic.ColumnClick, lstAvailableApps.ColumnClick
         modUtil.SetListViewSorter(sender, e)
     End Sub
-    Private Sub lstTickets_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstTickets_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstIncidents.DoubleClick
         objFrmMain.OpenWindow_Ticket(sender, e)
 
     End Sub
@@ -491,7 +490,7 @@ Partial Public Class frmOutput
 
 
 #Region "Screen Shots"
-    Private Sub pbxScreenShot_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub pbxScreenShot_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pbxScreenShot.Paint
         Try
             Dim fntLabel As Font = New Font("Courier New", 12, FontStyle.Bold)
             Dim fntSub As Font = New Font("Courier New", 8, FontStyle.Bold)
@@ -514,7 +513,7 @@ Partial Public Class frmOutput
         End Try
 
     End Sub
-    Private Sub pbxScreenShot_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pbxScreenShot_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pbxScreenShot.MouseUp
         Dim btn As MouseButtons = e.Button
         If btn = MouseButtons.Left Then
             ' The viewer gets the current image and takes this window's title.
@@ -523,18 +522,20 @@ Partial Public Class frmOutput
             frmViewer.Show()
         End If
     End Sub
-    Private Sub m_sswatcher_OnNewFile(ByVal fullFileName As String)
+    Private Sub m_sswatcher_OnNewFile(ByVal fullFileName As String) Handles m_ssWatcher.OnNewFile
         ' Only this computer's file for the active user counts. Example: computer 42, user 3
         ' watches "<LTShare>\ScreenShots\ltss-42-3.jpg".
-        Dim strSStobeWatched As String = g_LTConfig.Item("LTShare").ToString & "\ScreenShots\ltss-" & m_intComputerID & "-" & m_ActiveUser & ".jpg"
+        Dim strSStobeWatched As String = IO.Path.Combine(g_LTConfig.Item("LTShare").ToString, "ScreenShots", "ltss-" & m_intComputerID & "-" & m_ActiveUser & ".jpg")
         If strSStobeWatched = fullFileName Then
-            getScreenShot(m_intComputerID)
+            ' The watcher raises this on its own thread; the picture box is changed on the window's.
+            BeginInvoke(New Action(Sub() getScreenShot(m_intComputerID, m_ActiveUser)))
         End If
     End Sub
-    Private Sub m_sswatcher_OnFileChange(ByVal fullFileName As String)
-        Dim strSStobeWatched As String = g_LTConfig.Item("LTShare").ToString & "\ScreenShots\ltss-" & m_intComputerID & "-" & m_ActiveUser & ".jpg"
+    Private Sub m_sswatcher_OnFileChange(ByVal fullFileName As String) Handles m_ssWatcher.OnFileChange
+        Dim strSStobeWatched As String = IO.Path.Combine(g_LTConfig.Item("LTShare").ToString, "ScreenShots", "ltss-" & m_intComputerID & "-" & m_ActiveUser & ".jpg")
         If strSStobeWatched = fullFileName Then
-            getScreenShot(m_intComputerID)
+            ' The watcher raises this on its own thread; the picture box is changed on the window's.
+            BeginInvoke(New Action(Sub() getScreenShot(m_intComputerID, m_ActiveUser)))
         End If
     End Sub
     Private Sub RefreshSS(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -542,8 +543,8 @@ Partial Public Class frmOutput
     End Sub
     Private Sub getScreenShot(ByVal computerID As Integer, Optional ByVal userID As Integer = 0)
 
-        Dim strScreenShot As String = g_LTConfig.Item("LTShare").ToString & "\ScreenShots\ltss-" & computerID & "-" & userID & ".jpg"
-        Dim strScreenShotTemp As String = g_LTConfig.Item("LTShare").ToString & "\ScreenShots\ltss-" & computerID & "-" & userID & "-TEMP.jpg"
+        Dim strScreenShot As String = IO.Path.Combine(g_LTConfig.Item("LTShare").ToString, "ScreenShots", "ltss-" & computerID & "-" & userID & ".jpg")
+        Dim strScreenShotTemp As String = IO.Path.Combine(g_LTConfig.Item("LTShare").ToString, "ScreenShots", "ltss-" & computerID & "-" & userID & "-TEMP.jpg")
         Dim bmpFS As Bitmap
         Try
             ' A missing file keeps the current picture, and any read error is ignored.
@@ -575,7 +576,7 @@ Partial Public Class frmOutput
 #End Region
 
 #Region "Resize Functions"
-    Private Sub SplitBar_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles splitBar_Dock.DoubleClick, splitBar_Begin.DoubleClick, splitBar_Inventory.DoubleClick, splitBar_Browsers.DoubleClick
+    Private Sub SplitBar_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles splitBar_Dock.DoubleClick, splitBar_Begin.DoubleClick, splitBar_Inventory.DoubleClick, splitBar_Browsers.DoubleClick, splitBar_Refresh.DoubleClick, splitBar_FastTalk.DoubleClick, splitBar_LabVNC.DoubleClick, splitBar_History.DoubleClick, splitBar_Network.DoubleClick, splitBar_Redirectors.DoubleClick
         Dim sp As Splitter = CType(sender, Splitter)
         Dim btnToggle As Button
         Dim intButtonWidth As Integer = 28

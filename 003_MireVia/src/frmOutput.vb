@@ -473,11 +473,9 @@ Partial Public Class frmOutput
 	''' </summary>
 	Private m_intUpdateInterval As Integer, m_intSSinterval As Integer, m_intCommandInterval As Integer, m_FastTalkInterval As Integer
 	''' <summary>
-	''' This is Shared, so the whole process has one m_ActiveUser instead of one per window. A
-	''' value set while one frmOutput is open is the value every other frmOutput instance reads
-	''' and overwrites.
+	''' The user selected in cbxUserName, whose screen shot this window shows and watches.
 	''' </summary>
-	Private Shared m_ActiveUser As Integer
+	Private m_ActiveUser As Integer
 	Private m_FastTalkIMG As Integer
 
 	''' <summary>

@@ -1,0 +1,126 @@
+Imports MySql.Data.MySqlClient
+
+''' <summary>
+''' The computer window and the monitoring windows, opened from the main window behind the
+''' licence check, with rows each test makes for itself.
+''' </summary>
+Public Class ComputerWindowTests
+    Implements IDisposable
+
+    Private ReadOnly strTag As String = Guid.NewGuid.ToString("N").Substring(0, 8)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Behind.CloseMain()
+    End Sub
+
+    Private Shared Function Insert(ByVal Text As String, ParamArray Parameters() As MySqlParameter) As Integer
+        Return CInt(Sql(Text & "; Select LAST_INSERT_ID()", Parameters))
+    End Function
+
+    Private Shared Function P(ByVal Name As String, ByVal Value As Object) As MySqlParameter
+        Return New MySqlParameter(Name, Value)
+    End Function
+
+    ''' <summary>
+    ''' A computer of its own client and location, last heard from MinutesAgo minutes ago.
+    ''' </summary>
+    Private Function NewComputer(ByVal MinutesAgo As Integer, Optional ByVal Flags As Integer = 0) As Integer
+        Dim intClient As Integer = Insert("Insert Into clients (Name) Values(@n)", P("@n", "Out " & strTag))
+        Dim intLocation As Integer = Insert("Insert Into locations (ClientID,Name,Phone) Values(@c,'Office','555-0199')", P("@c", intClient))
+        Return Insert("Insert Into computers (ClientID,LocationID,Name,Username,Flags,LastContact,OS,WinDir,TotalMemory,MemoryAvail,Nic,Processors) " &
+            "Values(@c,@l,@n,'jdoe|asmith',@f,DATE_SUB(NOW(),INTERVAL @m MINUTE),'Windows XP','C:\\WINDOWS',1024,256,@nic,@cpu)", P("@c", intClient), P("@l", intLocation),
+            P("@n", "PC-" & strTag), P("@f", Flags), P("@m", MinutesAgo), P("@nic", "Intel PRO:00-11-22-33-44-55:10.0.0.5,10.0.0.6:10.0.0.1:255.255.255.0,255.255.0.0:Ethernet:2006-01-01:8.1:Intel:8086|"),
+            P("@cpu", "Pentium:0:2400:64:3:512:GenuineIntel:1|"))
+    End Function
+
+    ''' <summary>
+    ''' Opens the computer's window as a click on its node in the tree does.
+    ''' </summary>
+    Private Function OpenComputer(ByVal ComputerID As Integer) As frmOutput
+        Behind.SetUp()
+        Dim frm As frmMain = Behind.OpenMain()
+        Dim node As TreeNode = frm.treeMain.Nodes(5).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Out " & strTag).Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) CInt(n.Tag) = ComputerID)
+        frm.treeMain.SelectedNode = node
+        Answer(Sub() frm.OpenWindow_Computer(frm.treeMain, EventArgs.Empty))
+        Return CType(g_OpenWindows.List(node.FullPath), frmOutput)
+    End Function
+
+    <Fact>
+    Public Sub TheComputerWindowFillsItsTabsFromTheComputersRows()
+        Dim intComputer As Integer = NewComputer(1, 10)
+        Dim intDrive As Integer = Insert("Insert Into drives (ComputerID,Letter,Size,Free,FileSystem,Model) Values(@id,'C',10240,4096,'NTFS','Disk " & strTag & "')", P("@id", intComputer))
+        Sql("Insert Into smartattributes (DriveID,AttributeID,ComputerID,`Value`,Worst,Threshold) Values(@d,5,@id,90,30,36)", P("@d", intDrive), P("@id", intComputer))
+        Sql("Insert Into processes (ComputerID,Name,ProcID,Modules) Values(@id,'app.exe',42,'kernel32.dll:user32.dll:')", P("@id", intComputer))
+        Sql("Insert Into software (ComputerID,Name,Size) Values(@id,'Editor',12)", P("@id", intComputer))
+        Sql("Insert Into services (ComputerID,Name,Display,State) Values(@id,'Spooler','Print Spooler','Running')", P("@id", intComputer))
+        Sql("Insert Into printers (ComputerID,Name,Attributes,PortName) Values(@id,'Laser','2,3','LPT1')", P("@id", intComputer))
+        Sql("Insert Into eventlogs (ComputerID,LogName,EventType,Source,TimeGen,Message,EventID) Values(@id,'System',1,'Disk','01/02/2007 10:00:00','Bad block',7)", P("@id", intComputer))
+        Dim intTicket As Integer = Insert("Insert Into tickets (ClientID,ComputerID,Subject) Values(1,@id,'Slow PC')", P("@id", intComputer))
+        Sql("Insert Into commands (ComputerID,Command,Status,Output) Values(@id,16,3,'done')", P("@id", intComputer))
+
+        Dim frm As frmOutput = OpenComputer(intComputer)
+
+        Assert.StartsWith("Out " & strTag & " \ PC-" & strTag, frm.Text)
+        Assert.Contains("Phone: 555-0199", frm.Text)
+        Assert.Equal("Windows XP", frm.txtOS.Text)
+        Assert.Equal({"jdoe", "asmith"}, frm.cbxUserName.Items.Cast(Of String).ToArray)
+        Assert.Equal(75, frm.barMemory.Value)
+        Assert.Equal("Pentium", frm.lstProcessors.Items(0).Text)
+        ' Flags 10: the process and event filters.
+        Assert.True(frm.chkProcessFilter.Checked And frm.chkEventFilter.Checked And Not frm.chkFastTalk.Checked)
+        Assert.True(frm.lstProcesses.ContextMenu.MenuItems(6).Checked)
+        Assert.Equal({"C:", "NTFS"}, {frm.lstDrives.Items(0).SubItems(1).Text, frm.lstDrives.Items(0).SubItems(4).Text})
+        Assert.Equal({10240, 6144}, frm.pieDrive.Values)
+        ' The first drive is selected; its SMART list shows when the tab does.
+        frm.selectTab("Drives")
+        Application.DoEvents()
+        Assert.Equal(Color.Red, frm.lstSmart.Items(0).ForeColor)
+        Assert.Equal("app.exe", frm.lstProcesses.Items(0).Text)
+        frm.selectTab("Processes")
+        frm.lstProcesses.Items(0).Selected = True
+        Assert.Equal({"kernel32.dll", "user32.dll"}, frm.lstProcessDetails.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        Assert.Equal({"Editor", "LastUpdate"}, frm.lstSoftware.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        Assert.Equal("Running", frm.lstServices.Items(0).SubItems(2).Text)
+        frm.selectTab("Printers")
+        frm.lstPrinters.Items(0).Selected = True
+        Assert.True(frm.chkColor.Checked And frm.chkDuplex.Checked And Not frm.chkCopies.Checked)
+        Assert.Equal("Bad block", frm.lstLogsSystem.Items(0).SubItems(3).Text)
+        Assert.Equal(intTicket, CInt(frm.lstIncidents.Items(0).Tag))
+        Assert.Equal({"UPDATEEVENTLOGS", "Success", "done"}, {frm.lstCommands.Items(0).Text, frm.lstCommands.Items(0).SubItems(1).Text, frm.lstCommands.Items(0).SubItems(2).Text})
+        Assert.Equal({"Ethernet", "Intel PRO"}, {frm.lstNic.Items(0).Text, frm.lstNic.Items(0).SubItems(1).Text})
+        Assert.Equal({"10.0.0.5", "10.0.0.6"}, frm.lstNicIps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub RemovingAStartupItemQueuesTheAgentsRemovalCommands()
+        Dim intComputer As Integer = NewComputer(1)
+        Dim intDef As Integer = Insert("Insert Into autostartupdefs (Name,LType,Location,RemoveMethod) Values(@n,3,'SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Run\\',5)", P("@n", "Run " & strTag))
+        Sql("Insert Into autostartup (ComputerID,AutoDefID,Name,`Value`,Filename) Values(@id,@d,'Updater','C:\\Tools\\upd.exe /q','C:\\Tools\\upd.exe')", P("@id", intComputer), P("@d", intDef))
+        Dim frm As frmOutput = OpenComputer(intComputer)
+
+        frm.selectTab("Startup")
+        frm.lstStartup.Items(0).Selected = True
+        Dim mnu As ContextMenu = frm.lstStartup.ContextMenu
+        ' Remove method 5 (registry): remove the entry and delete the file at the next boot.
+        Assert.True(mnu.MenuItems(8).DefaultItem And mnu.MenuItems(8).Enabled And Not mnu.MenuItems(7).Enabled)
+        mnu.MenuItems(8).PerformClick()
+
+        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset("Server=127.0.0.1;Database=evvalin;User Id=root;Password=password",
+            "Select Command,Parameters,Status From commands Where ComputerID=@id Order By CmdID", P("@id", intComputer)).Tables(0).Rows
+        Assert.Equal({"27", "1|HKLM\SOFTWARE\Microsoft\Windows\CurrentVersion\Run\Updater", "0", "28", "C:\Tools\upd.exe", "0"},
+                     rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray.Select(Function(v) v.ToString)).ToArray)
+        Assert.Equal({"DELETESTARTUPFILEATBOOT", "Pending"}, {frm.lstCommands.Items(0).Text, frm.lstCommands.Items(0).SubItems(1).Text})
+    End Sub
+
+    <Fact>
+    Public Sub TheStatusReadsOfflineWhenTheLastContactIsOld()
+        Dim frm As frmOutput = OpenComputer(NewComputer(120))
+        Dim dtUntil As Date = Now.AddSeconds(5)
+        Do While frm.barStatus.Text <> "OFFLINE" AndAlso Now < dtUntil
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.Equal("OFFLINE", frm.barStatus.Text)
+    End Sub
+
+End Class
