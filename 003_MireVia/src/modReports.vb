@@ -32,8 +32,9 @@ Module modReports
         frm.Size = New Size(800, 600)
         frm.Controls.Add(New CrystalDecisions.Windows.Forms.CrystalReportViewer With {.Dock = DockStyle.Fill, .ReportSource = doc})
         If Owner IsNot Nothing AndAlso Owner.IsMdiContainer Then frm.MdiParent = Owner
-        ' Without a running message loop (the report at logout) the window is shown modally.
-        If Application.MessageLoop Then frm.Show() Else frm.ShowDialog()
+        ' Without the main window (the report at logout) no message loop runs, and the window is
+        ' shown modally. (Under Mono Application.MessageLoop turns False once any dialog closes.)
+        If objFrmMain IsNot Nothing AndAlso objFrmMain.Visible Then frm.Show() Else frm.ShowDialog()
     End Sub
 
 End Module
