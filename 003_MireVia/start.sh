@@ -14,4 +14,6 @@ if ! curl -s -o /dev/null http://127.0.0.1:8070/Version/version.asp; then
   sleep 1
 fi
 export TEMP="${TEMP:-/tmp}" MONO_IOMAP=all
+# Windows reads the names of variables in any case; the code also writes %Temp% and %temp%.
+export Temp="$TEMP" temp="$TEMP"
 exec mono 003_MireVia/src/bin/Debug/net48/MireVia.exe

@@ -963,7 +963,7 @@ Public Class frmTicket
                     System.IO.NotifyFilters.Size, System.IO.NotifyFilters)
 
                 fsw.IncludeSubdirectories = False
-                fsw.Filter = fn.Substring(fn.LastIndexOf("\") + 1)
+                fsw.Filter = Path.GetFileName(fn)
                 fsw.EnableRaisingEvents = True
                 shARGS.lpVerb = "edit"
                 shARGS.fMask = 13
