@@ -1,4 +1,5 @@
 Imports TelraBex
+Imports MySql.Data.MySqlClient
 Partial Public Class frmOptions
     Inherits System.Windows.Forms.Form
 
@@ -152,6 +153,97 @@ Partial Public Class frmOptions
             components.Dispose()
         End If
         MyBase.Dispose(disposing)
+    End Sub
+
+    ''' <summary>
+    ''' The user's window and colour settings, and, for those who may change the configuration,
+    ''' the system-wide ticketing, Outlook, LTShare and redirector settings.
+    ''' </summary>
+    Private Sub frmOptions_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Settings.getObjectBounds(Me)
+        tTip = New ToolTip
+        LoadSettings(tabOptions)
+        getLTConfig(objdb)
+        txtMailEmail.Text = CStr(g_LTConfig("SupportEmail")) : txtMailServer.Text = CStr(g_LTConfig("MailServer"))
+        txtMailUser.Text = CStr(g_LTConfig("MailUser")) : txtMailPass.Text = CStr(g_LTConfig("MailPass"))
+        txtSitename.Text = CStr(g_LTConfig("SiteName")) : txtSubjectFilter.Text = CStr(g_LTConfig("SubjectFilter"))
+        txtSupportMSG.Text = CStr(g_LTConfig("SupportMSG")) : txtSupportFinish.Text = CStr(g_LTConfig("SupportFinish"))
+        txtMessageFooter.Text = CStr(g_LTConfig("MessageFooter"))
+        txtLTshare.Text = CStr(g_LTConfig("LTShare")) : txtLLTshare.Text = CStr(g_LTConfig("LocalLTshare"))
+        txtRHostname.Text = CStr(g_LTConfig("RedirectorHost")) : txtRPort.Text = CStr(g_LTConfig("RedirectorPort"))
+        txtRPass.Text = CStr(g_LTConfig("RedirectorPass"))
+        If g_configOutlook.Count > 10 Then
+            txtSysMailbox.Text = CStr(g_configOutlook(0))
+            For i As Integer = 1 To 9
+                OutlookChecks()(i - 1).Checked = CBool(g_configOutlook(i))
+            Next
+            txtCRMURL.Text = CStr(g_configOutlook(10))
+        End If
+        tabOptions_Tickets.Enabled = g_Permissions.AccessUpdate(Permissions.Config)
+        TabOptions_Config.Enabled = tabOptions_Tickets.Enabled
+    End Sub
+
+    ''' <summary>
+    ''' Each check box tagged with a window setting shows it, each colour swatch its colour.
+    ''' </summary>
+    Private Sub LoadSettings(ByVal Parent As Control)
+        For Each ctl As Control In Parent.Controls
+            If TypeOf ctl Is CheckBox AndAlso ctl.Tag IsNot Nothing AndAlso g_configWindows.ContainsKey(ctl.Tag) Then CType(ctl, CheckBox).Checked = CBool(g_configWindows(ctl.Tag))
+            If TypeOf ctl Is Legend Then CType(ctl, Legend).FillColor = Color.FromArgb(CInt(g_configColors(ctl.Tag)))
+            LoadSettings(ctl)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The Outlook check boxes in the order of g_configOutlook's flags 1 to 9.
+    ''' </summary>
+    Private Function OutlookChecks() As CheckBox()
+        Return New CheckBox() {chkShowInterface, chkAppSystem, chkTaskOpenEvery, chkTaskOpenPri, chkTaskOpenDue, chkTaskFinEvery, chkTaskFinPri, chkTaskFinDue, chkTaskSystem}
+    End Function
+
+    Private Sub frmOptions_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        Settings.setObjectBounds(Me)
+        g_OpenWindows.Close(sender, e)
+        objdb.Close()
+        tTip.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Whether these windows open inside the main window, kept for this user.
+    ''' </summary>
+    Private Sub chkWindow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkConfig.Click, chkHistory.Click, chkReport.Click, chkSensors.Click, chkTickets.Click, chkTimesheet.Click
+        Dim chk As CheckBox = CType(sender, CheckBox)
+        g_configWindows(chk.Tag) = chk.Checked
+        RegTech.CreateSubKey("Config").CreateSubKey("Windows").SetValue(CStr(chk.Tag), chk.Checked)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the ticketing settings (mail, site, messages) for everyone.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        objdb.Execute("Update config Set SupportEmail=@Email,MailServer=@Server,MailUser=@User,MailPass=@Pass,SiteName=@Site,SubjectFilter=@Filter,SupportMSG=@Start,SupportFinish=@Finish,MessageFooter=@Footer", _
+            New MySqlParameter("@Email", txtMailEmail.Text), New MySqlParameter("@Server", txtMailServer.Text), New MySqlParameter("@User", txtMailUser.Text), _
+            New MySqlParameter("@Pass", txtMailPass.Text), New MySqlParameter("@Site", txtSitename.Text), New MySqlParameter("@Filter", txtSubjectFilter.Text), _
+            New MySqlParameter("@Start", txtSupportMSG.Text), New MySqlParameter("@Finish", txtSupportFinish.Text), New MySqlParameter("@Footer", txtMessageFooter.Text))
+        getLTConfig(objdb)
+        g_SiteName = txtSitename.Text
+    End Sub
+
+    ''' <summary>
+    ''' Saves the Outlook, CRM, LTShare and redirector settings for everyone.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim prms As New List(Of MySqlParameter) From {New MySqlParameter("@Mailbox", txtSysMailbox.Text), New MySqlParameter("@CRM", txtCRMURL.Text)}
+        For i As Integer = 1 To 9
+            prms.Add(New MySqlParameter("@f" & i, If(OutlookChecks()(i - 1).Checked, 1, 0)))
+        Next
+        objdb.Execute("Update configoutlook Set SystemMailbox=@Mailbox,ShowInterface=@f1,AppSystem=@f2,TaskOpenEvery=@f3,TaskOpenPri=@f4,TaskOpenDue=@f5,TaskFinEvery=@f6,TaskFinPri=@f7,TaskFinDue=@f8,TaskSystem=@f9,CRMURL=@CRM", prms.ToArray)
+        objdb.Execute("Update config Set LTShare=@Share,LocalLTshare=@Local,RedirectorHost=@Host,RedirectorPort=@Port,RedirectorPass=@RPass", _
+            New MySqlParameter("@Share", txtLTshare.Text), New MySqlParameter("@Local", txtLLTshare.Text), New MySqlParameter("@Host", txtRHostname.Text), _
+            New MySqlParameter("@Port", CInt(Val(txtRPort.Text))), New MySqlParameter("@RPass", txtRPass.Text))
+        g_configOutlook.Clear()
+        Settings.GetConfigOutlook(objdb)
+        getLTConfig(objdb)
     End Sub
 
 End Class
