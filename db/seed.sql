@@ -58,6 +58,10 @@ INSERT INTO users (UserID, ClientID, Name, Password, Email, Permissions, Flags, 
 VALUES (1, '0,', 'Admin', AES_ENCRYPT('admin', 1), 'admin@localhost', REPEAT('F', 100), 1, 9,
   50, 50, '0,', 9, 1, 9, 1);
 
+-- The permission group a new user starts from (frmUsers): read everything, work tickets and
+-- time slips. One hex digit per permission, in the order of modEnums.Permissions.
+INSERT INTO `groups` (Name, Permissions) VALUES ('Users', '1111111111111111111111FF11');
+
 -- Sample data: client 1, location 1, computer 1, contact 1, ticket 1, password 1, document 1,
 -- timer 1.
 INSERT INTO clients (ClientID, Name, FirstName, LastName, Company, Address1, City, State, Zip, Phone,
@@ -121,4 +125,7 @@ CREATE USER IF NOT EXISTS 'evvalin'@'localhost' IDENTIFIED BY 'evvalin', 'evvali
 CREATE USER IF NOT EXISTS 'Admin'@'localhost' IDENTIFIED BY 'admin', 'Admin'@'%' IDENTIFIED BY 'admin';
 GRANT ALL PRIVILEGES ON evvalin.* TO 'aspagent'@'localhost', 'aspagent'@'%', 'evvalin'@'localhost',
   'evvalin'@'%', 'Admin'@'localhost', 'Admin'@'%';
+-- The administrator makes the accounts of the technicians he adds (frmUsers).
+GRANT CREATE USER ON *.* TO 'Admin'@'localhost', 'Admin'@'%';
+GRANT ALL PRIVILEGES ON evvalin.* TO 'Admin'@'localhost', 'Admin'@'%' WITH GRANT OPTION;
 FLUSH PRIVILEGES;

@@ -216,6 +216,7 @@ Public Class frmUsers
                     sSQL = sSQL & "Password=AES_ENCRYPT(" & CheckString(txtPassword.Text, "," & m_UserID & ")")
                     sSQL = sSQL & " Where UserID=" & m_UserID
                     objDB.Execute(sSQL)
+                    SetAccount()
                     objFrmMain.refreshNodes()
                 End If
 
@@ -241,10 +242,20 @@ Public Class frmUsers
                     sSQL = sSQL & "TicketRouter=" & IIf(chkTicketRouter.Checked, "1", "0") & " "
                     sSQL = sSQL & " Where UserID=" & m_UserID
                     objDB.Execute(sSQL)
+                    SetAccount()
                     objFrmMain.refreshNodes()
                 End If
         End Select
         Close()
+    End Sub
+
+    ''' <summary>
+    ''' The user logs in with the database account of the same name and password, which has the
+    ''' rights on this database.
+    ''' </summary>
+    Private Sub SetAccount()
+        objDB.Execute("Create User If Not Exists @name; Alter User @name Identified By @pw; Grant All On * To @name", _
+            New MySqlParameter("@name", txtUserName.Text), New MySqlParameter("@pw", txtPassword.Text))
     End Sub
 
     Private Sub SetPermissions(ByVal perm As String)
