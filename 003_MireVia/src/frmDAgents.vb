@@ -83,8 +83,8 @@ Public Class frmDAgents
             tTip.SetToolTip(chkEventLog24, Justify("Must be run on Table EventLogs and limits the listing to 1 day.", 30))
             tTip.SetToolTip(chkNot, Justify("Invert Check condition.", 30))
             tTip.SetToolTip(chkOnline, Justify("Only Check online computers.", 30))
-            tTip.SetToolTip(txtWhat, Justify("Table or view to check.", 30))
-            tTip.SetToolTip(txtWhere, Justify("Field name to check.", 30))
+            tTip.SetToolTip(txtWhat, Justify("Field name to check.", 30))
+            tTip.SetToolTip(txtWhere, Justify("Table or view to check.", 30))
             tTip.SetToolTip(txtDataOUT, Justify("Multiple conditions can be chained together.", 30))
         End If
     End Sub
@@ -201,7 +201,7 @@ Public Class frmDAgents
             Dim cTmp As String
             ' When the contact row is missing, GetValue returns "-9999", which matches no item, so
             ' the first contact is selected.
-            cTmp = objDB.GetValue("select concat(FirstName,' ',LastName,CHAR(0),ContactID) from Contacts where ContactID=" & rs("ContactID").ToString, "-9999")
+            cTmp = objDB.GetValue("select concat(FirstName,' ',LastName) from Contacts where ContactID=" & rs("ContactID").ToString, "-9999")
             If cbxContacts.Items.IndexOf(cTmp) > -1 Then
                 Try
                     cbxContacts.SelectedIndex = cbxContacts.Items.IndexOf(cTmp)
@@ -226,12 +226,12 @@ Public Class frmDAgents
             If CType(rs("ClientID"), Integer) = 0 Then
                 cbxClients.SelectedIndex = 0
             Else
-                cbxClients.SelectedIndex = cbxClients.Items.IndexOf(getClientName(CType(rs("ClientID"), Integer), tmpDB) & Chr(0) & rs("ClientID").ToString)
+                cbxClients.SelectedIndex = cbxClients.Items.IndexOf(getClientName(CType(rs("ClientID"), Integer), objDB) & Chr(0) & rs("ClientID").ToString)
             End If
             If CType(rs("LocID"), Integer) = 0 Then
                 cbxLocations.SelectedIndex = 0
             Else
-                cbxLocations.SelectedIndex = cbxLocations.Items.IndexOf(getLocationName(CType(rs("LocID"), Integer), tmpDB) & Chr(0) & rs("LocID").ToString)
+                cbxLocations.SelectedIndex = cbxLocations.Items.IndexOf(getLocationName(CType(rs("LocID"), Integer), objDB) & Chr(0) & rs("LocID").ToString)
             End If
 
             If CType(rs("ComputerID"), Integer) = 0 Then
@@ -399,14 +399,11 @@ Public Class frmDAgents
                 ' column needs its value at the matching position.
                 Dim tSQL As String = "Insert INTO agents (Name,ComputerID,LocID,ClientID,DriveID,CheckAction,AlertAction,AlertMessage,ContactID,`interval`,`Where`,`What`,DataOut,Comparor,DataIn,AlertStyle,IDField) VALUES("
                 tSQL += CheckString(txtName.Text, ",")
-                ' Each item holds the display name, then Chr(0), then the ID. The ID is taken by
-                ' skipping Text.Length + 1 characters, so this relies on Text holding only the
-                ' part before Chr(0). For "Acme" & Chr(0) & "12", Text is "Acme" and Substring(5)
-                ' gives "12".
-                tSQL += CType(cbxComputers.Items(cbxComputers.SelectedIndex), String).Substring(cbxComputers.Text.Length + 1) & ","
-                tSQL += CType(cbxLocations.Items(cbxLocations.SelectedIndex), String).Substring(cbxLocations.Text.Length + 1) & ","
-                tSQL += CType(cbxClients.Items(cbxClients.SelectedIndex), String).Substring(cbxClients.Text.Length + 1) & ","
-                tSQL += CType(cbxGroups.Items(cbxGroups.SelectedIndex), String).Substring(cbxGroups.Text.Length + 1) & ","
+                ' Each item holds the display name, then Chr(0), then the ID.
+                tSQL += GetIDFromCombo(cbxComputers) & ","
+                tSQL += GetIDFromCombo(cbxLocations) & ","
+                tSQL += GetIDFromCombo(cbxClients) & ","
+                tSQL += GetIDFromCombo(cbxGroups) & ","
                 ' This form always writes CheckAction as 0.
                 tSQL += "0,"
                 tSQL += GetAlertActions() & ","
@@ -426,10 +423,10 @@ Public Class frmDAgents
             Case "SAVE"
                 Dim tmpSQL As String
                 tmpSQL = "Update agents SET "
-                tmpSQL += "ComputerID=" & CType(cbxComputers.Items(cbxComputers.SelectedIndex), String).Substring(cbxComputers.Text.Length + 1) & ","
-                tmpSQL += "LocID=" & CType(cbxLocations.Items(cbxLocations.SelectedIndex), String).Substring(cbxLocations.Text.Length + 1) & ","
-                tmpSQL += "ClientID=" & CType(cbxClients.Items(cbxClients.SelectedIndex), String).Substring(cbxClients.Text.Length + 1) & ","
-                tmpSQL += "DriveID=" & CType(cbxGroups.Items(cbxGroups.SelectedIndex), String).Substring(cbxGroups.Text.Length + 1) & ","
+                tmpSQL += "ComputerID=" & GetIDFromCombo(cbxComputers) & ","
+                tmpSQL += "LocID=" & GetIDFromCombo(cbxLocations) & ","
+                tmpSQL += "ClientID=" & GetIDFromCombo(cbxClients) & ","
+                tmpSQL += "DriveID=" & GetIDFromCombo(cbxGroups) & ","
                 tmpSQL += "Name=" & CheckString(txtName.Text, ",")
                 tmpSQL += "CheckAction=0,"
                 tmpSQL += "AlertAction=" & GetAlertActions() & ","
@@ -449,7 +446,7 @@ Public Class frmDAgents
                 tmpSQL += " AlertStyle=" & cbxAlertStyle.SelectedIndex & ","
                 ' Changed holds the autofix action ID, and "Do Nothing" carries ID 0. Only the
                 ' update writes this column.
-                tmpSQL += " Changed=" & CType(cbxAutoFixAction.Items(cbxAutoFixAction.SelectedIndex), String).Substring(cbxAutoFixAction.Text.Length + 1) & " "
+                tmpSQL += " Changed=" & GetIDFromCombo(cbxAutoFixAction) & " "
                 tmpSQL += " WHERE AgentID=" & m_AgentID
                 objDB.Execute(tmpSQL)
 
@@ -546,27 +543,27 @@ Public Class frmDAgents
     ''' Every edit of a query field rebuilds the SQL preview. A list with no selection counts as ID
     ''' 0, the same as "Not Specified".
     ''' </summary>
-    Private Sub Form_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDataIN.TextChanged, txtDataOUT.TextChanged, cbxAlertStyle.TextChanged, txtWhat.TextChanged, txtWhere.TextChanged, cbxComparor.SelectedIndexChanged, cbxComparor.TextChanged, cbxComputers.TextChanged, cbxLocations.TextChanged, cbxClients.TextChanged, txtIDField.TextChanged, chkNot.CheckedChanged, cbxGroups.SelectedIndexChanged
+    Private Sub Form_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDataIN.TextChanged, txtDataOUT.TextChanged, cbxAlertStyle.TextChanged, txtWhat.TextChanged, txtWhere.TextChanged, cbxComparor.SelectedIndexChanged, cbxComparor.TextChanged, cbxComputers.TextChanged, cbxLocations.TextChanged, cbxClients.TextChanged, txtIDField.TextChanged, chkNot.CheckedChanged, cbxGroups.SelectedIndexChanged, cbxComputers.SelectedIndexChanged, cbxLocations.SelectedIndexChanged, cbxClients.SelectedIndexChanged
         Changed = 1
         Dim tempClientID, tempLocID, tempCompID, tempDrvID, comparor As Integer
 
         If cbxClients.SelectedIndex > -1 Then
-            tempClientID = CType(CType(cbxClients.Items(cbxClients.SelectedIndex), String).Substring(cbxClients.Text.Length + 1), Integer)
+            tempClientID = GetIDFromCombo(cbxClients)
         Else
             tempClientID = 0
         End If
         If cbxLocations.SelectedIndex > -1 Then
-            tempLocID = CType(CType(cbxLocations.Items(cbxLocations.SelectedIndex), String).Substring(cbxLocations.Text.Length + 1), Integer)
+            tempLocID = GetIDFromCombo(cbxLocations)
         Else
             tempLocID = 0
         End If
         If cbxComputers.SelectedIndex > -1 Then
-            tempCompID = CType(CType(cbxComputers.Items(cbxComputers.SelectedIndex), String).Substring(cbxComputers.Text.Length + 1), Integer)
+            tempCompID = GetIDFromCombo(cbxComputers)
         Else
             tempCompID = 0
         End If
         If cbxGroups.SelectedIndex > -1 Then
-            tempDrvID = CType(CType(cbxGroups.Items(cbxGroups.SelectedIndex), String).Substring(cbxGroups.Text.Length + 1), Integer)
+            tempDrvID = GetIDFromCombo(cbxGroups)
         Else
             tempDrvID = 0
         End If
@@ -626,7 +623,7 @@ Public Class frmDAgents
         cbxLocations.Items.Clear()
         cbxLocations.Items.Add("Not Specified" & Chr(0) & "0")
         If cbxClients.SelectedIndex > 0 Then
-            cbxLocations.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),LocationID) from locations where clientid=" & CType(cbxClients.Items(cbxClients.SelectedIndex), String).Substring(cbxClients.Text.Length + 1) & " order by Name").ToArray)
+            cbxLocations.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),LocationID) from locations where clientid=" & GetIDFromCombo(cbxClients) & " order by Name").ToArray)
         End If
         cbxLocations.SelectedIndex = 0
         cbxComputers.Items.Clear()
@@ -639,7 +636,7 @@ Public Class frmDAgents
         ' Only a real location (index above 0) loads its computers; otherwise just "Not Specified"
         ' remains.
         If cbxLocations.SelectedIndex > 0 Then
-            cbxComputers.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),ComputerID) from computers where locationid=" & CType(cbxLocations.Items(cbxLocations.SelectedIndex), String).Substring(cbxLocations.Text.Length + 1) & " order by Name").ToArray)
+            cbxComputers.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),ComputerID) from computers where locationid=" & GetIDFromCombo(cbxLocations) & " order by Name").ToArray)
         End If
         cbxComputers.SelectedIndex = 0
     End Sub
