@@ -147,7 +147,7 @@ Public Class frmAgentGroups
                 ' The client ID is the item text after the displayed name and one separator
                 ' character. For "North" & Chr(0) & "12", Text has length 5, so Substring(6) gives
                 ' "12". This relies on Text ending at the Chr(0).
-                cbxLocations.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),LocationID) from locations where clientid=" & CStr(cbxClients.Items(cbxClients.SelectedIndex)).Substring(cbxClients.Text.Length + 1) & " order by Name").ToArray())
+                cbxLocations.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),LocationID) from locations where clientid=" & GetIDFromCombo(cbxClients) & " order by Name").ToArray())
             End If
         Catch ex As Exception
             LogEvent(ex.Message)
@@ -170,7 +170,7 @@ Public Class frmAgentGroups
             Dim gID As Integer = getIDFromLBox(lbxGroups, -1)
 
             If (cbxLocations.SelectedIndex > 0) Then
-                lbxComputers.Items.AddRange(objDB.GetValues("select CONCAT(Computers.Name,' - ',Clients.Name,CHAR(0),Computers.ComputerID) from computers  left join Clients on Computers.ClientID=Clients.ClientID where Computers.ComputerID NOT IN (Select ComputerID from AgentGroups where GroupID=" & gID & ") and Computers.locationid=" & CStr(cbxLocations.Items(cbxLocations.SelectedIndex)).Substring(cbxLocations.Text.Length + 1) & " order by Computers.Name").ToArray())
+                lbxComputers.Items.AddRange(objDB.GetValues("select CONCAT(Computers.Name,' - ',Clients.Name,CHAR(0),Computers.ComputerID) from computers  left join Clients on Computers.ClientID=Clients.ClientID where Computers.ComputerID NOT IN (Select ComputerID from AgentGroups where GroupID=" & gID & ") and Computers.locationid=" & GetIDFromCombo(cbxLocations) & " order by Computers.Name").ToArray())
             End If
         Catch ex As Exception
             LogEvent(ex.Message)

@@ -139,7 +139,7 @@ Partial Public Class frmAgentWizard
                         strRealSQL &= "3,"
                         strRealSQL &= CheckString("15", ",")
                         strRealSQL &= CheckString("letter", ")")
-                    Case "Drive MFT Fragmentation"
+                    Case "Drive Smart Failure"
                         strRealSQL &= CheckString("v_smartattributes", ",")
                         strRealSQL &= CheckString("Worst", ",")
                         strRealSQL &= CheckString("Threshold>0 and " & strWhere, ",")
@@ -153,7 +153,7 @@ Partial Public Class frmAgentWizard
                         strRealSQL &= "1,"
                         strRealSQL &= CheckString("1", ",")
                         strRealSQL &= CheckString("eventlogs.Message", ")")
-                    Case "Drive Smart Failure"
+                    Case "Drive MFT Fragmentation"
                         strRealSQL &= CheckString("v_defragmentation", ",")
                         strRealSQL &= CheckString("MFTFrag", ",")
                         strRealSQL &= CheckString("MFTSize>0 and " & strWhere, ",")
@@ -407,6 +407,9 @@ Partial Public Class frmAgentWizard
                     End If
                 End If
                 strSQL &= ")"
+            Else
+                ' All clients: every computer, or only the group's when a group is chosen.
+                strSQL &= If(GetIDFromCombo(cbxAgentGroup) > 0, "0", "1")
             End If
             intComputer = GetIDFromCombo(cbxAgentGroup)
             If intComputer > 0 Then
