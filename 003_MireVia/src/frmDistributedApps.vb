@@ -141,11 +141,7 @@ Public Class frmDistributedApps
     Private Sub btnAddNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddNew.Click
         Dim SQLString As String
         Dim FileName As String
-        If txtFileBrowse.Text.IndexOf("\") = -1 Then
-            FileName = txtFileBrowse.Text
-        Else
-            FileName = Me.txtFileBrowse.Text.Substring(txtFileBrowse.Text.LastIndexOf("\") + 1)
-        End If
+        FileName = Me.txtFileBrowse.Text.Substring(txtFileBrowse.Text.LastIndexOfAny("\/".ToCharArray) + 1)
         If System.IO.Directory.Exists(g_LTConfig.Item("LTShare").ToString & "\Transfer\Apps\") Then
             If Not System.IO.File.Exists(g_LTConfig.Item("LTShare").ToString & "\Transfer\Apps\" & FileName) Then
                 System.IO.File.Copy(txtFileBrowse.Text, g_LTConfig.Item("LTShare").ToString & "\Transfer\Apps\" & FileName, True)

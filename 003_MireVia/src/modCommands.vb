@@ -75,7 +75,7 @@ Module modCommands
                         Dim r As DataRow = rows(0)
                         Dim intTicketID As Integer = modTicket.CreateTicket(CInt(r(1)), CInt(r(0)), 0, "", "", Left(r(2).ToString & ": " & r(3).ToString, 100), 10, objdb.Conn, 1, 0)
                         modTicket.CreateTicketItem(intTicketID, 1, r(3).ToString, "", g_Permissions.UserID, CInt(r(1)), 0, objdb.Conn, Nothing, "", "", 1)
-                        objFrmMain.OpenWindow_Ticket(intTicketID, Nothing)
+                        If CBool(g_configWindows("OpenTicket")) Then objFrmMain.OpenWindow_Ticket(intTicketID, Nothing)
                     Next
                 Case "Run Now"
                     ' The database agent is made due, so the monitoring service runs it on its next pass.
