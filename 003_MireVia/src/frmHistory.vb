@@ -103,13 +103,13 @@ Public Class frmHistory
         If tab.Text = "Drives" Then
             objDB.SQLString = "select * from " & tab.Tag.ToString & " WHERE h_drives.DriveID in "
             objDB.SQLString &= "(select DriveID from drives where computerID = '" & CStr(computerID) & "') "
-            objDB.SQLString &= "order by 'When' DESC"
+            objDB.SQLString &= "order by `When` DESC"
         ElseIf tab.Text = "Commands" Then
             objDB.SQLString = "select * from " & tab.Tag.ToString & " where ComputerID = '" & CStr(computerID) & "' "
             objDB.SQLString &= "order by DateExecuted DESC"
         Else
             objDB.SQLString = "select * from " & tab.Tag.ToString & " where ComputerID = '" & CStr(computerID) & "' "
-            objDB.SQLString &= "order by 'When' DESC"
+            objDB.SQLString &= "order by `When` DESC"
         End If
 
         Dim rsList As MySql.Data.MySqlClient.MySqlDataReader = objDB.ExecuteReader(objDB.SQLString)
@@ -209,6 +209,8 @@ Public Class frmHistory
 
         getObjectBounds(Me)
         refreshToolTips()
+        ' Opened with a computer (F7, the tree's History node), it shows that computer's commands.
+        If m_intComputerID <> 0 Then displayData(m_intComputerID)
 
     End Sub
 

@@ -11,6 +11,7 @@ Partial Public Class frmOutput
     ''' The position in m_LastCommands that Up and Down have reached in the CMD prompt.
     ''' </summary>
     Private m_intLastCommand As Integer
+    Private m_bAskedFastTalk As Boolean
 
     Private Sub frmOutput_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Settings.getObjectBounds(Me)
@@ -25,6 +26,8 @@ Partial Public Class frmOutput
     End Sub
 
     Private Sub frmOutput_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
+        ' Closing the main window can raise this again for a window already closed.
+        If objDB.Conn Is Nothing Then Exit Sub
         If tmrStatus IsNot Nothing Then tmrStatus.Dispose()
         tmrStatus = Nothing
         m_ssWatcher = Nothing
@@ -80,7 +83,7 @@ Partial Public Class frmOutput
         lstStartup.ContextMenu = mnuSoftware
 
         mnuDrives = New ContextMenu(New MenuItem() {New MenuItem("Defragment Drive", AddressOf AgentMenuClick), New MenuItem("Scan Drive", AddressOf AgentMenuClick), _
-            New MenuItem("Copy Details", AddressOf Copy2Clip), New MenuItem("Refresh", AddressOf AgentMenuClick)})
+            New MenuItem("Refresh", AddressOf AgentMenuClick), New MenuItem("Copy Details", AddressOf Copy2Clip)})
         lstDrives.ContextMenu = mnuDrives
 
         mnuPendingCommands = New ContextMenu(New MenuItem() {New MenuItem("Cancel Command", AddressOf AgentMenuClick), New MenuItem("Refresh", AddressOf AgentMenuClick)})
@@ -338,8 +341,12 @@ Partial Public Class frmOutput
         End Select
     End Sub
 
+    ''' <summary>
+    ''' While FastTalk is off, the first click in the prompt offers to turn it on.
+    ''' </summary>
     Private Sub txtInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtInput.Click
-        If m_bFastTalk Then Exit Sub
+        If m_bFastTalk OrElse m_bAskedFastTalk Then Exit Sub
+        m_bAskedFastTalk = True
         If MsgBox("FastTalk is off, so the agent answers only at its next update. Turn FastTalk on?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             btnFastTalk_Click(btnFastTalk, e)
         End If

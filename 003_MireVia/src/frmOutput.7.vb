@@ -372,7 +372,7 @@ bottom:
             fillVirusScanner()
             ' The Master column is cast directly to CheckState, where 0 is unchecked, 1 is checked
             ' and 2 is indeterminate (greyed).
-            chkMaster.CheckState = CType(objDB.GetValue("Select Master From AgentComputerData where computerid=" & m_intComputerID, "-9999"), CheckState)
+            chkMaster.CheckState = CType(objDB.GetValue("Select Master From AgentComputerData where computerid=" & m_intComputerID, "0"), CheckState)
         Catch
         End Try
         doPostEvents()
