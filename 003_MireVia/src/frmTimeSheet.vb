@@ -154,7 +154,7 @@ Public Class frmTimeSheet
                     txtMins.Text = dr_slips.GetString(8)
                     txtDesc.Text = dr_slips.GetString(10)
 
-                    txtDate.Text = dr_slips.GetDateTime(9).ToString
+                    txtDate.Value = dr_slips.GetDateTime(9)
                     Try
                         If cbxTimeCategory.Items.Contains(dr_slips.GetString(13) & Chr(0) & dr_slips.GetString(14)) Then
                             cbxTimeCategory.SelectedIndex = cbxTimeCategory.Items.IndexOf(dr_slips.GetString(13) & Chr(0) & dr_slips.GetString(14))
