@@ -40,7 +40,7 @@ Public Class clsDBConn
                     "Port=" & intPort & ";" & _
                     "Database=" & strDatabase & ";" & _
                     "User Id=" & strUserName & ";" & _
-                    "Password=" & strPassword & ";" & _
+                    "Password=" & strPassword & ";AllowUserVariables=true;" & _
                     "Compress=" & strCompress & ";"
 
         objSecurity = Nothing

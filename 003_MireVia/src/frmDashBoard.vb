@@ -39,8 +39,8 @@ Public Class frmDashBoard
             Dim newobj As LTGauge
             Dim xpos As Integer = 0
 
-            If System.IO.File.Exists(Application.LocalUserAppDataPath.Substring(0, Application.LocalUserAppDataPath.LastIndexOf("\")) & "\dash.dat") Then
-                objfile = New System.IO.FileStream(Application.LocalUserAppDataPath.Substring(0, Application.LocalUserAppDataPath.LastIndexOf("\")) & "\dash.dat", IO.FileMode.Open)
+            If System.IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "dash.dat")) Then
+                objfile = New System.IO.FileStream(IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "dash.dat"), IO.FileMode.Open)
             Else
                 objfile = GetRStream("dash.dat")
             End If
@@ -69,7 +69,7 @@ Public Class frmDashBoard
             Sensors.Clear()
             pnlSensors.Controls.Clear()
             Try
-                Kill(Application.LocalUserAppDataPath.Substring(0, Application.LocalUserAppDataPath.LastIndexOf("\")) & "\dash.dat")
+                Kill(IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "dash.dat"))
             Catch
             End Try
         End Try
@@ -294,7 +294,7 @@ Public Class frmDashBoard
                 Exit Sub
             End Try
 
-            objfile = New System.IO.FileStream(Application.LocalUserAppDataPath.Substring(0, Application.LocalUserAppDataPath.LastIndexOf("\")) & "\dash.dat", IO.FileMode.Create)
+            objfile = New System.IO.FileStream(IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "dash.dat"), IO.FileMode.Create)
 
             For Each iobj As LTGauge In Sensors
                 iobj.StopThread()

@@ -284,8 +284,12 @@ Public Class frmHistory
 
     Private Sub tabAlerts_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tabMain.MouseMove
         'This is how you do it... Start out with a Tabcontrol and a ToolTip in your project.
-        Dim iTab As TabControl = CType(sender, TabControl)
-        tTip.SetToolTip(iTab, iTab.TabPages.Item(TestTab(iTab, New Point(e.X, e.Y))).ToolTipText)
+        ' As in frmAlerts: off the tabs TestTab gives -1, and the move shows nothing.
+        Try
+            Dim iTab As TabControl = CType(sender, TabControl)
+            tTip.SetToolTip(iTab, iTab.TabPages.Item(TestTab(iTab, New Point(e.X, e.Y))).ToolTipText)
+        Catch
+        End Try
     End Sub
 
     Private Sub TabControl1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabMain.MouseLeave

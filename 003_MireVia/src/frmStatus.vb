@@ -45,8 +45,8 @@ Public Class frmStatus
             ' The file sits one folder above LocalUserAppDataPath, because the last path segment
             ' (the version folder) is cut off. The same gauge set is therefore loaded whatever the
             ' application version.
-            If File.Exists(Application.LocalUserAppDataPath.Substring(0, Application.LocalUserAppDataPath.LastIndexOf("\")) & "\sensors.dat") = True Then
-                s = New FileStream(Application.LocalUserAppDataPath.Substring(0, Application.LocalUserAppDataPath.LastIndexOf("\")) & "\sensors.dat", FileMode.Open)
+            If File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "sensors.dat")) = True Then
+                s = New FileStream(IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "sensors.dat"), FileMode.Open)
             Else
                 s = GetRStream("dash.dat")
             End If
@@ -76,7 +76,7 @@ Public Class frmStatus
             Sensors.Clear()
             Me.Controls.Clear()
             Try
-                Kill(Application.LocalUserAppDataPath.Substring(0, Application.LocalUserAppDataPath.LastIndexOf("\")) & "\sensors.dat")
+                Kill(IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "sensors.dat"))
             Catch
                 'Silence
             End Try
@@ -96,7 +96,7 @@ Public Class frmStatus
             End Try
             ' FileMode.Create empties any earlier file first. A gauge that fails to serialize is
             ' skipped, and the gauges after it still follow in the same stream.
-            s = New FileStream(Application.LocalUserAppDataPath.Substring(0, Application.LocalUserAppDataPath.LastIndexOf("\")) & "\sensors.dat", FileMode.Create)
+            s = New FileStream(IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "sensors.dat"), FileMode.Create)
             For Each temp As LTGauge In Sensors
                 temp.StopThread()
                 Try

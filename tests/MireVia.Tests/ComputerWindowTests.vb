@@ -123,4 +123,89 @@ Public Class ComputerWindowTests
         Assert.Equal("OFFLINE", frm.barStatus.Text)
     End Sub
 
+    <Fact>
+    Public Sub TheHistoryButtonListsTheComputersCommands()
+        Dim intComputer As Integer = NewComputer(1)
+        Sql("Insert Into commands (ComputerID,Command,Parameters) Values(@id,204,@p)", P("@id", intComputer), P("@p", "history " & strTag))
+        Dim frm As frmOutput = OpenComputer(intComputer)
+
+        frm.btnShowHistory.PerformClick()
+
+        Dim frmHist As frmHistory = g_OpenWindows.List.Values.OfType(Of frmHistory).Single()
+        Assert.Equal("History for PC-" & strTag, frmHist.Text)
+        Dim lst As ListView = CType(frmHist.tabHistory_Commands.Controls(0), ListView)
+        Dim row As ListViewItem = lst.Items(0)
+        Assert.Equal({"CLEANTEMPFILES", "history " & strTag}, {row.SubItems(2).Text, row.SubItems(3).Text})
+    End Sub
+
+    <Fact>
+    Public Sub TheDashboardCountsTheLocationsProblemsAndListsThem()
+        Dim intComputer As Integer = Insert("Insert Into computers (ClientID,LocationID,Name,LastContact,CPUUsage,TotalMemory,MemoryAvail,WindowsUpdate,Version) " &
+            "Values(@c,@l,@n,NOW(),95,512,10,NOW(),'5.1.2600 Service Pack 2')", P("@c", 0), P("@l", 0), P("@n", "PC-" & strTag))
+        Dim intClient As Integer = Insert("Insert Into clients (Name) Values(@n)", P("@n", "Dash " & strTag))
+        Dim intLocation As Integer = Insert("Insert Into locations (ClientID,Name) Values(@c,'Office')", P("@c", intClient))
+        Sql("Update computers Set ClientID=@c,LocationID=@l Where ComputerID=@id", P("@c", intClient), P("@l", intLocation), P("@id", intComputer))
+        Sql("Insert Into drives (ComputerID,Letter,Size,Free) Values(@id,'C',10000,100)", P("@id", intComputer))
+        Behind.SetUp()
+        Dim frmMainWindow As frmMain = Behind.OpenMain()
+
+        frmMainWindow.MenuItem55.PerformClick()
+
+        Dim frm As frmDashBoard = CType(g_OpenWindows.List("DASHBOARD"), frmDashBoard)
+        Dim row As ListViewItem = frm.lvMain.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Dash " & strTag & " - Office")
+        ' Computers\offline, then CPU, memory, Windows Update, OS ... drives: three problems.
+        Assert.Equal({"1\0", "1", "1", "0", "0"}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Take(5).Select(Function(i) i.Text).ToArray)
+        Assert.Equal({"1", "3"}, {row.SubItems(10).Text, row.SubItems(13).Text})
+        ' A click in the CPU column lists the location's computers that use the CPU most.
+        row.Selected = True
+        frm.lvMain.Columns(2).Width = 35
+        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.lvMain, {New MouseEventArgs(MouseButtons.Left, 1, 190 + 50 + 10, 2, 0)})
+        Assert.Equal({"PC-" & strTag, "95"}, {frm.lvData.Items(0).Text, frm.lvData.Items(0).SubItems(2).Text})
+    End Sub
+
+    <Fact>
+    Public Sub TheExportWritesTheCsvOfTheTimeSlipsAndMarksThemBilled()
+        Dim intClient As Integer = Insert("Insert Into clients (Name,Company) Values(@n,'Billing Ltd')", P("@n", "Export " & strTag))
+        Dim intTicket As Integer = Insert("Insert Into tickets (ClientID,Subject,Status) Values(@c,'Printer',4)", P("@c", intClient))
+        Dim intSlip As Integer = Insert("Insert Into timeslips (UserID,TicketID,ClientID,Hours,Mins,Date,Description,Category) Values(1,@t,@c,1,30,NOW(),'Replaced toner',1)", P("@t", intTicket), P("@c", intClient))
+        Dim strFile As String = IO.Path.Combine(IO.Path.GetTempPath, "export-" & strTag & ".csv")
+        Behind.SetUp()
+        Dim frmMainWindow As frmMain = Behind.OpenMain()
+
+        frmMainWindow.MenuItem49.PerformClick()
+        Dim frm As frmExport = CType(g_OpenWindows.List("Export\Export"), frmExport)
+        frm.txtRate.Text = "80"
+        frm.lstExportTemplates.SelectedIndex = 0
+        frm.lstClients.ClearSelected()
+        frm.lstClients.SelectedIndex = frm.lstClients.Items.IndexOf("Export " & strTag & ChrW(0) & intClient)
+        frm.bntPreview.PerformClick()
+        Assert.Equal({"Export " & strTag & ":Printer", "Replaced toner"}, {frm.lstData.Items(0).Text, frm.lstData.Items(1).Text})
+        Answer(Sub() frm.btnExport.PerformClick(),
+               Sub(f)
+                   ' The save dialog: the file's name, then Save.
+                   For Each cbx As ComboBox In Descendants(f).OfType(Of ComboBox).Where(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                       cbx.Text = strFile
+                   Next
+                   Press(f, "Save")
+               End Sub)
+        Answer(Sub() frm.btnMarkBilled.PerformClick(), Sub(f) Press(f, "Yes"))
+
+        Dim lines() As String = IO.File.ReadAllLines(strFile)
+        IO.File.Delete(strFile)
+        Assert.Equal(2, lines.Length)
+        Assert.Contains("""JobItemID""", lines(0))
+        Assert.Contains("""" & intSlip & """,""" & intClient & """,""Billing Ltd""", lines(1))
+        Assert.Contains("""1.50"",""Replaced toner by Admin"",""80"",""120.00""", lines(1))
+        Assert.Equal(1, CInt(Sql("Select Billed From timeslips Where TimeSlipID=@id", P("@id", intSlip))))
+    End Sub
+
+    Private Shared Iterator Function Descendants(ByVal ctl As Control) As IEnumerable(Of Control)
+        For Each child As Control In ctl.Controls
+            Yield child
+            For Each grandchild As Control In Descendants(child)
+                Yield grandchild
+            Next
+        Next
+    End Function
+
 End Class
