@@ -65,10 +65,10 @@ Public Class frmStatus
             Loop
             s.Close()
             s = Nothing
-            ' Rows are counted per 600 pixels of total gauge width. For example, gauges totalling
-            ' 900 give a height of 1*75+27 = 102 and a width of 600+7 = 607. Both are then snapped
-            ' again by Form1_Resize.
-            Me.Height = (l \ 600) * 75 + 27
+            ' Rows are counted per 600 pixels of total gauge width, a started row being a row. For
+            ' example, gauges totalling 900 give a height of 2*75+27 = 177 and a width of 600+7 =
+            ' 607; none give one empty row. Both are then snapped again by Form1_Resize.
+            Me.Height = (l \ 600 + 1) * 75 + 27
             Me.Width = Math.Min(600, l) + 7
         Catch
             ' s is still Nothing when opening the file was what failed.
@@ -116,8 +116,8 @@ Public Class frmStatus
         ' a second pass, so it stops there. For example, a width of 250 becomes 3*75+7 = 232, and
         ' 232 snaps to 232 again. A height of 200 becomes (175\75)*75+27 = 177, which also stays
         ' 177.
-        Me.Width = Me.Width \ 75 * 75 + 7
-        Me.Height = (Me.Height - 25) \ 75 * 75 + 27
+        Me.Width = (Me.Width \ 75) * 75 + 7
+        Me.Height = ((Me.Height - 25) \ 75) * 75 + 27
         PositionSensors()
     End Sub
 
@@ -230,7 +230,7 @@ Public Class frmStatus
             ' The interval is entered in minutes and stored in milliseconds, so 5 becomes 300000.
             ' Combo indexes are stored plus one, and Properties subtracts one again, clamping at
             ' 0.
-            Dim temp As New LTGauge(1, 1, dlg.cbxType.SelectedIndex + 1, dlg.cbxMode.SelectedIndex + 1, dlg.theader.Text, dlg.tfooter.Text, dlg.txfp.Text, dlg.txmfp.Text, dlg.tyfp.Text, dlg.tymfp.Text, dlg.tAlarm.Text, dlg.chkShowAlarm.Checked, dlg.chkAlarmEnabled.Checked, dlg.cbxAlarmAction.SelectedIndex, dlg.tAlarmString.Text, dlg.tScaleDiv.Text, dlg.tScaleInd.Text, CInt(dlg.tInterval.Text) * 60000, dlg.chkDiff.Checked, dlg.txsql.Text, dlg.tysql.Text, dlg.lblAlarmColor.FillColor, dlg.lblXColor.FillColor, dlg.lblYColor.FillColor)
+            Dim temp As New LTGauge(1, 1, dlg.cbxType.SelectedIndex + 1, dlg.cbxMode.SelectedIndex + 1, dlg.theader.Text, dlg.tfooter.Text, dlg.txfp.Text, dlg.txmfp.Text, dlg.tyfp.Text, dlg.tymfp.Text, dlg.tAlarm.Text, dlg.chkShowAlarm.Checked, dlg.chkAlarmEnabled.Checked, dlg.cbxAlarmAction.SelectedIndex + 1, dlg.tAlarmString.Text, dlg.tScaleDiv.Text, dlg.tScaleInd.Text, CInt(dlg.tInterval.Text) * 60000, dlg.chkDiff.Checked, dlg.txsql.Text, dlg.tysql.Text, dlg.lblAlarmColor.FillColor, dlg.lblXColor.FillColor, dlg.lblYColor.FillColor)
             temp.ContextMenu = SensorMenu
             AddHandler temp.MouseDown, AddressOf SensorMouseDown
             AddHandler temp.MouseUp, AddressOf SensorMouseUp

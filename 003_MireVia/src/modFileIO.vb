@@ -44,7 +44,7 @@ Module modFileIO
 
     Friend Function GetImage(ByVal ImageName As String) As Image
         Dim img As Image
-        Dim istream As Stream = Assembly.GetEntryAssembly.GetManifestResourceStream(Assembly.GetEntryAssembly.GetName.Name.ToString & IIf(ImageName.StartsWith("."), "", ".") & ImageName.Replace("\", ".").Replace("/", "."))
+        Dim istream As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(Assembly.GetExecutingAssembly.GetName.Name.ToString & IIf(ImageName.StartsWith("."), "", ".") & ImageName.Replace("\", ".").Replace("/", "."))
         If Not istream Is Nothing Then
             img = New Bitmap(istream)
             istream.Close()
@@ -67,7 +67,7 @@ Module modFileIO
     End Function
 
     Friend Function GetRStream(ByVal ImageName As String) As Stream
-        Dim istream As Stream = Assembly.GetEntryAssembly.GetManifestResourceStream(Assembly.GetEntryAssembly.GetName.Name.ToString & IIf(ImageName.StartsWith("."), "", ".") & ImageName.Replace("\", ".").Replace("/", "."))
+        Dim istream As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(Assembly.GetExecutingAssembly.GetName.Name.ToString & IIf(ImageName.StartsWith("."), "", ".") & ImageName.Replace("\", ".").Replace("/", "."))
 
         Return istream
     End Function

@@ -199,6 +199,37 @@ Public Class ComputerWindowTests
         Assert.Equal(1, CInt(Sql("Select Billed From timeslips Where TimeSlipID=@id", P("@id", intSlip))))
     End Sub
 
+    <Fact>
+    Public Sub ASensorAddedFromTheSensorsMenuReadsItsQueryWithTheChosenAlarmAction()
+        Behind.SetUp()
+        Dim frmMainWindow As frmMain = Behind.OpenMain()
+        frmMainWindow.MenuItem16.PerformClick()
+        Dim frm As frmStatus = objFrmSensors
+
+        Answer(Sub() frm.SensorMenu.MenuItems(0).PerformClick(),
+               Sub(f)
+                   Dim dlg As frmSensorProp = CType(f, frmSensorProp)
+                   dlg.theader.Text = "Computers " & strTag
+                   dlg.txsql.Text = "Select 42, 100"
+                   dlg.cbxAlarmAction.SelectedIndex = 1
+                   dlg.btnOK.PerformClick()
+               End Sub)
+
+        Dim gauge As LTGauge = CType(frm.Sensors.Cast(Of Object).Last, LTGauge)
+        Assert.Equal({"Computers " & strTag, "FlashScreen"}, {gauge.Title, gauge.AlarmAction.ToString})
+        Dim dtUntil As Date = Now.AddSeconds(5)
+        Do While gauge.XValue = 0 AndAlso Now < dtUntil
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.Equal(42L, gauge.XValue)
+        ' Closing saves the gauges in sensors.dat; the test leaves that file as it found it.
+        Dim strSaved As String = IO.Path.Combine(IO.Path.GetDirectoryName(Application.LocalUserAppDataPath), "sensors.dat")
+        Dim bytSaved() As Byte = If(IO.File.Exists(strSaved), IO.File.ReadAllBytes(strSaved), Nothing)
+        frm.Close()
+        If bytSaved Is Nothing Then IO.File.Delete(strSaved) Else IO.File.WriteAllBytes(strSaved, bytSaved)
+    End Sub
+
     Private Shared Iterator Function Descendants(ByVal ctl As Control) As IEnumerable(Of Control)
         For Each child As Control In ctl.Controls
             Yield child
