@@ -93,10 +93,14 @@ Public Class ManagementWindowTests
         Assert.Equal(intClient & ",", perm.Clients)
         Assert.Equal("pw" & strTag, Text.Encoding.UTF8.GetString(CType(Sql("Select AES_DECRYPT(Password,UserID) From users Where Name=@n", P("@n", strName)), Byte())))
         ' He logs in as frmLogIn does: with his own database account.
-        Using conn As New MySqlConnection("Server=127.0.0.1;Database=evvalin;User Id=" & strName & ";Password=pw" & strTag)
-            conn.Open()
-            Assert.Equal(strName, MySqlHelper.ExecuteScalar(conn, "Select Name From users Where Name=@n", P("@n", strName)))
-        End Using
+        Try
+            Using conn As New MySqlConnection("Server=127.0.0.1;Database=evvalin;User Id=" & strName & ";Password=pw" & strTag)
+                conn.Open()
+                Assert.Equal(strName, MySqlHelper.ExecuteScalar(conn, "Select Name From users Where Name=@n", P("@n", strName)))
+            End Using
+        Finally
+            Sql("Drop User If Exists @n", P("@n", strName))
+        End Try
     End Sub
 
     <Fact>
