@@ -145,7 +145,7 @@ Public Class frmNetDevice
         Select Case btnOK.Tag
             Case "SAVE"
                 ' Without update permission nothing is written, but the form still closes.
-                If g_Permissions.AccessUpdate(Permissions.Users) Then
+                If g_Permissions.AccessUpdate(Permissions.NetworkDevices) Then
                     Dim SQLstring As String = "Update networkdevices Set "
                     ' Each CheckString call is given the text that follows its value. The last one
                     ' is given " Where " so the deviceID filter joins on.

@@ -227,14 +227,23 @@ Partial Public Class frmOutput
         objFrmMain.OpenWindow_History("History" & strKey.Substring(strKey.IndexOf("\")), m_intComputerID)
     End Sub
     ''' <summary>
-    ''' Moves the window into the main window or out of it.
+    ''' Moves the window into the main window or out of it: a window that is shown cannot change
+    ''' its MdiParent under Mono, so the computer's window opens again, docked or not, on the same
+    ''' tab and under the same key, and this one closes.
     ''' </summary>
     Private Sub btnDockWindow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDockWindow.Click
-        If MdiParent Is Nothing Then
-            MdiParent = objFrmMain
-        Else
-            MdiParent = Nothing
+        Dim frmMoved As New frmOutput(m_intComputerID)
+        If MdiParent Is Nothing Then frmMoved.MdiParent = objFrmMain
+        Dim strTab As String = CStr(tabClients.SelectedTab.Tag)
+        Dim objKey As Object = Tag
+        Close()
+        If objKey IsNot Nothing Then
+            frmMoved.Tag = objKey
+            g_OpenWindows.List(objKey) = frmMoved
+            objFrmMain.add_TaskButton(frmMoved, objFrmMain.pnlTaskBar)
         End If
+        frmMoved.Show()
+        frmMoved.selectTab(strTab)
     End Sub
     ''' <summary>
     ''' Shows the next picture of the FastTalk animation on its button.

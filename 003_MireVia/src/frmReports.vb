@@ -84,8 +84,8 @@ Partial Public Class frmReports
         If sFile.Length > 0 Then
             ' An existing file of the same name is left as it is, yet the name is still inserted
             ' below.
-            If Not File.Exists(g_LTConfig.Item("LTShare").ToString & "\Reports\" & sFile.Substring(sFile.LastIndexOf("\") + 1)) Then
-                File.Copy(sFile, g_LTConfig.Item("LTShare").ToString & "\Reports\" & sFile.Substring(sFile.LastIndexOf("\") + 1))
+            If Not File.Exists(Path.Combine(g_LTConfig.Item("LTShare").ToString, "Reports", Path.GetFileName(sFile))) Then
+                File.Copy(sFile, Path.Combine(g_LTConfig.Item("LTShare").ToString, "Reports", Path.GetFileName(sFile)))
             End If
             Dim objDB As New MireVia.db
             objDB.SQLString = "insert into reports (Name) "
