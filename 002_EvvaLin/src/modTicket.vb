@@ -32,7 +32,8 @@ Module modTicket
     ''' Adds an item to a ticket and returns its TicketDataID. FileName, when given, is a file
     ''' stored as the item's attachment (FileData, when given, holds its bytes), its name marked
     ''' in the text after "&lt;-Attachment-&gt;". Minutes above zero also book a time slip. A take or
-    ''' reassign (DataType 5, 4) gives the ticket to UserID and opens it; a finish (6) completes it.
+    ''' reassign (DataType 5, 4) gives the ticket to UserID and opens it; a finish (6) completes it;
+    ''' an escalation (10) raises its Level, into the next technicians' queue.
     ''' Headers is passed empty by every caller.
     ''' </summary>
     Friend Function CreateTicketItem(ByVal TicketID As Integer, ByVal DataType As Integer, ByVal Data As String, ByVal FileName As String, ByVal UserID As Integer, ByVal ClientID As Integer, ByVal Minutes As Integer, ByVal conn As MySqlConnection, ByVal FileData As Byte(), ByVal Address As String, ByVal Headers As String, ByVal TimeCategory As Integer) As Integer
@@ -54,6 +55,7 @@ Module modTicket
         Dim strUpdate As String = "UpdateDate=NOW()"
         If DataType = 4 Or DataType = 5 Then strUpdate &= ",UserID=@UserID,Status=2"
         If DataType = 6 Then strUpdate &= ",Status=4"
+        If DataType = 10 Then strUpdate &= ",Level=Level+1"
         Using cmd As New MySqlCommand("Update tickets Set " & strUpdate & " Where TicketID=@TicketID", conn)
             cmd.Parameters.AddWithValue("@UserID", UserID)
             cmd.Parameters.AddWithValue("@TicketID", TicketID)
