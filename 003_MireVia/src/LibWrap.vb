@@ -46,13 +46,18 @@ Friend Class LibWrap
         Return 0
     End Function
 
-    ''' <summary>Opens, edits or prints lpFile with lpVerb; True when a program was started.</summary>
+    ''' <summary>
+    ''' Opens, edits or prints lpFile with lpVerb; True when a program was started. Mono's shell
+    ''' execution starts programs only, so on Linux a document or URL goes to xdg-open, which
+    ''' starts the program the desktop has for it.
+    ''' </summary>
     Friend Shared Function ShellExecuteEX(ByRef ExecInfo As SHELLEXECUTEINFO) As Boolean
         Try
             Dim psi As New ProcessStartInfo(ExecInfo.lpFile, If(ExecInfo.lpParameters, ""))
             psi.UseShellExecute = True
             If Not String.IsNullOrEmpty(ExecInfo.lpVerb) Then psi.Verb = ExecInfo.lpVerb
             If ExecInfo.nShow = 0 Then psi.WindowStyle = ProcessWindowStyle.Hidden
+            If Environment.OSVersion.Platform = PlatformID.Unix Then psi = New ProcessStartInfo("xdg-open", """" & ExecInfo.lpFile & """") With {.UseShellExecute = False}
             Process.Start(psi)
             Return True
         Catch ex As Exception

@@ -228,11 +228,10 @@ Public Class frmContacts
             Select Case btnAddNew.Tag
                 Case "SAVE"
                     strSql = "Update Contacts SET "
-                    ' The ID is taken from the text after the displayed name and its separator.
-                    ' For example, "Acme" & Chr(0) & "42" shows Text "Acme" (length 4), and
-                    ' Substring(5) gives "42".
-                    strSql += "ClientID=" & CStr(cbxClients.Items.Item(cbxClients.SelectedIndex)).Substring(cbxClients.Text.Length + 1) & ","
-                    strSql += "LocationID=" & CStr(cbxLocations.Items.Item(cbxLocations.SelectedIndex)).Substring(cbxLocations.Text.Length + 1) & ","
+                    ' The ID is what follows the Chr(0) of the item: "Acme" & Chr(0) & "42" gives 42
+                    ' (under Mono the box's Text keeps it, so its length can't be used).
+                    strSql += "ClientID=" & GetIDFromCombo(cbxClients) & ","
+                    strSql += "LocationID=" & GetIDFromCombo(cbxLocations) & ","
                     strSql += "firstname=" & CheckString(txtFirstName.Text, ",")
                     strSql += "lastname=" & CheckString(txtLastName.Text, ",")
                     strSql += "address1=" & CheckString(txtAddress1.Text, ",")
@@ -263,8 +262,8 @@ Public Class frmContacts
                     objDB.Execute(strSql)
                 Case "NEW"
                     strSql = "Insert into contacts (ClientID,LocationID,firstname,lastname,address1,address2,city,state,zip,phone,cell,fax,pager,email,msn,aim,icq,ExternalID,netbiosname) Values("
-                    strSql += CStr(cbxClients.Items.Item(cbxClients.SelectedIndex)).Substring(cbxClients.Text.Length + 1) & ","
-                    strSql += CStr(cbxLocations.Items.Item(cbxLocations.SelectedIndex)).Substring(cbxLocations.Text.Length + 1) & ","
+                    strSql += GetIDFromCombo(cbxClients) & ","
+                    strSql += GetIDFromCombo(cbxLocations) & ","
                     strSql += CheckString(txtFirstName.Text, ",")
                     strSql += CheckString(txtLastName.Text, ",")
                     strSql += CheckString(txtAddress1.Text, ",")
@@ -307,14 +306,14 @@ Public Class frmContacts
         ' Index 0 is Not Specified and -1 is no selection; neither queries locations, so only Not
         ' Specified is offered.
         If Not cbxClients.SelectedIndex <= 0 Then
-            cbxLocations.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),LocationID) from locations where clientid=" & CStr(cbxClients.Items.Item(cbxClients.SelectedIndex)).Substring(cbxClients.Text.Length + 1) & " order by Name").ToArray)
+            cbxLocations.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),LocationID) from locations where clientid=" & GetIDFromCombo(cbxClients) & " order by Name").ToArray)
         End If
         cbxLocations.SelectedIndex = 0
     End Sub
 
     Private Sub btnCRM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCRM.Click
         ' The GUID is URL-encoded and appended to the configured prefix.
-        System.Diagnostics.Process.Start(CStr(g_configOutlook(10)) & HttpUtility.UrlEncode(m_GUID))
+        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = CStr(g_configOutlook(10)) & HttpUtility.UrlEncode(m_GUID)})
     End Sub
 
     Private Sub boxContact_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles boxContact.Enter

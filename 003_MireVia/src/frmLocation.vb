@@ -379,7 +379,7 @@ Public Class frmLocation
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMapQuest.Click
 
-        Process.Start("http://www.mapquest.com/maps/map.adp?searchtype=address&country=" & System.Web.HttpUtility.UrlEncode(txtCountry.Text) & "&addtohistory=&searchtab=home&formtype=address&popflag=0&latitude=&longitude=&name=&phone=&level=&cat=&address=" & System.Web.HttpUtility.UrlEncode(txtAddress.Text) & "&city=&state=" & System.Web.HttpUtility.UrlEncode(txtState.Text) & "&zipcode=" & System.Web.HttpUtility.UrlEncode(txtZip.Text))
+        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.mapquest.com/maps/map.adp?searchtype=address&country=" & System.Web.HttpUtility.UrlEncode(txtCountry.Text) & "&addtohistory=&searchtab=home&formtype=address&popflag=0&latitude=&longitude=&name=&phone=&level=&cat=&address=" & System.Web.HttpUtility.UrlEncode(txtAddress.Text) & "&city=&state=" & System.Web.HttpUtility.UrlEncode(txtState.Text) & "&zipcode=" & System.Web.HttpUtility.UrlEncode(txtZip.Text)})
     End Sub
 
     Private Sub btnPhone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPhone.Click

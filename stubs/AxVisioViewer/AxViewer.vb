@@ -62,7 +62,12 @@ Public Class AxViewer
     Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
         MyBase.OnDoubleClick(e)
         If Not String.IsNullOrEmpty(m_SRC) AndAlso IO.File.Exists(m_SRC) Then
-            Process.Start(New ProcessStartInfo(m_SRC) With {.UseShellExecute = True})
+            ' Mono's shell execution starts programs only: on Linux xdg-open picks the program.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start(New ProcessStartInfo("xdg-open", """" & m_SRC & """") With {.UseShellExecute = False})
+            Else
+                Process.Start(New ProcessStartInfo(m_SRC) With {.UseShellExecute = True})
+            End If
         End If
     End Sub
 End Class
