@@ -41,7 +41,7 @@ Public Class clsDBConn
                     "Database=" & strDatabase & ";" & _
                     "User Id=" & strUserName & ";" & _
                     "Password=" & strPassword & ";AllowUserVariables=true;" & _
-                    "Compress=" & strCompress & ";"
+                    "Compress=" & strCompress & ";AllowLoadLocalInfile=true;AllowUserVariables=true;"
 
         objSecurity = Nothing
     End Sub

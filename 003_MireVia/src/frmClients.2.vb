@@ -241,7 +241,7 @@ Partial Public Class frmClients
             setColumnWidth(lstTickets)
             lstTickets.EndUpdate()
         Else
-            tbMain.TabPages(1).Enabled = False
+            tbMain.TabPages(3).Enabled = False
 
         End If
 
@@ -326,7 +326,7 @@ Partial Public Class frmClients
             setColumnWidth(lvDocuments)
         lvDocuments.EndUpdate()
         Else
-            tbMain.TabPages(3).Enabled = False
+            tbMain.TabPages(4).Enabled = False
         End If
 
         Dim Pwstring As String
@@ -419,7 +419,7 @@ Partial Public Class frmClients
             setColumnWidth(lvPasswords)
         lvPasswords.EndUpdate()
         Else
-            tbMain.TabPages(4).Enabled = False
+            tbMain.TabPages(1).Enabled = False
         End If
         If g_Permissions.AccessRead(Permissions.Projects) Then
 

@@ -59,7 +59,7 @@ Partial Public Class frmClients
                         tmpstr = SFD.FileName
                     Else
                         tmptemp.ID = CInt(lvDocuments.SelectedItems(0).Tag)
-                        tmpstr = System.Environment.ExpandEnvironmentVariables("%Temp%\" & CInt(lvDocuments.SelectedItems(0).Tag) & "_" & tmpstr)
+                        tmpstr = Path.Combine(System.Environment.ExpandEnvironmentVariables("%Temp%"), CInt(lvDocuments.SelectedItems(0).Tag) & "_" & tmpstr)
                         f = New SHELLEXECUTEINFO()
                         f.cbSize = Marshal.SizeOf(f)
                         f.nShow = 5
@@ -100,7 +100,7 @@ Partial Public Class frmClients
                         AddHandler watchfile.Deleted, AddressOf DeleteFile
                         watchfile.NotifyFilter = IO.NotifyFilters.LastWrite Or IO.NotifyFilters.Size
                         watchfile.IncludeSubdirectories = False
-                        watchfile.Filter = tmpstr.Substring(tmpstr.LastIndexOf("\") + 1)
+                        watchfile.Filter = Path.GetFileName(tmpstr)
                         watchfile.EnableRaisingEvents = True
                         tmptemp.FW = watchfile
                         mTempFiles.Add(tmpstr, tmptemp)
@@ -194,7 +194,7 @@ Partial Public Class frmClients
                         SetClipboardText(lvPasswords.SelectedItems(0).SubItems(1).Text)
                     Case 2
                         Dim tmpURL As String = MakeURL()
-                        If tmpURL.IndexOf(":") > 0 Then System.Diagnostics.Process.Start(tmpURL)
+                        If tmpURL.IndexOf(":") > 0 Then ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = tmpURL})
                     Case 3
                         SetClipboardText(lvPasswords.SelectedItems(0).SubItems(6).Text)
                 End Select
@@ -231,7 +231,7 @@ MenuItem13.Click, MenuItem14.Click, MenuItem16.Click, MenuItem17.Click, MenuItem
                 SetClipboardText(MakeURL())
             Case "Open URL"
                 Dim tmpURL As String = MakeURL()
-                If tmpURL.IndexOf(":") > 0 Then System.Diagnostics.Process.Start(tmpURL)
+                If tmpURL.IndexOf(":") > 0 Then ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = tmpURL})
             Case "Show/Hide Passwords"
                 g_configWindows.Item("ShowPasswords") = Not CBool(g_configWindows.Item("ShowPasswords"))
                 LoadData(m_ClientID)
@@ -260,7 +260,7 @@ MenuItem13.Click, MenuItem14.Click, MenuItem16.Click, MenuItem17.Click, MenuItem
         If frm.ShowDialog(Me) = DialogResult.OK Then
             Dim mQuery As String
             mQuery = "Insert into Passwords (ClientID,LocationID,Title,UserName,URL,Password,Notes,Expiredate) Values("
-            mQuery = mQuery & m_ClientID & "," & CStr(frm.cbxlocation.Items(frm.cbxlocation.SelectedIndex)).Substring(frm.cbxlocation.Text.Length + 1) & ","
+            mQuery = mQuery & m_ClientID & "," & GetIDFromCombo(frm.cbxlocation) & ","
             mQuery = mQuery & CheckString(frm.txtTitle.Text, ",")
             mQuery = mQuery & CheckString(frm.txtUserName.Text, ",")
             mQuery = mQuery & CheckString(frm.txtURL.Text, ",")
@@ -318,7 +318,7 @@ MenuItem13.Click, MenuItem14.Click, MenuItem16.Click, MenuItem17.Click, MenuItem
         If frm.ShowDialog(Me) = DialogResult.OK Then
             Dim mQuery As String
             mQuery = "Update Passwords Set "
-            mQuery &= "LocationID=" & CStr(frm.cbxlocation.Items(frm.cbxlocation.SelectedIndex)).Substring(frm.cbxlocation.Text.Length + 1) & ","
+            mQuery &= "LocationID=" & GetIDFromCombo(frm.cbxlocation) & ","
             mQuery &= "Title=" & CheckString(frm.txtTitle.Text, ",")
             mQuery &= "UserName=" & CheckString(frm.txtUserName.Text, ",")
             mQuery &= "URL=" & CheckString(frm.txtURL.Text, ",")
@@ -340,7 +340,11 @@ MenuItem13.Click, MenuItem14.Click, MenuItem16.Click, MenuItem17.Click, MenuItem
         Dim mFile As String = getFile("Comma Seperated(*.csv)|*.csv")
         If System.IO.File.Exists(mFile) Then
             Dim mSqlCommand As New MySql.Data.MySqlClient.MySqlCommand("SET max_allowed_packet=250000000", objDB.Conn)
-            mSqlCommand.ExecuteNonQuery()
+            Try
+                mSqlCommand.ExecuteNonQuery()
+            Catch ex As MySqlException
+                ' Servers since MySQL 5.1.31 keep the session's max_allowed_packet read-only; the import runs without it.
+            End Try
             Dim mSQL As String
             mSQL = "LOAD DATA LOCAL INFILE '" & MySqlHelper.EscapeString(mFile) & "' IGNORE  INTO TABLE Passwords" & _
             " FIELDS TERMINATED BY ',' ENCLOSED BY '""' LINES TERMINATED BY '\r\n' IGNORE 1 LINES " & _
@@ -360,12 +364,12 @@ MenuItem13.Click, MenuItem14.Click, MenuItem16.Click, MenuItem17.Click, MenuItem
     End Sub
 
     Private Sub btnMapQuest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMapQuest.Click
-        System.Diagnostics.Process.Start("http://www.mapquest.com/maps/map.adp?searchtype=address" _
+        ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.mapquest.com/maps/map.adp?searchtype=address" _
         & "&country=" & HttpUtility.UrlEncode(txtCountry.Text) _
         & "&addtohistory=&searchtab=home&formtype=address&popflag=0&latitude=&longitude=&name=&phone=" _
         & "&level=&cat=&address=" & HttpUtility.UrlEncode(txtAddress1.Text) _
         & "&city=&state=" & HttpUtility.UrlEncode(txtState.Text) _
-        & "&zipcode=" & HttpUtility.UrlEncode(txtZip.Text))
+        & "&zipcode=" & HttpUtility.UrlEncode(txtZip.Text)})
     End Sub
 
     Private Sub tbMain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbMain.SelectedIndexChanged
@@ -406,7 +410,7 @@ MenuItem24.Click, MenuItem25.Click, MenuItem26.Click
     End Sub
 
     Private Sub btnCRM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCRM.Click
-        System.Diagnostics.Process.Start(CStr(g_configOutlook.Item(10)) & HttpUtility.UrlEncode(m_GUID))
+        ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = CStr(g_configOutlook.Item(10)) & HttpUtility.UrlEncode(m_GUID)})
     End Sub
 
     Private Sub btnPhone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPhone.Click

@@ -123,7 +123,8 @@ Module modDBaseHelper
     ''' Stores a file as a client's document and returns its DocumentID, 0 when it fails. A new
     ''' document (DocumentID 0) is inserted; an existing one is written again only when the file's
     ''' time differs from FileDate, the LastEdit it was opened with. FileName Nothing deletes the
-    ''' document and returns 0; an empty FileName changes nothing.
+    ''' document and returns 0; an empty FileName changes nothing. A copy named DocumentID_Filename
+    ''' (frmClients' temp copy) keeps the document's name.
     ''' </summary>
     Friend Function UpdateDocument(ByVal DocumentID As Integer, ByVal FileName As String, ByVal FileDate As Date, ByVal ClientID As Integer) As Integer
         Dim tmpDB As New db
@@ -138,7 +139,7 @@ Module modDBaseHelper
             Dim pData As New MySqlParameter("@Data", MySqlDbType.LongBlob)
             pData.Value = bData
             If DocumentID > 0 Then
-                MySqlHelper.ExecuteNonQuery(OpenConn(tmpDB), "Update documents Set Data=@Data,Filename=@Name,LastEdit=NOW(),Last_User=USER() Where DocumentID=@ID", _
+                MySqlHelper.ExecuteNonQuery(OpenConn(tmpDB), "Update documents Set Data=@Data,Filename=IF(LOWER(@Name)=LOWER(CONCAT(DocumentID,'_',Filename)),Filename,@Name),LastEdit=NOW(),Last_User=USER() Where DocumentID=@ID", _
                                             pData, New MySqlParameter("@Name", Path.GetFileName(FileName)), New MySqlParameter("@ID", DocumentID))
                 Return DocumentID
             End If

@@ -4,8 +4,8 @@ Imports System.Reflection
 Module modFileIO
 
     Friend Function GetFileName(ByVal Path As String) As String
-        If Path.IndexOf("\") > -1 Then
-            Return Path.Substring(Path.LastIndexOf("\"c) + 1)
+        If Path.IndexOfAny("\/".ToCharArray) > -1 Then
+            Return Path.Substring(Path.LastIndexOfAny("\/".ToCharArray) + 1)
         Else
             Return Path
         End If
