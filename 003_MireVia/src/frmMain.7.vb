@@ -221,7 +221,7 @@ Partial Public Class frmMain
 
     Friend Sub OpenWindow_Contacts(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim selectedNode As TreeNode = getSelectedNode(sender, e)
-        Dim ContactID As Integer, AdID As Integer = 0
+        Dim ContactID As Integer = -1, AdID As Integer = 0
         Dim WinName As String
 
 

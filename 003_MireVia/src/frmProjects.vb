@@ -150,9 +150,9 @@ Public Class frmProjects
                     insertSQL = "Insert into Projects (ClientID,Name,Description,Leader,DateDue,Started) Values(" & m_ClientID & ","
                     insertSQL &= CheckString(txtName.Text, ",")
                     insertSQL &= CheckString(txtDescription.Text, ",")
-                    ' Skips the name plus one separator character. For example, a 3-character name
-                    ' gives offset 4, leaving just the UserID.
-                    insertSQL &= CStr(cbxleader.Items(cbxleader.SelectedIndex)).Substring(cbxleader.Text.Length + 1) & ","
+                    ' The UserID follows the CHAR(0) of the item (under Mono the box's Text keeps it, so
+                    ' its length can't be used).
+                    insertSQL &= GetIDFromCombo(cbxleader) & ","
                     ' An untouched picker still equals the m_OrigDueDate baseline, so the due date
                     ' is stored as NOW(), the same as Started. LoadData reads equal due and start
                     ' dates as "not set".
@@ -167,16 +167,16 @@ Public Class frmProjects
                     'Create Ticket
                     insertSQL = "Insert Into tickets (ClientID,ProjectID,StartedDate,ContactDate,UpdateDate,RequestorEmail,CCEmail,Subject,Priority,Status,UserID) Values("
                     insertSQL &= m_ClientID & "," & m_projectID & ",Now(),Now(),Now(),"
-                    insertSQL &= CheckString(getUserEmail(CInt(CStr(cbxleader.Items(cbxleader.SelectedIndex)).Substring(cbxleader.Text.Length + 1))), ",'',")
+                    insertSQL &= CheckString(getUserEmail(CInt(GetIDFromCombo(cbxleader))), ",'',")
                     insertSQL &= CheckString("Project: " & txtName.Text, ",")
                     'Priority High, Open
                     insertSQL &= "10,2,"
-                    insertSQL &= CStr(cbxleader.Items(cbxleader.SelectedIndex)).Substring(cbxleader.Text.Length + 1) & ");"
+                    insertSQL &= GetIDFromCombo(cbxleader) & ");"
                     m_ticketID = objDB.ExecuteSQLL(insertSQL)
                     'Data
                     insertSQL = "INSERT INTO ticketdata (TicketID,DataType,Data,Attachment,Address,UserID) Values ("
-                    insertSQL &= m_ticketID & ",1," & CheckString(txtDescription.Text, ",") & "''," & CheckString(getUserEmail(CInt(CStr(cbxleader.Items(cbxleader.SelectedIndex)).Substring(cbxleader.Text.Length + 1))), ",")
-                    insertSQL &= CStr(cbxleader.Items(cbxleader.SelectedIndex)).Substring(cbxleader.Text.Length + 1) & ");"
+                    insertSQL &= m_ticketID & ",1," & CheckString(txtDescription.Text, ",") & "''," & CheckString(getUserEmail(CInt(GetIDFromCombo(cbxleader))), ",")
+                    insertSQL &= GetIDFromCombo(cbxleader) & ");"
                     objDB.Execute(insertSQL)
                     saveSQL = "Update Projects set TicketID=" & m_ticketID & " Where ProjectID=" & m_projectID
                     objDB.Execute(saveSQL)
@@ -186,14 +186,14 @@ Public Class frmProjects
                     saveSQL = "Update Projects Set "
                     saveSQL &= "Name=" & CheckString(txtName.Text, ",")
                     saveSQL &= "Description=" & CheckString(txtDescription.Text, ",")
-                    saveSQL &= "Leader=" & CStr(cbxleader.Items(cbxleader.SelectedIndex)).Substring(cbxleader.Text.Length + 1) & ","
+                    saveSQL &= "Leader=" & GetIDFromCombo(cbxleader) & ","
                     saveSQL &= "DateDue=" & CheckString(txtDueDate.Value.Date.ToString("yyyy-MM-dd HH:mm:ss"), " ")
                     saveSQL &= " Where ProjectID=" & m_projectID
                     objDB.Execute(saveSQL)
                     ' The ticket owner is only changed when the leader differs from the one
                     ' loaded.
-                    If CInt(CStr(cbxleader.Items(cbxleader.SelectedIndex)).Substring(cbxleader.Text.Length + 1)) <> m_leaderID Then
-                        saveSQL = "Update Tickets set UserID=" & CStr(cbxleader.Items(cbxleader.SelectedIndex)).Substring(cbxleader.Text.Length + 1).ToString & " Where TicketID=" & m_ticketID
+                    If CInt(GetIDFromCombo(cbxleader)) <> m_leaderID Then
+                        saveSQL = "Update Tickets set UserID=" & GetIDFromCombo(cbxleader).ToString & " Where TicketID=" & m_ticketID
                         objDB.Execute(saveSQL)
                     End If
                 End If
