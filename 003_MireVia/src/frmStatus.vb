@@ -67,9 +67,9 @@ Public Class frmStatus
             s = Nothing
             ' Rows are counted per 600 pixels of total gauge width, a started row being a row. For
             ' example, gauges totalling 900 give a height of 2*75+27 = 177 and a width of 600+7 =
-            ' 607; none give one empty row. Both are then snapped again by Form1_Resize.
+            ' 607; none give one empty row a gauge wide. Both are then snapped again by Form1_Resize.
             Me.Height = (l \ 600 + 1) * 75 + 27
-            Me.Width = Math.Min(600, l) + 7
+            Me.Width = Math.Min(600, Math.Max(75, l)) + 7
         Catch
             ' s is still Nothing when opening the file was what failed.
             If s IsNot Nothing Then s.Close()
