@@ -113,6 +113,32 @@ Public Class ComputerWindowTests
     End Sub
 
     <Fact>
+    Public Sub AUsersOrAFolderStartupItemIsNamedWhereTheAgentFindsIt()
+        Dim intComputer As Integer = NewComputer(1)
+        Dim intUser As Integer = Insert("Insert Into autostartupdefs (Name,LType,Location,RemoveMethod) Values(@n,1,'Software\\Run\\',2)", P("@n", "A users " & strTag))
+        Dim intFolder As Integer = Insert("Insert Into autostartupdefs (Name,LType,Location,RemoveMethod) Values(@n,4,'C:\\Startup\\',4)", P("@n", "B folder " & strTag))
+        Sql("Insert Into autostartup (ComputerID,AutoDefID,Name,`Value`,Filename) Values(@id,@u,'S-1-5-21-|-Agent','C:\\a.exe','C:\\a.exe'),(@id,@f,'b.vbs','C:\\Startup\\b.vbs','C:\\Startup\\b.vbs')",
+            P("@id", intComputer), P("@u", intUser), P("@f", intFolder))
+        Dim frm As frmOutput = OpenComputer(intComputer)
+        frm.selectTab("Startup")
+        Dim mnu As ContextMenu = frm.lstStartup.ContextMenu
+
+        ' Remove method 2 offers ending the process; a folder's script (method 4) is deleted at the next boot.
+        frm.lstStartup.Items(0).Selected = True
+        Assert.True(mnu.MenuItems(5).DefaultItem And Not mnu.MenuItems(7).Enabled)
+        mnu.MenuItems(5).PerformClick()
+        frm.lstStartup.Items(0).Selected = False
+        frm.lstStartup.Items(1).Selected = True
+        Assert.True(mnu.MenuItems(7).DefaultItem And mnu.MenuItems(7).Enabled And Not mnu.MenuItems(3).Enabled)
+        mnu.MenuItems(7).PerformClick()
+
+        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset("Server=127.0.0.1;Database=evvalin;User Id=root;Password=password",
+            "Select Command,Parameters From commands Where ComputerID=@id Order By CmdID", P("@id", intComputer)).Tables(0).Rows
+        Assert.Equal({"27", "3|HKUU\S-1-5-21\Software\Run\Agent", "28", "C:\Startup\b.vbs"},
+                     rows.Cast(Of DataRow).SelectMany(Function(r) r.ItemArray.Select(Function(v) v.ToString)).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub TheStatusReadsOfflineWhenTheLastContactIsOld()
         Dim frm As frmOutput = OpenComputer(NewComputer(120))
         Dim dtUntil As Date = Now.AddSeconds(5)
