@@ -40,7 +40,7 @@ Public Class clsDBConn
                     "Port=" & intPort & ";" & _
                     "Database=" & strDatabase & ";" & _
                     "User Id=" & strUserName & ";" & _
-                    "Password=" & strPassword & ";AllowUserVariables=true;" & _
+                    "Password=" & strPassword & ";" & _
                     "Compress=" & strCompress & ";AllowLoadLocalInfile=true;AllowUserVariables=true;"
 
         objSecurity = Nothing
