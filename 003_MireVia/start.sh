@@ -14,6 +14,8 @@ if ! curl -s -o /dev/null http://127.0.0.1:8070/Version/version.asp; then
   sleep 1
 fi
 export TEMP="${TEMP:-/tmp}" MONO_IOMAP=all
+# Microsoft Sans Serif drawn with Liberation Sans; Mono's event log store (the agent wizard lists its logs).
+export FONTCONFIG_FILE="$PWD/003_MireVia/fonts.conf" MONO_EVENTLOG_TYPE="local:${TEMP}/evvalin-eventlog"
 # Windows reads the names of variables in any case; the code also writes %Temp% and %temp%.
 export Temp="$TEMP" temp="$TEMP"
 exec mono 003_MireVia/src/bin/Debug/net48/MireVia.exe
