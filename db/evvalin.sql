@@ -911,7 +911,7 @@ CREATE TRIGGER passwords_bi BEFORE INSERT ON passwords FOR EACH ROW SET NEW.Last
 CREATE TRIGGER passwords_bu BEFORE UPDATE ON passwords FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
 CREATE TRIGGER projects_bi BEFORE INSERT ON projects FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
 CREATE TRIGGER projects_bu BEFORE UPDATE ON projects FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
-CREATE TRIGGER users_bi BEFORE INSERT ON users FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
+CREATE TRIGGER users_bi BEFORE INSERT ON users FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = IFNULL(NEW.Last_Date, NOW())//
 CREATE TRIGGER users_bu BEFORE UPDATE ON users FOR EACH ROW SET NEW.Last_User = USER(), NEW.Last_Date = NOW()//
 CREATE TRIGGER documents_bi BEFORE INSERT ON documents FOR EACH ROW SET NEW.Last_User = USER(), NEW.LastEdit = NOW()//
 CREATE TRIGGER documents_bu BEFORE UPDATE ON documents FOR EACH ROW SET NEW.Last_User = USER(), NEW.LastEdit = NOW()//

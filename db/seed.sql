@@ -52,10 +52,11 @@ INSERT INTO smartattributenames (AttributeID, Name) VALUES (1, 'Raw Read Error R
   (12, 'Power Cycle Count'), (194, 'Temperature'), (197, 'Current Pending Sectors');
 
 -- The administrator: every permission, all clients; password 'admin' (AES_ENCRYPT(pw, UserID)).
--- The users_ai trigger adds its users_extend row.
-INSERT INTO users (UserID, ClientID, Name, Password, Email, Permissions, Flags, TicketLevel,
+-- The users_ai trigger adds its users_extend row. Its permissions were set long ago (Last_Date):
+-- the control center reloads permissions only 45 s after a change.
+INSERT INTO users (UserID, ClientID, Name, Password, Email, Permissions, Last_Date, Flags, TicketLevel,
   OpenTickets, NewTickets, Secondary, CommandLevel, Manager, AuditLevel, TicketRouter)
-VALUES (1, '0,', 'Admin', AES_ENCRYPT('admin', 1), 'admin@localhost', REPEAT('F', 100), 1, 9,
+VALUES (1, '0,', 'Admin', AES_ENCRYPT('admin', 1), 'admin@localhost', REPEAT('F', 100), '2000-01-01', 1, 9,
   50, 50, '0,', 9, 1, 9, 1);
 
 -- The permission group a new user starts from (frmUsers): read everything, work tickets and
