@@ -18,4 +18,6 @@ export TEMP="${TEMP:-/tmp}" MONO_IOMAP=all
 export FONTCONFIG_FILE="$PWD/003_MireVia/fonts.conf" MONO_EVENTLOG_TYPE="local:${TEMP}/evvalin-eventlog"
 # Windows reads the names of variables in any case; the code also writes %Temp% and %temp%.
 export Temp="$TEMP" temp="$TEMP"
+# Mono's file dialogs open in ~/Desktop and stop at a message when it is missing.
+mkdir -p "$HOME/Desktop"
 exec mono 003_MireVia/src/bin/Debug/net48/MireVia.exe

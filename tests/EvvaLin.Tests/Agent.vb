@@ -4,6 +4,9 @@ Imports System.Security.Cryptography
 Imports System.Text
 Imports MySql.Data.MySqlClient
 
+' The tests read list positions that other tests' new rows would move.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' A computer of the tests' own (own client and location) that talks to the served
 ''' Dataserver.aspx as an agent does, and the database calls that set up and check rows.
