@@ -122,7 +122,7 @@ Partial Public Class frmAgentWizard
     ''' </summary>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
-            Process.Start("http://www.mibdepot.com/cgi-bin/xsearch_index3.cgi")
+            LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.mibdepot.com/cgi-bin/xsearch_index3.cgi"})
         Catch ex As Exception
         End Try
     End Sub

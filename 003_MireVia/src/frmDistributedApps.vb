@@ -103,7 +103,7 @@ Public Class frmDistributedApps
     End Sub
 
     Private Sub lnkSwitchSite_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkSwitchSite.LinkClicked
-        System.Diagnostics.Process.Start("http://www.msfn.org/board/index.php?s=c5796be6f1dbe3841dca0c88e53a8842&showtopic=12657")
+        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.msfn.org/board/index.php?s=c5796be6f1dbe3841dca0c88e53a8842&showtopic=12657"})
     End Sub
 
     Private Sub btnFileBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFileBrowse.Click

@@ -58,7 +58,7 @@ Partial Public Class frmMain
 
     Private Sub MenuItem54_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem54.Click
         ' The guide is opened from the WksInstall folder under the configured LTShare path.
-        Process.Start(g_LTConfig("LTShare").ToString & "\WksInstall\SystemGuide.doc")
+        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = g_LTConfig("LTShare").ToString & "\WksInstall\SystemGuide.doc"})
     End Sub
 
     Private Sub MenuItem55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem55.Click
@@ -71,7 +71,7 @@ Partial Public Class frmMain
         objMenu = CType(sender, MenuItem)
         ' The text after the ChrW(0) separator is the target to start. If there is no separator,
         ' IndexOf returns -1, so the whole text is used.
-        Process.Start(objMenu.Text.Substring(objMenu.Text.IndexOf(ChrW(0)) + 1))
+        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = objMenu.Text.Substring(objMenu.Text.IndexOf(ChrW(0)) + 1)})
     End Sub
 
     ''' <summary>

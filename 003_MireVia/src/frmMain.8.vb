@@ -122,7 +122,7 @@ Partial Public Class frmMain
         If strAddress = "" Then
             MsgBox("No address is known for the router at " & node.Text & ".", MsgBoxStyle.Information)
         Else
-            Process.Start(New ProcessStartInfo("http://" & strAddress & ":" & strPort & "/") With {.UseShellExecute = True})
+            LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://" & strAddress & ":" & strPort & "/"})
         End If
     End Sub
 

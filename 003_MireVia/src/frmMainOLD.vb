@@ -87,12 +87,12 @@ Partial Public Class frmMain
                                             ' The node's Tag holds the link target, which is
                                             ' started with whatever handler the system has for
                                             ' it.
-                                            System.Diagnostics.Process.Start(tmpNode.Tag)
+                                            LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = tmpNode.Tag})
                                     End Select
                                 Case 4
                                     Select Case tmpNode.Parent.Parent.Text 'should be links
                                         Case "Links"
-                                            System.Diagnostics.Process.Start(tmpNode.Tag)
+                                            LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = tmpNode.Tag})
                                     End Select
                             End Select
                         Case "Admin"

@@ -297,7 +297,7 @@ Partial Public Class frmOutput
     Private Sub txtCEmail_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCEmail.DoubleClick
         If txtCEmail.Text.Trim = "" Then Exit Sub
         Try
-            Process.Start(New ProcessStartInfo("mailto:" & txtCEmail.Text.Trim) With {.UseShellExecute = True})
+            LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "mailto:" & txtCEmail.Text.Trim})
         Catch ex As Exception
             MsgBox("Unable to start a new mail to " & txtCEmail.Text & ". " & ex.Message, MsgBoxStyle.Exclamation)
         End Try

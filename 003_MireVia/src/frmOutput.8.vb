@@ -93,7 +93,7 @@ Partial Public Class frmOutput
     Private Sub txtRouterAddress_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRouterAddress.DoubleClick
         ' The port comes from the location's RouterPort, with "-9999" passed as the fallback.
         ' A non-numeric LocationID becomes 0 through Val.
-        Process.Start("http://" & txtRouterAddress.Text & ":" & objDB.GetValue("Select RouterPort from locations where LocationID=" & CLng(Val(computersHash.Item("LocationID").ToString)), "-9999"))
+        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://" & txtRouterAddress.Text & ":" & objDB.GetValue("Select RouterPort from locations where LocationID=" & CLng(Val(computersHash.Item("LocationID").ToString)), "-9999")})
     End Sub
     Private Sub lst_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lstUSB.ColumnClick, lstSound.ColumnClick, lstSCSI.ColumnClick, lstSmart.ColumnClick, lstModems.ColumnClick, lstCommands.ColumnClick, lstLogsApps.ColumnClick, lstLogsOther.ColumnClick, lstLogsUpdate.ColumnClick, lstLogsSyslog.ColumnClick, lstLogsSystem.ColumnClick, lstLogsSecurity.ColumnClick
         modUtil.SetListViewSorter(sender, e)
@@ -166,7 +166,7 @@ Partial Public Class frmOutput
     Private Sub lstStartup_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstStartup.DoubleClick
         Dim lstStartup As ListView = CType(sender, ListView)
         If lstStartup.SelectedItems.Count > 0 Then
-            Process.Start("http://www.google.com/custom?q=" & HttpUtility.UrlEncode(lstStartup.SelectedItems(0).SubItems(2).Text))
+            LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.google.com/custom?q=" & HttpUtility.UrlEncode(lstStartup.SelectedItems(0).SubItems(2).Text)})
         End If
     End Sub
     Private Sub lstDrives_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstDrives.SelectedIndexChanged
@@ -300,13 +300,13 @@ Partial Public Class frmOutput
     Private Sub lstProcesses_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstProcesses.DoubleClick
         Dim lst As ListView = CType(sender, ListView)
         If lst.SelectedItems.Count > 0 Then
-            Process.Start("http://search.freefind.com/find.html?pageid=r&id=6940792&mode=ALL&n=0&query=" & HttpUtility.UrlEncode(lst.SelectedItems(0).Text))
+            LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://search.freefind.com/find.html?pageid=r&id=6940792&mode=ALL&n=0&query=" & HttpUtility.UrlEncode(lst.SelectedItems(0).Text)})
         End If
     End Sub
     Private Sub lstProcessDetails_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstProcessDetails.DoubleClick
         Dim lst As ListView = CType(sender, ListView)
         If lst.SelectedItems.Count > 0 Then
-            Process.Start("http://www.google.com/custom?domains=windll.com&q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).Text) & "&sitesearch=windll.com")
+            LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.google.com/custom?domains=windll.com&q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).Text) & "&sitesearch=windll.com"})
         End If
     End Sub
     Private Sub lstDrives_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstDrives.MouseDown
@@ -351,7 +351,7 @@ Partial Public Class frmOutput
     Private Sub txtBiosMFG_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBiosMFG.DoubleClick
         Dim bioMfg As TextBox = CType(sender, TextBox)
         ' "+%2BBIOS" adds the term "+BIOS" to the query.
-        Process.Start("http://www.google.com/search?q=" & HttpUtility.UrlEncode(bioMfg.Text) & "+%2BBIOS")
+        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.google.com/search?q=" & HttpUtility.UrlEncode(bioMfg.Text) & "+%2BBIOS"})
     End Sub
     Private Sub txtBiosMFG_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBiosMFG.MouseEnter
         Dim bioMfg As TextBox = CType(sender, TextBox)
@@ -370,9 +370,9 @@ Partial Public Class frmOutput
                 ' For NICs the second column is searched, and for the other lists the first
                 ' column. "+%2BDRIVER" adds the term "+DRIVER" to the query.
                 Case "lstNic"
-                    Process.Start("http://www.google.com/search?q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(1).Text) & "+%2BDRIVER")
+                    LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.google.com/search?q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(1).Text) & "+%2BDRIVER"})
                 Case Else
-                    Process.Start("http://www.google.com/search?q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(0).Text) & "+%2BDRIVER")
+                    LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.google.com/search?q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(0).Text) & "+%2BDRIVER"})
             End Select
         End If
     End Sub
@@ -447,9 +447,9 @@ Partial Public Class frmOutput
                     ' Column 3 runs a plain web search on its text. Any other column looks up
                     ' the event by the id in column 4 and the source in column 1.
                     If intColumnIndex = 3 Then
-                        Process.Start("http://www.google.com/search?q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(3).Text))
+                        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.google.com/search?q=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(3).Text)})
                     Else
-                        Process.Start("http://www.eventid.net/display.asp?eventid=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(4).Text) & "&source=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(1).Text))
+                        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "http://www.eventid.net/display.asp?eventid=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(4).Text) & "&source=" & HttpUtility.UrlEncode(lst.SelectedItems(0).SubItems(1).Text)})
                     End If
                     logclick = -1
                 Else 'single click

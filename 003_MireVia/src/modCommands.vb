@@ -88,7 +88,7 @@ Module modCommands
                     Next
                 Case "Connect"
                     If lv IsNot Nothing AndAlso lv.SelectedItems.Count > 0 Then
-                        Process.Start(New ProcessStartInfo(PortURL(lv.SelectedItems(0).Tag.ToString, CInt(Val(lv.SelectedItems(0).Text)))) With {.UseShellExecute = True})
+                        LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = PortURL(lv.SelectedItems(0).Tag.ToString, CInt(Val(lv.SelectedItems(0).Text)))})
                     End If
                 Case Else
                     Dim node As TreeNode = objFrmMain.getSelectedNode(sender, e)
@@ -97,7 +97,7 @@ Module modCommands
                     ElseIf node IsNot Nothing Then
                         ' The contacts' menu: a new e-mail to the selected contact.
                         Dim strEmail As String = GetParamValue(objdb, "Select Email From contacts Where ContactID=@ID", "", New MySqlParameter("@ID", CInt(node.Tag)))
-                        If strEmail <> "" Then Process.Start(New ProcessStartInfo("mailto:" & strEmail) With {.UseShellExecute = True})
+                        If strEmail <> "" Then LibWrap.ShellExecuteEX(New SHELLEXECUTEINFO With {.lpFile = "mailto:" & strEmail})
                     End If
             End Select
             RefreshList(ctl)
