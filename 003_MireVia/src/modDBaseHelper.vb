@@ -13,7 +13,7 @@ Module modDBaseHelper
     ''' argument changes nothing.
     ''' </summary>
     Friend Function CheckString(ByVal Value As Object, ByVal Suffix As String, Optional ByVal Flag As Boolean = True) As String
-        Return "'" & MySqlHelper.EscapeString(CStr(Value)) & "'" & Suffix
+        Return "'" & MySqlHelper.EscapeString(If(CStr(Value), "")) & "'" & Suffix
     End Function
 
     ''' <summary>The connection of objdb, opened the way db.vb opens it.</summary>
