@@ -129,4 +129,13 @@ Public Module Behind
         End Using
     End Function
 
+    ''' <summary>Runs an Insert as root and returns the new row's ID.</summary>
+    Public Function Insert(ByVal Text As String, ParamArray Parameters() As MySqlParameter) As Integer
+        Return CInt(Sql(Text & "; Select LAST_INSERT_ID()", Parameters))
+    End Function
+
+    Public Function P(ByVal Name As String, ByVal Value As Object) As MySqlParameter
+        Return New MySqlParameter(Name, Value)
+    End Function
+
 End Module

@@ -23,10 +23,6 @@ Public Class ClientWindowTests
         IO.Directory.Delete(strFolder, True)
     End Sub
 
-    Private Function Insert(ByVal Text As String, ParamArray Parameters() As MySqlParameter) As Integer
-        Return CInt(Sql(Text & "; Select LAST_INSERT_ID()", Parameters))
-    End Function
-
     Private Function Value(ByVal Text As String, ByVal ID As Integer) As Object
         Return Sql(Text, New MySqlParameter("@id", ID))
     End Function

@@ -13,14 +13,6 @@ Public Class ComputerWindowTests
         Behind.CloseMain()
     End Sub
 
-    Private Shared Function Insert(ByVal Text As String, ParamArray Parameters() As MySqlParameter) As Integer
-        Return CInt(Sql(Text & "; Select LAST_INSERT_ID()", Parameters))
-    End Function
-
-    Private Shared Function P(ByVal Name As String, ByVal Value As Object) As MySqlParameter
-        Return New MySqlParameter(Name, Value)
-    End Function
-
     ''' <summary>
     ''' A computer of its own client and location, last heard from MinutesAgo minutes ago.
     ''' </summary>

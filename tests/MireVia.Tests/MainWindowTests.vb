@@ -13,10 +13,6 @@ Public Class MainWindowTests
         Behind.CloseMain()
     End Sub
 
-    Private Function Insert(ByVal Text As String, ParamArray Parameters() As MySqlParameter) As Integer
-        Return CInt(Sql(Text & "; Select LAST_INSERT_ID()", Parameters))
-    End Function
-
     Private Function NewClient(ByVal Name As String) As Integer
         Return Insert("Insert Into clients (Name) Values(@n)", New MySqlParameter("@n", Name))
     End Function

@@ -15,14 +15,6 @@ Public Class ManagementWindowTests
         Behind.CloseMain()
     End Sub
 
-    Private Shared Function Insert(ByVal Text As String, ParamArray Parameters() As MySqlParameter) As Integer
-        Return CInt(Sql(Text & "; Select LAST_INSERT_ID()", Parameters))
-    End Function
-
-    Private Shared Function P(ByVal Name As String, ByVal Value As Object) As MySqlParameter
-        Return New MySqlParameter(Name, Value)
-    End Function
-
     ''' <summary>A computer of its own client and location; returns its ID, and the client's.</summary>
     Private Function NewComputer(ByRef ClientID As Integer) As Integer
         ClientID = Insert("Insert Into clients (Name) Values(@n)", P("@n", "Mgmt " & strTag))

@@ -19,14 +19,6 @@ Public Class TicketWindowTests
         Behind.CloseMain()
     End Sub
 
-    Private Function Insert(ByVal Text As String, ParamArray Parameters() As MySqlParameter) As Integer
-        Return CInt(Sql(Text & "; Select LAST_INSERT_ID()", Parameters))
-    End Function
-
-    Private Shared Function P(ByVal Name As String, ByVal Value As Object) As MySqlParameter
-        Return New MySqlParameter(Name, Value)
-    End Function
-
     ''' <summary>
     ''' A client with a computer, a technician limited to it at ticket level 1 (no supervisor, no
     ''' router) and a second technician; set up as the first.
