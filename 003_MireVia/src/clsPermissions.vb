@@ -14,7 +14,7 @@ Friend Class clsPermissions
     Private m_TicketRouter, m_Supervisor, m_LogoutReport As Boolean
 
     Public Sub New(ByVal UserName As String, ByRef objdb As db)
-        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset(modDBaseHelper.OpenConn(objdb), _
+        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset(objdb.OpenConn(), _
             "Select UserID,ClientID,Secondary,Permissions,NewTickets,TicketLevel,CommandLevel,AuditLevel,TicketRouter,Manager,LogoutReport From users Where Name=@Name", _
             New MySqlParameter("@Name", If(UserName, ""))).Tables(0).Rows
         If rows.Count = 0 Then Exit Sub

@@ -593,7 +593,8 @@ Friend Class db
         End Try
     End Sub
 
-    Private Function OpenConn() As MySqlConnection
+    ''' <summary>The connection, opened (and made first where there is none).</summary>
+    Friend Function OpenConn() As MySqlConnection
         If m_dbConn Is Nothing Then
             m_dbConn = New MySqlConnection(g_dbConn.Conn)
         End If

@@ -24,10 +24,10 @@ Module modCommands
             Dim prm() As MySqlParameter = {New MySqlParameter("@ComputerID", ComputerID), New MySqlParameter("@Command", Command), New MySqlParameter("@Parameters", If(Parameters, "")), _
                                            New MySqlParameter("@Status", Status), New MySqlParameter("@Output", If(Output, "")), New MySqlParameter("@FastTalk", If(FastTalk, 1, 0)), New MySqlParameter("@CmdID", CmdID)}
             If CmdID > 0 Then
-                MySqlHelper.ExecuteNonQuery(OpenConn(objdb), "Update commands Set ComputerID=@ComputerID,Command=@Command,Parameters=@Parameters,Status=@Status,Output=@Output,fasttalk=@FastTalk Where CmdID=@CmdID", prm)
+                MySqlHelper.ExecuteNonQuery(objdb.OpenConn(), "Update commands Set ComputerID=@ComputerID,Command=@Command,Parameters=@Parameters,Status=@Status,Output=@Output,fasttalk=@FastTalk Where CmdID=@CmdID", prm)
                 Return CmdID
             End If
-            Using cmd As New MySqlCommand("Insert Into commands (ComputerID,Command,Parameters,Status,Output,fasttalk) Values(@ComputerID,@Command,@Parameters,@Status,@Output,@FastTalk)", OpenConn(objdb))
+            Using cmd As New MySqlCommand("Insert Into commands (ComputerID,Command,Parameters,Status,Output,fasttalk) Values(@ComputerID,@Command,@Parameters,@Status,@Output,@FastTalk)", objdb.OpenConn())
                 cmd.Parameters.AddRange(prm)
                 cmd.ExecuteNonQuery()
                 Return CInt(cmd.LastInsertedId)
@@ -70,7 +70,7 @@ Module modCommands
                     Next
                 Case "Create Ticket"
                     For Each id As Integer In SelectedTags(lv)
-                        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset(OpenConn(objdb), "Select alerts.ComputerID,IFNULL(computers.ClientID,0),alerts.Source,alerts.Message From alerts Left Join computers On computers.ComputerID=alerts.ComputerID Where AlertID=@ID", New MySqlParameter("@ID", id)).Tables(0).Rows
+                        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset(objdb.OpenConn(), "Select alerts.ComputerID,IFNULL(computers.ClientID,0),alerts.Source,alerts.Message From alerts Left Join computers On computers.ComputerID=alerts.ComputerID Where AlertID=@ID", New MySqlParameter("@ID", id)).Tables(0).Rows
                         If rows.Count = 0 Then Continue For
                         Dim r As DataRow = rows(0)
                         Dim intTicketID As Integer = modTicket.CreateTicket(CInt(r(1)), CInt(r(0)), 0, "", "", Left(r(2).ToString & ": " & r(3).ToString, 100), 10, objdb.Conn, 1, 0)
@@ -113,10 +113,10 @@ Module modCommands
     ''' computer of the node, or to every computer of the location or client node.
     ''' </summary>
     Private Sub SendCustomCommand(ByVal CustomID As Integer, ByVal node As TreeNode, ByVal objdb As db)
-        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset(OpenConn(objdb), "Select Command,Parameters From customcommands Where ID=@ID", New MySqlParameter("@ID", CustomID)).Tables(0).Rows
+        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset(objdb.OpenConn(), "Select Command,Parameters From customcommands Where ID=@ID", New MySqlParameter("@ID", CustomID)).Tables(0).Rows
         If rows.Count = 0 Then Exit Sub
         Dim strColumn As String = Choose(Math.Min(Math.Max(node.Level, 1), 3), "ClientID", "LocationID", "ComputerID").ToString
-        For Each r As DataRow In MySqlHelper.ExecuteDataset(OpenConn(objdb), "Select ComputerID From computers Where " & strColumn & "=@ID", New MySqlParameter("@ID", CInt(node.Tag))).Tables(0).Rows
+        For Each r As DataRow In MySqlHelper.ExecuteDataset(objdb.OpenConn(), "Select ComputerID From computers Where " & strColumn & "=@ID", New MySqlParameter("@ID", CInt(node.Tag))).Tables(0).Rows
             sendCommand(CInt(r(0)), CustomID, rows(0)(0).ToString & "!!!" & rows(0)(1).ToString, -1, False, 0, "")
         Next
     End Sub
@@ -132,7 +132,7 @@ Module modCommands
     End Function
 
     Private Sub Execute(ByVal objdb As db, ByVal SQL As String, ByVal ParamArray Params() As MySqlParameter)
-        MySqlHelper.ExecuteNonQuery(OpenConn(objdb), SQL, Params)
+        MySqlHelper.ExecuteNonQuery(objdb.OpenConn(), SQL, Params)
     End Sub
 
     Private Function SelectedTags(ByVal lv As ListView) As List(Of Integer)

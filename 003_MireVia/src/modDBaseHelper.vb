@@ -16,13 +16,6 @@ Module modDBaseHelper
         Return "'" & MySqlHelper.EscapeString(If(CStr(Value), "")) & "'" & Suffix
     End Function
 
-    ''' <summary>The connection of objdb, opened the way db.vb opens it.</summary>
-    Friend Function OpenConn(ByVal objdb As db) As MySqlConnection
-        If objdb.Conn Is Nothing Then objdb.Conn = New MySqlConnection(g_dbConn.Conn)
-        If objdb.Conn.State = ConnectionState.Closed Then objdb.Conn.Open()
-        Return objdb.Conn
-    End Function
-
     ''' <summary>
     ''' The first column of the first row of a query whose values are parameters, or NotFound for no
     ''' row, NULL or an error. Without objdb a connection is opened for the query and closed.
@@ -30,7 +23,7 @@ Module modDBaseHelper
     Friend Function GetParamValue(ByVal objdb As db, ByVal SQL As String, ByVal NotFound As String, ByVal ParamArray Params() As MySqlParameter) As String
         Dim tmpDB As db = If(objdb, New db)
         Try
-            Dim result As Object = MySqlHelper.ExecuteScalar(OpenConn(tmpDB), SQL, Params)
+            Dim result As Object = MySqlHelper.ExecuteScalar(tmpDB.OpenConn(), SQL, Params)
             If result Is Nothing OrElse IsDBNull(result) Then Return NotFound
             Return result.ToString
         Catch ex As Exception
@@ -44,7 +37,7 @@ Module modDBaseHelper
     Private Function GetParamRows(ByVal objdb As db, ByVal SQL As String, ByVal ParamArray Params() As MySqlParameter) As DataRowCollection
         Dim tmpDB As db = If(objdb, New db)
         Try
-            Return MySqlHelper.ExecuteDataset(OpenConn(tmpDB), SQL, Params).Tables(0).Rows
+            Return MySqlHelper.ExecuteDataset(tmpDB.OpenConn(), SQL, Params).Tables(0).Rows
         Finally
             If objdb Is Nothing Then tmpDB.Close()
         End Try
@@ -130,7 +123,7 @@ Module modDBaseHelper
         Dim tmpDB As New db
         Try
             If FileName Is Nothing Then
-                MySqlHelper.ExecuteNonQuery(OpenConn(tmpDB), "Delete From documents Where DocumentID=@ID", New MySqlParameter("@ID", DocumentID))
+                MySqlHelper.ExecuteNonQuery(tmpDB.OpenConn(), "Delete From documents Where DocumentID=@ID", New MySqlParameter("@ID", DocumentID))
                 Return 0
             End If
             If FileName = "" OrElse Not File.Exists(FileName) Then Return DocumentID
@@ -139,11 +132,11 @@ Module modDBaseHelper
             Dim pData As New MySqlParameter("@Data", MySqlDbType.LongBlob)
             pData.Value = bData
             If DocumentID > 0 Then
-                MySqlHelper.ExecuteNonQuery(OpenConn(tmpDB), "Update documents Set Data=@Data,Filename=IF(LOWER(@Name)=LOWER(CONCAT(DocumentID,'_',Filename)),Filename,@Name),LastEdit=NOW(),Last_User=USER() Where DocumentID=@ID", _
+                MySqlHelper.ExecuteNonQuery(tmpDB.OpenConn(), "Update documents Set Data=@Data,Filename=IF(LOWER(@Name)=LOWER(CONCAT(DocumentID,'_',Filename)),Filename,@Name),LastEdit=NOW(),Last_User=USER() Where DocumentID=@ID", _
                                             pData, New MySqlParameter("@Name", Path.GetFileName(FileName)), New MySqlParameter("@ID", DocumentID))
                 Return DocumentID
             End If
-            Using cmd As New MySqlCommand("Insert Into documents (ClientID,Filename,Data,LastEdit,Last_User) Values(@ClientID,@Name,@Data,NOW(),USER())", OpenConn(tmpDB))
+            Using cmd As New MySqlCommand("Insert Into documents (ClientID,Filename,Data,LastEdit,Last_User) Values(@ClientID,@Name,@Data,NOW(),USER())", tmpDB.OpenConn())
                 cmd.Parameters.Add(pData)
                 cmd.Parameters.AddWithValue("@ClientID", ClientID)
                 cmd.Parameters.AddWithValue("@Name", Path.GetFileName(FileName))
@@ -165,7 +158,7 @@ Module modDBaseHelper
     Friend Function SaveFileFromSql(ByVal FileName As String, ByVal SQL As String) As Boolean
         Dim tmpDB As New db
         Try
-            Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset(OpenConn(tmpDB), SQL).Tables(0).Rows
+            Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset(tmpDB.OpenConn(), SQL).Tables(0).Rows
             If rows.Count = 0 OrElse IsDBNull(rows(0)(0)) Then Return False
             Dim bData() As Byte = CType(rows(0)(0), Byte())
             Using fs As New FileStream(FileName, FileMode.Create, FileAccess.Write)
