@@ -59,7 +59,7 @@ Module modCommands
                 Case "Clear Messages"
                     Execute(objdb, "Update users_extend Set Messages='' Where UserID=@ID", New MySqlParameter("@ID", g_Permissions.UserID))
                 Case "Delete Alert", "Delete All"
-                    For Each id As Integer In If(mnu.Text = "Delete All", AllTags(lv), SelectedTags(lv))
+                    For Each id As Integer In SelectedTags(lv, mnu.Text = "Delete All")
                         Execute(objdb, "Delete From alerts Where AlertID=@ID", New MySqlParameter("@ID", id))
                     Next
                 Case "Ignore Alert"
@@ -135,20 +135,11 @@ Module modCommands
         MySqlHelper.ExecuteNonQuery(objdb.OpenConn(), SQL, Params)
     End Sub
 
-    Private Function SelectedTags(ByVal lv As ListView) As List(Of Integer)
+    ''' <summary>The IDs in the Tags of the list's selected items, or of all its items.</summary>
+    Private Function SelectedTags(ByVal lv As ListView, Optional ByVal All As Boolean = False) As List(Of Integer)
         Dim lst As New List(Of Integer)
         If lv IsNot Nothing Then
-            For Each itm As ListViewItem In lv.SelectedItems
-                lst.Add(CInt(itm.Tag))
-            Next
-        End If
-        Return lst
-    End Function
-
-    Private Function AllTags(ByVal lv As ListView) As List(Of Integer)
-        Dim lst As New List(Of Integer)
-        If lv IsNot Nothing Then
-            For Each itm As ListViewItem In lv.Items
+            For Each itm As ListViewItem In If(All, CType(lv.Items, IEnumerable), lv.SelectedItems)
                 lst.Add(CInt(itm.Tag))
             Next
         End If
