@@ -641,7 +641,7 @@ Public Class Test
                         Response.Write("<tr><td>Email: </td><td><Input type=text Name='tikemail' Value='" + SqlDataReader.GetString(15) + "'></td>")
                         Response.Write("<td>CC: </td><td><Input type=text size='30' Name='tikcc' Value='" + SqlDataReader.GetString(16) + "'></td></tr>")
                         Response.Write("<tr><td>Subject: </td><td colspan=3><Input size='68' type=text Name='tiksubject' Value='" + SqlDataReader.GetString(6) + "'></td></tr>")
-                        Response.Write("<tr><td>Client: </td><td>" & SqlDataReader.GetString(1) & "</td><td>Computer: </td><td>" & SqlDataReader.GetString(3) & "</td></tr>")
+                        Response.Write("<tr><td>Client: </td><td>" & SqlDataReader.GetString(1) & "</td><td>Computer: </td><td>" & If(SqlDataReader.IsDBNull(3), "", SqlDataReader.GetString(3)) & "</td></tr>")
 
                         Response.Write("</table></td><td valign=top>")
                         If SqlDataReader.GetInt32(10) > 0 Then
@@ -896,6 +896,7 @@ Public Class Test
                 .BinaryWrite(Stream.ToArray())
                 .End()
             End With
+        Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
             Response.Write("< BR >")
             Response.Write(ex.Message.ToString)

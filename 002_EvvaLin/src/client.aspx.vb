@@ -42,11 +42,6 @@ Public Class client
             System.Web.HttpContext.Current.Session("State") = 0
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
-        ' A ClientID of 0 means no client has been chosen, so the user is sent back to the main
-        ' page.
-        If Session("ClientID") = 0 Then
-            RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
-        End If
         ' Action 1 means "make this client the user's current one". It is reset to 0 first so the
         ' next load of this page shows details instead of updating again.
         If Session("Action") = 1 Then
@@ -55,6 +50,11 @@ Public Class client
             SQLConn.Close()
             RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         Else
+            ' A ClientID of 0 means no client has been chosen, so the user is sent back to the main
+            ' page.
+            If Session("ClientID") = 0 Then
+                RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
+            End If
 
             ' Column ordinals used below: 7 Name (status bar), 8 SupportMins, 9 Country, 10 State,
             ' 11 Zip.

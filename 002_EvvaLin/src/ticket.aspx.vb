@@ -94,7 +94,12 @@ Public Class ticket
     End Sub
 
     Private Sub Command1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Command1.Click
-        Session("Action") = 2
+        ' Reached from the main menu's Finish (Action 1), the item is the ticket's finish (Action 3).
+        If Session("Action") = 1 Then
+            Session("Action") = 3
+        Else
+            Session("Action") = 2
+        End If
         RedirectToMobilePage("/EvvaLin/Mobile/ticketdata.aspx")
     End Sub
 

@@ -147,6 +147,25 @@ Public Class MobileTests
     End Sub
 
     <Fact>
+    Public Sub FinishFromTheMenuAddsTheFinishItemAndCompletesTheTicket()
+        Dim browser As MobileBrowser = AdminAtMenu()
+        browser.Post("lstFTickets", browser.Index("lstFTickets", Tag), "btnFTicket", "Go")
+        browser.Post("Command1", "Add Item")
+        Assert.Contains("Finish Ticket", browser.Html)
+        browser.Post("lstType", browser.Index("lstType", "Finished"), "txtNewData", "Fixed " & Tag, "txtMins", "0", "btnAdd", "Add")
+        Assert.Equal("6|4", Agent.Scalar("Select CONCAT_WS('|',DataType,Status) From ticketdata Join tickets Using (TicketID) Where TicketID=@0 And Data=@1", TicketID, "Fixed " & Tag))
+    End Sub
+
+    <Fact>
+    Public Sub AtAClientThenInOfficeIsSaved()
+        Dim browser As MobileBrowser = AdminAtMenu()
+        browser.Post("lstAtClients", browser.Index("lstAtClients", Tag), "btnAtClient", "Set")
+        Assert.Equal(CStr(ClientID), Agent.Scalar("Select ClientID From users_extend Where UserID=1"))
+        browser.Post("lstAtClients", browser.Index("lstAtClients", "In Office"), "btnAtClient", "Set")
+        Assert.Equal("0", Agent.Scalar("Select ClientID From users_extend Where UserID=1"))
+    End Sub
+
+    <Fact>
     Public Sub TimerStartsAndStopsAddingTheMinutesRun()
         Dim browser As MobileBrowser = AdminAtMenu()
         browser.Post("lstStartTimers", browser.Index("lstStartTimers", Tag), "btnStartTimer", "Start")

@@ -148,8 +148,10 @@ Public Class TestPageTests
     Public Sub TicketItemFormAddsTheItemWithItsMinutes()
         Dim pc As New Agent
         Dim ticket As Integer = NewTicket(pc, 1, 2)
+        Agent.Insert("Update tickets Set ComputerID=0 Where TicketID=@0", ticket)
         Dim web As Browser = Browser.LogIn()
         web.Nav(32, -2, 0, ticket)
+        Assert.Contains("<td>Computer: </td><td></td>", web.Page)
         Assert.Contains("<form id=TicketDataForm", web.Page)
         Assert.Contains("<th align=left><a onclick='TicketDataForm.submit();'", web.Page)
         web.Post("ticketdata", "True", "ClientID", pc.ClientID, "datatype", "3", "txtMins", "7", "tikData", "Checked the queue")
@@ -181,6 +183,20 @@ Public Class TestPageTests
         Assert.Contains("<a href='Test.aspx?Attach=True'>error log.txt</a>", web.Page)
         Assert.Equal(file, web.DownloadData(Url & "?Attach=True"))
         Assert.Equal("attachment; filename=error log.txt", web.ResponseHeaders("content-disposition"))
+    End Sub
+
+    <Fact>
+    Public Sub ExportDownloadsTheReportAlone()
+        Dim pc As New Agent
+        Dim web As Browser = Browser.LogIn()
+        web.Nav(3, pc.LocationID, pc.ClientID, pc.ComputerID)
+        Dim form As New List(Of String)
+        For Each m As Match In Regex.Matches(web.Page, "name=""(__\w+)"" id=""\w+"" value=""([^""]*)""")
+            form.AddRange({m.Groups(1).Value, m.Groups(2).Value})
+        Next
+        form.AddRange({"ImageButton1.x", "1", "ImageButton1.y", "1"})
+        Assert.Equal(Share & "Status.rpt" & vbCrLf & "{Computers.ComputerID}=" & pc.ComputerID, web.Post(form.ToArray))
+        Assert.Equal("attachment; filename=TEST-PC.xls", web.ResponseHeaders("content-disposition"))
     End Sub
 
     <Fact>
