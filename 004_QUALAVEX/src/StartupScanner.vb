@@ -123,7 +123,7 @@ Module StartupScanner
 
     Friend Function AutoStartupDeleteBoot(ByVal path As String) As Integer
         Try
-            Dim smregkey As RegistryKey = Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager")
+            Dim smregkey As RegistryKey = Registry.LocalMachine.CreateSubKey("SYSTEM\CurrentControlSet\Control\Session Manager")
             Dim values As New ArrayList
             ' The "-9999" default is not an array, so a missing value leaves the list empty.
             ' Existing pending operations are kept and the new pair is appended after them.
@@ -136,7 +136,7 @@ Module StartupScanner
             If File.Exists(path) Then
                 values.Add(path)
                 values.Add(" ")
-                smregkey.SetValue("PendingFileRenameOperations", values.ToArray)
+                smregkey.SetValue("PendingFileRenameOperations", values.ToArray(GetType(String)))
                 Return NATExitCode.Success
             Else
                 Return NATExitCode.Failure

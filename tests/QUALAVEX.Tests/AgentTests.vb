@@ -109,15 +109,21 @@ Public Class AgentTests
             key.SetValue("Updater", "C:\Tools\updater.exe /quiet")
             key.SetValue("Keep", "C:\Tools\keep.exe")
         End Using
+        Dim folder As String = TempFolder(), startupFile As String = Path.Combine(folder, "updater.exe")
+        WriteFile(startupFile, 1, 0)
         Using server As FormRecorder = Agent(New FormRecorder(8094))
-            Dim reply As String = "|||" & modCompression.Compress("13*!*27*!*1|HKCU\" & keyName & "\Updater!|!") & "|||1.0"
+            Dim reply As String = "|||" & modCompression.Compress("13*!*27*!*1|HKCU\" & keyName & "\Updater!|!14*!*28*!*" & startupFile & "!|!") & "|||1.0"
             Assert.True(AgentCommands.ProcessIncomingCommands(reply))
-            Dim done As NameValueCollection = server.Forms.Single()
-            Assert.Equal({"2", "13", "0", "27"}, {done("CMD"), done("D"), done("E"), done("R")})
+            Assert.Equal({"2", "13", "0", "27"}, {server.Forms(0)("CMD"), server.Forms(0)("D"), server.Forms(0)("E"), server.Forms(0)("R")})
+            Assert.Equal({"2", "14", "0", "28"}, {server.Forms(1)("CMD"), server.Forms(1)("D"), server.Forms(1)("E"), server.Forms(1)("R")})
         End Using
         Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(keyName)
             Assert.Equal({"Keep"}, key.GetValueNames)
         End Using
+        Using key As RegistryKey = Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager")
+            Assert.Contains(startupFile, CType(key.GetValue("PendingFileRenameOperations"), String()))
+        End Using
+        Directory.Delete(folder, True)
         Registry.CurrentUser.DeleteSubKeyTree(keyName.Substring(0, keyName.Length - 4))
     End Sub
 End Class
