@@ -16,6 +16,8 @@ fi
 export TEMP="${TEMP:-/tmp}" MONO_IOMAP=all
 # Microsoft Sans Serif drawn with Liberation Sans; Mono's event log store (the agent wizard lists its logs).
 export FONTCONFIG_FILE="$PWD/003_MireVia/fonts.conf" MONO_EVENTLOG_TYPE="local:${TEMP}/evvalin-eventlog"
+# The store holds the logs that Windows always has.
+mkdir -p "$TEMP/evvalin-eventlog/Application" "$TEMP/evvalin-eventlog/System"
 # Windows reads the names of variables in any case; the code also writes %Temp% and %temp%.
 export Temp="$TEMP" temp="$TEMP"
 # Mono's file dialogs open in ~/Desktop and stop at a message when it is missing.

@@ -146,15 +146,21 @@ Public Class frmAgentsBrowser
                     .SubItems.Add(objSpan.Days & "d " & objSpan.Hours & "h " & objSpan.Minutes & "m " & objSpan.Seconds & "s").BackColor = colorToUse
 
                     'calc next-check 
-                    objSpan = New TimeSpan(0, 0, CInt(objrs("interval")) - CInt(dblDoubleRunTime Mod CInt(objrs("interval"))))
-                    ' Elapsed seconds mod interval gives the time since the latest check boundary.
-                    ' For example, with interval 300 and 1000s elapsed, 1000 mod 300 = 100, so the
-                    ' last check is shown as now minus 100s.
-                    .SubItems.Add(Now.AddSeconds(-CInt(dblDoubleRunTime Mod CInt(objrs("interval")))).ToString).BackColor = colorToUse
-                    objSpan = New TimeSpan(0, 0, CInt(objrs("interval")) - CInt(dblDoubleRunTime Mod CInt(objrs("interval"))))
-                    ' The next check is interval minus that remainder: 300 - 100 = 200s, shown as
-                    ' "0h 3m 20s". Days are not shown.
-                    .SubItems.Add(objSpan.Hours & "h " & objSpan.Minutes & "m " & objSpan.Seconds & "s").BackColor = colorToUse
+                    ' An agent saved without an interval (0) has no next check: both columns stay empty.
+                    If CInt(objrs("interval")) > 0 Then
+                        objSpan = New TimeSpan(0, 0, CInt(objrs("interval")) - CInt(dblDoubleRunTime Mod CInt(objrs("interval"))))
+                        ' Elapsed seconds mod interval gives the time since the latest check boundary.
+                        ' For example, with interval 300 and 1000s elapsed, 1000 mod 300 = 100, so the
+                        ' last check is shown as now minus 100s.
+                        .SubItems.Add(Now.AddSeconds(-CInt(dblDoubleRunTime Mod CInt(objrs("interval")))).ToString).BackColor = colorToUse
+                        objSpan = New TimeSpan(0, 0, CInt(objrs("interval")) - CInt(dblDoubleRunTime Mod CInt(objrs("interval"))))
+                        ' The next check is interval minus that remainder: 300 - 100 = 200s, shown as
+                        ' "0h 3m 20s". Days are not shown.
+                        .SubItems.Add(objSpan.Hours & "h " & objSpan.Minutes & "m " & objSpan.Seconds & "s").BackColor = colorToUse
+                    Else
+                        .SubItems.Add("").BackColor = colorToUse
+                        .SubItems.Add("").BackColor = colorToUse
+                    End If
                     ' Reliability is Checks/(Checks+Fails), rounded to 3 places and then
                     ' truncated. For example, 2 checks and 1 fail gives 0.667, which shows as 66%.
                     .SubItems.Add(Int(Math.Round(CInt(objrs("Checks")) / (CInt(objrs("Checks")) + CInt(objrs("Fails"))), 3) * 100) & "%").BackColor = colorToUse
@@ -169,10 +175,15 @@ Public Class frmAgentsBrowser
                     .SubItems.Add(objSpan.Days & "d " & objSpan.Hours & "h " & objSpan.Minutes & "m " & objSpan.Seconds & "s").BackColor = colorToUse
 
                     'calc next-check 
-                    objSpan = New TimeSpan(0, 0, CInt(objrs("interval")) - CInt(dblDoubleDiff Mod CInt(objrs("interval"))))
-                    .SubItems.Add(Now.AddSeconds(-CInt(dblDoubleDiff Mod CInt(objrs("interval")))).ToString).BackColor = colorToUse
-                    objSpan = New TimeSpan(0, 0, CInt(objrs("interval")) - CInt(dblDoubleDiff Mod CInt(objrs("interval"))))
-                    .SubItems.Add(objSpan.Hours & "h " & objSpan.Minutes & "m " & objSpan.Seconds & "s").BackColor = colorToUse
+                    If CInt(objrs("interval")) > 0 Then
+                        objSpan = New TimeSpan(0, 0, CInt(objrs("interval")) - CInt(dblDoubleDiff Mod CInt(objrs("interval"))))
+                        .SubItems.Add(Now.AddSeconds(-CInt(dblDoubleDiff Mod CInt(objrs("interval")))).ToString).BackColor = colorToUse
+                        objSpan = New TimeSpan(0, 0, CInt(objrs("interval")) - CInt(dblDoubleDiff Mod CInt(objrs("interval"))))
+                        .SubItems.Add(objSpan.Hours & "h " & objSpan.Minutes & "m " & objSpan.Seconds & "s").BackColor = colorToUse
+                    Else
+                        .SubItems.Add("").BackColor = colorToUse
+                        .SubItems.Add("").BackColor = colorToUse
+                    End If
                     .SubItems.Add(Int(Math.Round(CInt(objrs("Checks")) / (CInt(objrs("Checks")) + CInt(objrs("Fails"))), 3) * 100) & "%").BackColor = colorToUse
 
                     .SubItems.Add((objrs("LastSuccessData")).ToString).BackColor = colorToUse

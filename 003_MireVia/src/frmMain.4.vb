@@ -379,9 +379,9 @@ Partial Public Class frmMain
         currentLocationNode = -1
 
         For Each r As DataRow In rsData.Tables(0).Rows
-            ' A client is skipped unless its ID appears in the joined Clients and SecClients text,
+            ' A client is skipped unless its ID is one of the comma lists Clients and SecClients,
             ' or Clients is "0" after trailing commas are trimmed, which admits every client.
-            If InStr(g_Permissions.Clients & g_Permissions.SecClients, r("clientID").ToString) <= 0 Then
+            If InStr("," & g_Permissions.Clients & "," & g_Permissions.SecClients & ",", "," & r("clientID").ToString & ",") <= 0 Then
                 If g_Permissions.Clients.TrimEnd(CStr(","c)) <> "0" Then
                     Continue For
                 End If
@@ -631,7 +631,7 @@ Partial Public Class frmMain
                 If CInt(rsData("CheckAction")) > 0 Then
                     ' Only the primary Clients list is checked here, not SecClients. A trimmed
                     ' value of 0 admits every client.
-                    If InStr(g_Permissions.Clients, rsData("clientID").ToString) <= 0 Then
+                    If InStr("," & g_Permissions.Clients & ",", "," & rsData("clientID").ToString & ",") <= 0 Then
                         If g_Permissions.Clients.TrimEnd(CStr(","c)) <> "0" Then
                             Continue While
                         End If

@@ -111,13 +111,17 @@ Public Class frmStatus
         End If
     End Sub
 
+    Private mSnapping As Boolean
     Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
-        ' Setting Width and Height here raises Resize again, but the snap gives the same result on
-        ' a second pass, so it stops there. For example, a width of 250 becomes 3*75+7 = 232, and
-        ' 232 snaps to 232 again. A height of 200 becomes (175\75)*75+27 = 177, which also stays
-        ' 177.
+        ' Setting Width and Height here raises Resize again; the size set is not always the size
+        ' kept (a maximized or clipped child window), so that inner Resize does not snap again.
+        ' For example, a width of 250 becomes 3*75+7 = 232, and a height of 200 becomes
+        ' (175\75)*75+27 = 177.
+        If mSnapping Then Exit Sub
+        mSnapping = True
         Me.Width = (Me.Width \ 75) * 75 + 7
         Me.Height = ((Me.Height - 25) \ 75) * 75 + 27
+        mSnapping = False
         PositionSensors()
     End Sub
 

@@ -119,9 +119,8 @@ Public Class frmTickets
                 ' "WHERE" of mWhereClause, so the ticket and client filters are counted too.
                 ' IndexOf is case-sensitive, so the mixed-case "Where" in the LastAction subquery
                 ' is not matched. An uppercase WHERE placed earlier in TicketQuery would break the
-                ' count. Computers is joined as in TicketQuery: a technician's client restriction
-                ' names Computers.ClientID.
-                PageCount = CInt(objDB.GetValue("Select Count(*) From Tickets LEFT JOIN Computers ON Computers.ComputerID=Tickets.ComputerID " & objDB.SQLString.Substring(mWhereClause.IndexOf("WHERE")), "1"))
+                ' count.
+                PageCount = CInt(objDB.GetValue("Select Count(*) From Tickets " & objDB.SQLString.Substring(mWhereClause.IndexOf("WHERE")), "1"))
                 ' Whole pages plus one. For example, 120 tickets give 120 \ 50 + 1 = 3 pages, and
                 ' 100 tickets also give 3, the last one empty. Math.Min(14, 1) is always 1.
                 PageCount = (PageCount \ RecordsPerPage) + Math.Min(14, 1)
@@ -429,7 +428,7 @@ Public Class frmTickets
     ''' column sort, and sets mLimitBy for new tickets.
     ''' </summary>
     Private Function MakeTicketWhere(ByVal Status As Integer, Optional ByVal LimitUser As Boolean = False) As String
-        Dim Clause As String = ClientWhere("", False, "Computers", False)
+        Dim Clause As String = ClientWhere("", False, "Tickets", False)
         Dim Closed As String
         ' "All" means every status except the AllTickets value itself.
         If Status = ToolBarTicket.AllTickets Then

@@ -27,9 +27,9 @@ Module modLinks
                 sr.Close()
                 Dim oMatch As Match = Regex.Match(content, "URL=(.*)")
                 Dim Link As String = oMatch.Groups(1).ToString
-                Dim Name As String = sFile.Substring(sFile.LastIndexOf("\") + 1)
+                Dim Name As String = sFile.Substring(sFile.LastIndexOfAny("\/".ToCharArray) + 1)
                 Name = Name.Substring(0, Name.LastIndexOf("."))
-                Dim Group As String = path.Substring(path.LastIndexOf("\") + 1)
+                Dim Group As String = path.Substring(path.LastIndexOfAny("\/".ToCharArray) + 1)
 
                 str = str & "(" & CheckString(Name, ",") & CheckString(Link, ",") & CheckString(Group, "),")
             End If

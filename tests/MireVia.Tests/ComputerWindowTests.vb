@@ -248,6 +248,28 @@ Public Class ComputerWindowTests
         If bytSaved Is Nothing Then IO.File.Delete(strSaved) Else IO.File.WriteAllBytes(strSaved, bytSaved)
     End Sub
 
+    <Fact>
+    Public Sub TheSensorsWindowOpensWhenSavedLargerThanTheMainWindowAndBesideAMaximizedDashboard()
+        Dim keyWindows As Microsoft.Win32.RegistryKey = RegTech.CreateSubKey("WindowSettings")
+        keyWindows.CreateSubKey("frmStatus").SetValue("Width", 5000)
+        keyWindows.CreateSubKey("frmStatus").SetValue("Height", 5000)
+        Behind.SetUp()
+        Dim frmMainWindow As frmMain = Behind.OpenMain()
+        frmMainWindow.MenuItem16.PerformClick()
+        Assert.True(objFrmSensors.Visible)
+        objFrmSensors.Close()
+        keyWindows.DeleteSubKeyTree("frmStatus")
+
+        keyWindows.CreateSubKey("frmDashBoard").SetValue("WindowState", 2)
+        frmMainWindow.MenuItem55.PerformClick()
+        frmMainWindow.MenuItem16.PerformClick()
+        Assert.True(objFrmSensors.Visible)
+        objFrmSensors.Close()
+        CType(g_OpenWindows.List("DASHBOARD"), Form).Close()
+        keyWindows.DeleteSubKeyTree("frmStatus")
+        keyWindows.DeleteSubKeyTree("frmDashBoard")
+    End Sub
+
     Private Shared Iterator Function Descendants(ByVal ctl As Control) As IEnumerable(Of Control)
         For Each child As Control In ctl.Controls
             Yield child

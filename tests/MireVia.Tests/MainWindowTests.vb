@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports Microsoft.Win32
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
@@ -46,7 +47,8 @@ Public Class MainWindowTests
         NewComputer(intMine, NewLocation(intMine, "Office"), "PC-" & strTag)
         Dim intOther As Integer = NewClient("Other " & strTag)
         NewComputer(intOther, NewLocation(intOther, "Office"), "PC2-" & strTag)
-        Behind.SetUp(NewUser(intMine & ","))
+        ' Whole IDs count: Other's ID is part of the (unknown) second ID of the list.
+        Behind.SetUp(NewUser(intMine & "," & intOther & "0000,"))
         Dim frm As frmMain = Behind.OpenMain()
 
         Dim nodeMine As TreeNode = ClientNode(frm, "Mine " & strTag)
@@ -90,6 +92,25 @@ Public Class MainWindowTests
         Assert.Equal(intTo, CInt(Sql("Select LocationID From computers Where ComputerID=@id", New MySqlParameter("@id", intComputer))))
         Assert.Equal(2L, CLng(Sql("Select Count(*) From commands Where Command=24 And ComputerID=@id And Parameters In (@c,@l)", New MySqlParameter("@id", intComputer),
             New MySqlParameter("@c", "HKLM\SOFTWARE\EvvaLin\Service:ClientID:" & intClient), New MySqlParameter("@l", "HKLM\SOFTWARE\EvvaLin\Service:LocationID:" & intTo))))
+    End Sub
+
+    <Fact>
+    Public Sub ImportFavoritesStoresTheLinksByFileAndFolderName()
+        Dim strFavorites As String = IO.Path.Combine(IO.Path.GetTempPath, "fav-" & strTag)
+        Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\User Shell Folders").SetValue("Favorites", strFavorites)
+        ' The folder as LinkStartup names it, and a subfolder.
+        Dim strSub As String = IO.Directory.CreateDirectory(IO.Path.Combine(strFavorites & "\EvvaLin", "Sub " & strTag)).FullName
+        IO.File.WriteAllText(IO.Path.Combine(strFavorites & "\EvvaLin", "Home " & strTag & ".url"), "[InternetShortcut]" & vbLf & "URL=http://example.com/home" & vbLf)
+        IO.File.WriteAllText(IO.Path.Combine(strSub, "News " & strTag & ".url"), "[InternetShortcut]" & vbLf & "URL=http://example.com/news" & vbLf)
+        Behind.SetUp()
+        Dim frm As frmMain = Behind.OpenMain()
+        frm.MenuItem29.PerformClick()
+
+        Assert.Equal("Home " & strTag & "|http://example.com/home|EvvaLin,News " & strTag & "|http://example.com/news|Sub " & strTag,
+                     Sql("Select GROUP_CONCAT(CONCAT_WS('|',Name,URL,Category) Order By Name) From links Where Name Like @n", New MySqlParameter("@n", "%" & strTag)))
+        Dim nodeLinks As TreeNode = frm.treeMain.Nodes(0).Nodes(2)
+        Assert.Contains(nodeLinks.Nodes.Cast(Of TreeNode), Function(n) n.Text = "Home " & strTag)
+        Assert.Equal("News " & strTag, nodeLinks.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Sub " & strTag).Nodes(0).Text)
     End Sub
 
     <Fact>

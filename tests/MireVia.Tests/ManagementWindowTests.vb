@@ -219,6 +219,66 @@ Public Class ManagementWindowTests
         Assert.True(frm.IsDisposed)
     End Sub
 
+    ''' <summary>From the wizard's Where page: the client's first computer, then on to Finish as Name.</summary>
+    Private Shared Sub FinishForComputer(ByVal frm As frmAgentWizard, ByVal ClientID As Integer, ByVal Name As String)
+        frm.cbxClients.SelectedIndex = ComboIndex(frm.cbxClients, ClientID)
+        frm.cbxLocations.SelectedIndex = 1
+        frm.cbxComputers.SelectedIndex = 1
+        frm.btnWhereNext.PerformClick()
+        frm.btnOftenNext.PerformClick()
+        frm.cbxContacts.SelectedIndex = 0
+        frm.lbxAlertAction.SetSelected(0, True)
+        frm.btnContactNext.PerformClick()
+        frm.btnMessageNext.PerformClick()
+        frm.txtAgentName.Text = Name
+        frm.btnFinish.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub TheWizardWritesAnEventLogAndAServiceAgentForAComputer()
+        Dim intClient As Integer
+        Dim intComputer As Integer = NewComputer(intClient)
+        Insert("Insert Into contacts (ClientID,FirstName,LastName) Values(@c,'Ann','Lee')", P("@c", intClient))
+        Dim frm As frmAgentWizard = Open(Of frmAgentWizard)(Function(m) m.MenuItem13, "Agent\New Agent")
+        frm.rbMML.Checked = True
+        frm.btnMainNext.PerformClick()
+        Assert.Equal({"Application", "System"}, frm.cbxEvtLogFile.Items.Cast(Of String).OrderBy(Function(s) s).ToArray)
+        frm.cbxEvtLogFile.SelectedItem = "System"
+        frm.cbxEvtType.SelectedIndex = 0
+        frm.btnEventNext.PerformClick()
+        FinishForComputer(frm, intClient, "Event " & strTag)
+
+        objFrmMain.MenuItem13.PerformClick()
+        frm = CType(g_OpenWindows.List("Agent\New Agent"), frmAgentWizard)
+        frm.rbMMS.Checked = True
+        frm.btnMainNext.PerformClick()
+        Assert.Contains("nginx", frm.cbxSrvProcName.Items.Cast(Of String))
+        frm.cbxSrvProcName.SelectedItem = "nginx"
+        frm.btnSvcNext.PerformClick()
+        FinishForComputer(frm, intClient, "Service " & strTag)
+
+        Dim rows As DataRowCollection = MySqlHelper.ExecuteDataset("Server=127.0.0.1;Database=evvalin;User Id=root;Password=password",
+            "Select Name,ComputerID,CheckAction,`What`,SUBSTRING_INDEX(DataOut,' and',1) From agents Where Name Like @n Order By AgentID", P("@n", "%" & strTag & "%")).Tables(0).Rows
+        Assert.Equal(2, rows.Count)
+        Assert.Equal({"Event " & strTag, CStr(intComputer), "0", "EventType", "eventlogs.LogName='System'"}, rows(0).ItemArray.Select(Function(v) v.ToString).ToArray)
+        Assert.Equal({"Service " & strTag & "-" & intComputer, CStr(intComputer), "6", "2", "nginx"}, rows(1).ItemArray.Select(Function(v) v.ToString).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub TheAgentsBrowserListsAnAgentWithoutAnIntervalWithoutItsNextCheck()
+        Dim intClient As Integer
+        Dim intComputer As Integer = NewComputer(intClient)
+        For Each intInterval As Integer In {0, 300}
+            Insert("Insert Into agents (Name,ComputerID,CheckAction,`Where`,`What`,`interval`) Values(@n,@c,0,'drives','Free',@i)",
+                   P("@n", "Every " & intInterval & " " & strTag), P("@c", intComputer), P("@i", intInterval))
+        Next
+        Dim frm As frmAgentsBrowser = Open(Of frmAgentsBrowser)(Function(m) m.MenuItem22, "Active Agents\Active Agents")
+        Dim rows = frm.lstAgentDisplay.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(1).Text.EndsWith(strTag)).OrderBy(Function(i) i.SubItems(1).Text).ToArray
+        Assert.Equal({"Every 0 " & strTag, "Every 300 " & strTag}, rows.Select(Function(i) i.SubItems(1).Text).ToArray)
+        Assert.Equal({"", ""}, {rows(0).SubItems(6).Text, rows(0).SubItems(7).Text})
+        Assert.Matches("^0h [0-4]m \d+s$", rows(1).SubItems(7).Text)
+    End Sub
+
     <Fact>
     Public Sub ADatabaseAgentIsSavedWithItsSqlAndKeepsItsContact()
         Dim intClient As Integer

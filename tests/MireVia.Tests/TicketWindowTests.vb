@@ -154,13 +154,17 @@ Public Class TicketWindowTests
         Dim intTheirs As Integer = NewTicket("Theirs", 2, intOther)
         Dim intStalled As Integer = NewTicket("Stalled", 3, intUser)
         Dim intDone As Integer = NewTicket("Done", 4, intUser)
+        ' A new ticket of the client without a computer counts; one of another client doesn't.
+        Dim intNoPC As Integer = NewTicket("No PC", 1, 0)
+        Sql("Update tickets Set ComputerID=0 Where TicketID=@t", P("@t", intNoPC))
+        Insert("Insert Into tickets (ClientID,ComputerID,Subject,Status,Level) Values(1,0,@s,1,1)", P("@s", "Elsewhere " & strTag))
         Dim frmMain As frmMain = Behind.OpenMain()
         Push(frmMain.barTools, "Tickets")
         Dim frm As frmTickets = CType(g_OpenWindows.List("Tickets\Tickets"), frmTickets)
 
         Assert.Equal({intMine}, Listed(frm.lstTickets))
-        Dim Views As New Dictionary(Of String, Integer()) From {{"New Tickets", {intNew}}, {"Open Tickets", {intMine, intTheirs}}, {"Stalled", {intStalled}},
-                                                                  {"Completed", {intDone}}, {"All", {intNew, intMine, intTheirs, intStalled, intDone}}, {"My Tickets", {intMine}}}
+        Dim Views As New Dictionary(Of String, Integer()) From {{"New Tickets", {intNew, intNoPC}}, {"Open Tickets", {intMine, intTheirs}}, {"Stalled", {intStalled}},
+                                                                  {"Completed", {intDone}}, {"All", {intNew, intMine, intTheirs, intStalled, intDone, intNoPC}}, {"My Tickets", {intMine}}}
         For Each kv In Views
             Push(frm.ToolBar1, kv.Key)
             Assert.Equal(kv.Value, Listed(frm.lstTickets))
