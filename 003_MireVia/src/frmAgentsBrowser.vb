@@ -115,6 +115,8 @@ Public Class frmAgentsBrowser
                 End If
                 .SubItems.Add(strServer).BackColor = colorToUse
 
+                ' A database or event agent (CheckAction 0) has no service: the previous row's must not show.
+                strService = ""
                 Select Case CInt(objrs("CheckAction"))
                     Case 5  'WMI Perf
                         strService = "PERF"

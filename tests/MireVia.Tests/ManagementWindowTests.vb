@@ -272,9 +272,12 @@ Public Class ManagementWindowTests
             Insert("Insert Into agents (Name,ComputerID,CheckAction,`Where`,`What`,`interval`) Values(@n,@c,0,'drives','Free',@i)",
                    P("@n", "Every " & intInterval & " " & strTag), P("@c", intComputer), P("@i", intInterval))
         Next
+        ' A service agent lists first; the database agents after it show no service of theirs.
+        Insert("Insert Into agents (Name,ComputerID,CheckAction,`Where`,`What`,DataOut,`interval`) Values(@n,@c,6,'127.0.0.1','2','nginx',300)", P("@n", "Web " & strTag), P("@c", intComputer))
         Dim frm As frmAgentsBrowser = Open(Of frmAgentsBrowser)(Function(m) m.MenuItem22, "Active Agents\Active Agents")
         Dim rows = frm.lstAgentDisplay.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(1).Text.EndsWith(strTag)).OrderBy(Function(i) i.SubItems(1).Text).ToArray
-        Assert.Equal({"Every 0 " & strTag, "Every 300 " & strTag}, rows.Select(Function(i) i.SubItems(1).Text).ToArray)
+        Assert.Equal({"Every 0 " & strTag, "Every 300 " & strTag, "Web " & strTag}, rows.Select(Function(i) i.SubItems(1).Text).ToArray)
+        Assert.Equal({"", "", "nginx"}, rows.Select(Function(i) i.SubItems(3).Text).ToArray)
         Assert.Equal({"", ""}, {rows(0).SubItems(6).Text, rows(0).SubItems(7).Text})
         Assert.Matches("^0h [0-4]m \d+s$", rows(1).SubItems(7).Text)
     End Sub
