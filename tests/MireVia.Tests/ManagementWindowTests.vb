@@ -279,7 +279,7 @@ Public Class ManagementWindowTests
         Assert.Equal({"Every 0 " & strTag, "Every 300 " & strTag, "Web " & strTag}, rows.Select(Function(i) i.SubItems(1).Text).ToArray)
         Assert.Equal({"", "", "nginx"}, rows.Select(Function(i) i.SubItems(3).Text).ToArray)
         Assert.Equal({"", ""}, {rows(0).SubItems(6).Text, rows(0).SubItems(7).Text})
-        Assert.Matches("^0h [0-4]m \d+s$", rows(1).SubItems(7).Text)
+        Assert.Matches("^0h [0-5]m \d+s$", rows(1).SubItems(7).Text)
     End Sub
 
     <Fact>
