@@ -31,6 +31,37 @@ Public Class TrayTests
     End Sub
 
     <Fact>
+    Public Sub StartAgentStartsTheServiceAndStopAgentStopsIt()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim script As String = IO.Path.Combine(folder, "service.sh")
+        Dim log As String = IO.Path.Combine(folder, "log")
+        ' A service that, like mono-service, runs its own stop on SIGTERM.
+        IO.File.WriteAllText(script, "#!/bin/sh" & vbLf & "trap 'echo stopped >> " & log & "; exit 0' TERM" & vbLf &
+                             "echo started >> " & log & vbLf & "while :; do sleep 1; done" & vbLf)
+        Process.Start("chmod", "+x " & script).WaitForExit()
+        Const service As String = "HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\LTService"
+        Dim registered As Object = Registry.GetValue(service, "ImagePath", Nothing)
+        Registry.SetValue(service, "ImagePath", script)
+        Try
+            Dim tray As New Global.LTATray.LTATray()
+            tray.Show()
+            For Each menu As String In {"MenuItem2", "MenuItem3"}
+                CType(GetType(Global.LTATray.LTATray).GetProperty(menu, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(tray), MenuItem).PerformClick()
+                Dim expected As String = If(menu = "MenuItem2", "started" & vbLf, "started" & vbLf & "stopped" & vbLf)
+                For i As Integer = 1 To 100
+                    If IO.File.Exists(log) AndAlso IO.File.ReadAllText(log) = expected Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+                Assert.Equal(expected, IO.File.ReadAllText(log))
+            Next
+            tray.Close()
+        Finally
+            If registered IsNot Nothing Then Registry.SetValue(service, "ImagePath", registered)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub RegReadSplitsKeyAndValueAndReadsAMissingValueAsEmpty()
         Dim keyName As String = "Software\EvvaLinTests\" & Guid.NewGuid.ToString("N")
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(keyName)
