@@ -40,6 +40,8 @@ Partial Public Class LTATray
             responseArray = wc.UploadValues(If(System.Configuration.ConfigurationManager.AppSettings("UpdateURL"), "http://updates.example/License/GetUpdate.aspx"), "POST", values)
         Catch ex As System.Net.WebException
             Settings.LogEvent("Net " & ex.Message)
+            wc.Dispose()
+            TrayIcon.Text = "EvvaLin Server Agent"
             Exit Sub
         End Try
 
@@ -57,6 +59,7 @@ Partial Public Class LTATray
                 Try
                     wc.DownloadFile(rvs(1), System.Environment.ExpandEnvironmentVariables("%TEMP%\LTUPDATE.exe"))
                 Catch ex As System.Net.WebException
+                    Settings.LogEvent("Net " & ex.Message)
                 End Try
 
                 If File.Exists(System.Environment.ExpandEnvironmentVariables("%TEMP%\LTUPDATE.exe")) Then
@@ -92,11 +95,19 @@ Partial Public Class LTATray
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        QualaVex.Start()
+        Try
+            QualaVex.Start()
+        Catch ex As InvalidOperationException
+            Settings.LogEvent("Service " & ex.Message)
+        End Try
     End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        QualaVex.Stop()
+        Try
+            QualaVex.Stop()
+        Catch ex As InvalidOperationException
+            Settings.LogEvent("Service " & ex.Message)
+        End Try
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
