@@ -88,7 +88,7 @@ Public Class WebForm1
 					Try
 						DBConn.Open()
 					Catch ex As Exception
-						LogEvent("Sql Open Conn Error" & ex.Message & " " & ex.StackTrace & " " & ex.InnerException.Message)
+						LogEvent("Sql Open Conn Error" & ex.Message & " " & ex.StackTrace & " " & If(ex.InnerException Is Nothing, "", ex.InnerException.Message))
 						DBConn.Dispose()
 						DBConn = Nothing
 						Exit Sub
@@ -168,13 +168,13 @@ Public Class WebForm1
 																'Remote Control Operational
 																'Update 09-30-09
 																If IsNumeric(strOutput) Then
-																	ExecuteSQL("update computers set DistributedApps=concat(DistributedApps,'" & CInt(strOutput.Trim) & ",') where not distributedapps like '%" & strOutput.Trim & ",%' and computerid=" & CID, DBConn)
+																	ExecuteSQL("update computers set DistributedApps=concat(DistributedApps,'" & CInt(strOutput.Trim) & ",') where not concat(',',distributedapps) like '%," & CInt(strOutput.Trim) & ",%' and computerid=" & CID, DBConn)
 																End If
 															Case 91
 																'Remote Control Non-Operational
 																'Update 09-30-09
 																If IsNumeric(strOutput) Then
-																	ExecuteSQL("update computers set DistributedApps=replace(DistributedApps,'" & CInt(strOutput.Trim) & ",','') where distributedapps like '%" & strOutput.Trim & ",%' and computerid=" & CID, DBConn)
+																	ExecuteSQL("update computers set DistributedApps=substring(replace(concat(',',DistributedApps),'," & CInt(strOutput.Trim) & ",',','),2) where concat(',',distributedapps) like '%," & CInt(strOutput.Trim) & ",%' and computerid=" & CID, DBConn)
 																End If
 															Case 206
 																'Ping Data
@@ -256,7 +256,7 @@ Public Class WebForm1
 																		End If
 																		Response.Write(Request.Form("in" & A) & Request.Form("m" & A) & Request.Form("l" & A) & ":" & intDriveID & ":")
 																	Else
-																		If GetSQL("Select DriveID From drives Where DriveID=" & Request.Form("i" & A), DBConn) <> "-9999" Then
+																		If GetSQL("Select DriveID From drives Where DriveID=" & Request.Form("i" & A) & " AND ComputerID=" & CID, DBConn) <> "-9999" Then
 																			ExecuteSQL("Update drives SET Size=" & SqlNumber(Request.Form("s" & A)) & ",Free=" & SqlNumber(Request.Form("f" & A)) & ",Letter=" & CheckString(Request.Form("l" & A), ",", True) & "SmartStatus=" & CheckString(Request.Form("di" & A), ",", True) & "FileSystem=" & CheckString(Request.Form("fs" & A), ",", True) _
 																			 & "Missing=False WHERE DriveID=" & Request.Form("i" & A), DBConn)
 																			If Request.Form("di" & A).IndexOf(":"c) <> -1 Then
@@ -374,7 +374,7 @@ Public Class WebForm1
 															While System.Web.HttpUtility.UrlDecode(Request.Form("pn" & increment)) <> ""
 																strCheckProcesses &= System.Web.HttpUtility.UrlDecode(Request.Form("pn" & increment)) & ","
 																Sql &= "(" & CID & "," & CheckString(Request.Form("pn" & increment), ",", True) & CheckString(Request.Form("pid" & increment), ",", True) & CheckString(Request.Form("pri" & increment), ",", True) & CheckString(Request.Form("ps" & increment), ",", True) & CheckString(Request.Form("pp" & increment), ",", True) & CheckString(Request.Form("pt" & increment), ",", True) & CheckString(Request.Form("pm" & increment), ",", True) & CheckString(Request.Form("pa" & increment), ",", True) & CheckString(Request.Form("pmd" & increment), "),", True)
-																If InStr(strCheck, System.Web.HttpUtility.UrlDecode(Request.Form("pn" & increment))) = 0 Then
+																If InStr("," & strCheck & ",", "," & System.Web.HttpUtility.UrlDecode(Request.Form("pn" & increment)) & ",") = 0 Then
 																	Sql2 &= "(" & CID & "," & CheckString(Request.Form("pn" & increment), ",", True) & "1," & CheckString(strUser, "),", True)
 																End If
 																increment += 1
@@ -390,7 +390,7 @@ Public Class WebForm1
 															Dim ProcessArray As String() = Split(strCheck, ",")
 															For Each processargument As String In ProcessArray
 																If processargument <> "" And processargument <> " " Then
-																	If InStr(strCheckProcesses, processargument) = 0 Then
+																	If InStr(strCheckProcesses, "," & processargument & ",") = 0 Then
 																		Sql &= "(" & CID & "," & CheckString(processargument, ",", True) & "2," & CheckString(strUser, "),", True)
 																	End If
 																End If
@@ -420,7 +420,7 @@ Public Class WebForm1
 																Software &= System.Web.HttpUtility.UrlDecode(Request.Form("sn" & increment)) & ","
 																Sql &= "(" & CID & "," & CheckString(Request.Form("sn" & increment), ",", True) & CheckString(Request.Form("sl" & increment), ",", True) & CheckString(Request.Form("sd" & increment), ",", True) & SqlNumber(Request.Form("si" & increment)) & "),"
 																If CheckApps <> "," Then
-																	If InStr(CheckApps, System.Web.HttpUtility.UrlDecode(Request.Form("sn" & increment))) = 0 Then
+																	If InStr(CheckApps & ",", "," & System.Web.HttpUtility.UrlDecode(Request.Form("sn" & increment)) & ",") = 0 Then
 																		Sql2 &= "(" & CID & "," & CheckString(Request.Form("sn" & increment), ",", True) & "1," & CheckString(strUser, "),", True)
 																	End If
 																End If
@@ -437,7 +437,7 @@ Public Class WebForm1
 															Dim Audit As String() = Split(CheckApps, ",")
 															For Each app As String In Audit
 																If app <> "" And app <> " " And app <> "-9999" Then
-																	If InStr(Software, app) = 0 Then
+																	If InStr(Software, "," & app & ",") = 0 Then
 																		Sql &= "(" & CID & "," & CheckString(app, ",", True) & "2," & CheckString(strUser, "),", True)
 																	End If
 																End If
@@ -575,7 +575,7 @@ Public Class WebForm1
 													Case 10
 														'Defragmentation
 														Try
-															ExecuteSQL("Delete From defragmentation Where DriveID=" & SqlNumber(Request.Form("dID")), DBConn)
+															ExecuteSQL("Delete From defragmentation Where DriveID=" & SqlNumber(Request.Form("dID")) & " AND ComputerID=" & CID, DBConn)
 															If Request.Form("df0") <> "" Then
 																If Request.Form("dfV") = "1" Then
 																	'Fat
