@@ -46,6 +46,7 @@ Public Class Computer
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
 
+        Try
         If Session("ComputerID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
 
         If Session("Action") = 1 Then   'Save
@@ -70,9 +71,11 @@ Public Class Computer
                 .txtComment.Text = RS.GetString(10)
             End With
         End If
-        RS.Close()
+        Finally
+            If Not RS Is Nothing Then RS.Close()
 
-        db.Close()
+            db.Close()
+        End Try
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
