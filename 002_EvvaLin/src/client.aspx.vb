@@ -42,6 +42,7 @@ Public Class client
             System.Web.HttpContext.Current.Session("State") = 0
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
+        Try
         ' Action 1 means "make this client the user's current one". It is reset to 0 first so the
         ' next load of this page shows details instead of updating again.
         If Session("Action") = 1 Then
@@ -67,7 +68,7 @@ Public Class client
                     .lnkAddress.Text = "Address: " & rsData.GetString(3)
                     ' The city field is left blank, so the map lookup uses only country, street,
                     ' state and zip.
-                    .lnkAddress.NavigateUrl = "http://www.mapquest.com/maps/map.adp?searchtype=address&country=" & rsData.GetString(9) & "&addtohistory=&searchtab=home&formtype=address&popflag=0&latitude=&longitude=&name=&phone=&level=&cat=&address=" & rsData.GetString(3) & "&city=&state=" & rsData.GetString(10) & "&zipcode=" & rsData.GetString(11)
+                    .lnkAddress.NavigateUrl = "http://www.mapquest.com/maps/map.adp?searchtype=address&country=" & Server.UrlEncode(rsData.GetString(9)) & "&addtohistory=&searchtab=home&formtype=address&popflag=0&latitude=&longitude=&name=&phone=&level=&cat=&address=" & Server.UrlEncode(rsData.GetString(3)) & "&city=&state=" & Server.UrlEncode(rsData.GetString(10)) & "&zipcode=" & Server.UrlEncode(rsData.GetString(11))
                     .lblCityStZip.Text = "City Zip: " & rsData.GetString(4)
                     .lblPhone.Text = "Phone: " & rsData.GetString(5)
                     ' A fax shorter than 4 characters is treated as absent and the label is
@@ -117,7 +118,9 @@ Public Class client
             modMobileDatabase.GetMobileValues("Select Title,PasswordID From Passwords where clientid=" & Session("ClientID") & " Order by Title", SQLConn, lstPasswords, False)
             modMobileDatabase.GetMobileValues("Select Filename,DocumentID From Documents where clientid=" & Session("ClientID") & " Order by Filename", SQLConn, lstDocs, False)
         End If
-        SQLConn.Close()
+        Finally
+            SQLConn.Close()
+        End Try
 
     End Sub
 
