@@ -49,6 +49,7 @@ Public Class msg
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
 
+        Try
         If Session("Action") = 1 Then
             Session("Action") = 0
             ExecuteSQL("Update Users_Extend Set Messages=CONCAT(Messages,'|'," & Session("Param"), con)
@@ -78,7 +79,9 @@ Public Class msg
         End If
         lblStatus.Text = "EvvaLin Mobile - Message"
 
-        con.Close()
+        Finally
+            con.Close()
+        End Try
     End Sub
 
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
