@@ -40,6 +40,7 @@ Public Class ticket
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
 
+        Try
         If Session("TicketID") = 0 Then
             RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         End If
@@ -84,13 +85,15 @@ Public Class ticket
             Else
                 l.Text = s & " " & rsTicket.GetString(4) _
                   & " - " _
-                  & Left(rsTicket.GetString(2).Replace(vbCr, "").Replace(vbLf, ""), 30)
+                  & Left(strTemp.Replace(vbCr, "").Replace(vbLf, ""), 30)
             End If
             Me.pnItems.Controls.Add(l)
         End While
         rsTicket.Close()
 
-        tempConnection.Close()
+        Finally
+            tempConnection.Close()
+        End Try
     End Sub
 
     Private Sub Command1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Command1.Click
