@@ -118,15 +118,15 @@ Imports System.Drawing.Drawing2D
         m_SensorYColor = Color.FromArgb(info.GetInt32("SensorYColor"))
 
         If m_Type = Types.Histogram Then
-            ReDim m_ValuesX(85 * m_Mode)
-            ReDim m_ValuesY(85 * m_Mode)
+            ReDim Preserve m_ValuesX(85 * m_Mode)
+            ReDim Preserve m_ValuesY(85 * m_Mode)
         ElseIf m_Type = Types.Graph Then
-            ReDim m_ValuesX(75 * m_Mode \ 6 + 1)
-            ReDim m_ValuesY(75 * m_Mode \ 6 + 1)
+            ReDim Preserve m_ValuesX(75 * m_Mode \ 6 + 1)
+            ReDim Preserve m_ValuesY(75 * m_Mode \ 6 + 1)
 
         Else
-            ReDim m_ValuesX(3)
-            ReDim m_ValuesY(3)
+            ReDim Preserve m_ValuesX(3)
+            ReDim Preserve m_ValuesY(3)
         End If
         'Add any initialization after the InitializeComponent() call.
         Call SetSize()
@@ -696,11 +696,11 @@ Imports System.Drawing.Drawing2D
                         Try : LastX = CInt((Math.Min(m_ValuesX(0), m_MaxX) / m_MaxX) * (Me.DisplayRectangle.Width - 14)) : Catch : LastX = 0 : End Try
                         ' The longer bar is painted first so the shorter one stays visible on top.
                         If LastY < LastX Then
-                            g.FillRectangle(New SolidBrush(m_SensorYColor), New Rectangle(7, 22, LastX, 36))
-                            g.FillRectangle(New SolidBrush(m_SensorXColor), New Rectangle(7, 22, LastY, 36))
+                            g.FillRectangle(New SolidBrush(m_SensorXColor), New Rectangle(7, 22, LastX, 36))
+                            g.FillRectangle(New SolidBrush(m_SensorYColor), New Rectangle(7, 22, LastY, 36))
                         Else
-                            g.FillRectangle(New SolidBrush(m_SensorXColor), New Rectangle(7, 22, LastY, 36))
-                            g.FillRectangle(New SolidBrush(m_SensorYColor), New Rectangle(7, 22, LastX, 36))
+                            g.FillRectangle(New SolidBrush(m_SensorYColor), New Rectangle(7, 22, LastY, 36))
+                            g.FillRectangle(New SolidBrush(m_SensorXColor), New Rectangle(7, 22, LastX, 36))
                         End If
                         If m_ShowAlarm Then
                             ' Alarm is a percentage of full scale: 20 puts the line CInt(0.2 * 61)
@@ -724,7 +724,7 @@ Imports System.Drawing.Drawing2D
                         If (Math.Min(m_ValuesX(0), m_MaxX) / m_MaxX) < (Math.Min(m_ValuesY(0), m_MaxY) / m_MaxY) Then
                             ' Readings fill clockwise from the left end of the half circle,
                             ' reaching 180 degrees at full scale.
-                            g.FillPie(New SolidBrush(m_SensorYColor), TheRectangle, 180, Math.Min(m_ValuesX(0), m_MaxX) / m_MaxY * 180)
+                            g.FillPie(New SolidBrush(m_SensorYColor), TheRectangle, 180, Math.Min(m_ValuesY(0), m_MaxY) / m_MaxY * 180)
                             g.FillPie(New SolidBrush(m_SensorXColor), TheRectangle, 180, m_ValuesX(0) / m_MaxX * 180)
                         Else
                             g.FillPie(New SolidBrush(m_SensorXColor), TheRectangle, 180, Math.Min(m_ValuesX(0), m_MaxX) / m_MaxX * 180)
@@ -814,7 +814,7 @@ Imports System.Drawing.Drawing2D
                     g.FillPie(New SolidBrush(Color.Black), TheRectangle, TheStartAngle, TheSweepAngle)
                     ' draw the current value
                     Try
-                        g.DrawPie(New Pen(m_SensorXColor, 1), TheRectangle, TheStartAngle, CSng(TheSweepAngle - ((Math.Min(m_ValuesX(0), m_MaxX) / m_MaxY) * TheSweepAngle)))
+                        g.DrawPie(New Pen(m_SensorXColor, 1), TheRectangle, TheStartAngle, CSng(TheSweepAngle - ((Math.Min(m_ValuesX(0), m_MaxX) / m_MaxX) * TheSweepAngle)))
                         g.DrawPie(New Pen(m_SensorYColor, 1), TheRectangle, TheStartAngle, CSng(TheSweepAngle - ((Math.Min(m_ValuesY(0), m_MaxY) / m_MaxY) * TheSweepAngle)))
                         If m_ShowAlarm Then
                             g.DrawPie(New Pen(m_SensorAlarmColor, 1), TheRectangle, TheStartAngle, CSng(TheSweepAngle - (m_Alarm / 100) * TheSweepAngle))
@@ -872,7 +872,7 @@ Imports System.Drawing.Drawing2D
 
                             g.DrawLine(p, 7 + z * 4, 25, 7 + z * 4, 38)
 
-                            If CInt(((Me.DisplayRectangle.Width - 14) \ 4 - 1) * (m_Alarm / 100)) = z Then
+                            If CInt(((Me.DisplayRectangle.Width - 14) \ 4 - 1) * (m_Alarm / 100)) = z And m_ShowAlarm Then
                                 p = New Pen(m_SensorAlarmColor, 3)
                             ElseIf ((Me.DisplayRectangle.Width - 14) \ 4 - 1) * (Math.Min(m_ValuesY(0), m_MaxY) / m_MaxY) > z Then
                                 p = New Pen(m_SensorYColor, 3)
@@ -963,6 +963,8 @@ Imports System.Drawing.Drawing2D
             Else
                 g.DrawString(m_Footer, drawFont, drawBrush, drawRect, drawFormat)
             End If
+            drawFont.Dispose()
+            drawFormat.Dispose()
 
         Catch
 
@@ -971,8 +973,10 @@ Imports System.Drawing.Drawing2D
         End Try
         ' The outer border is drawn raised (sunken False), while the inner panels are drawn
         ' sunken.
-        DrawBorder(g, Me.DisplayRectangle, m_BorderStyle, False)
-        g.Dispose()
+        If Not g Is Nothing Then
+            DrawBorder(g, Me.DisplayRectangle, m_BorderStyle, False)
+            g.Dispose()
+        End If
     End Sub
 
     Private Sub DrawBorder(ByVal gr As Graphics, ByVal rect As Rectangle, ByVal border_style As System.Windows.Forms.BorderStyle, Optional ByVal sunken As Boolean = True)
@@ -1048,10 +1052,17 @@ Imports System.Drawing.Drawing2D
     End Sub
 
     ''' <summary>
-    ''' Timer callback, run on a thread-pool thread. It stops the timer on entry and restarts it at
-    ''' the end, so a slow query never overlaps the next poll.
+    ''' Timer callback, raised on a thread-pool thread and passed on to the UI thread. It stops the
+    ''' timer on entry and restarts it at the end, so a slow query never overlaps the next poll.
     ''' </summary>
     Private Sub CheckForData(ByVal state As Object)
+        If Me.InvokeRequired Then
+            Try
+                Me.Invoke(New TimerCallback(AddressOf CheckForData), state)
+            Catch
+            End Try
+            Exit Sub
+        End If
         Dim TimeState As TimerState
         TimeState = state
 
@@ -1095,7 +1106,7 @@ Imports System.Drawing.Drawing2D
                             ' get smaller.
                             m_MaxX = Math.Max(m_ValuesX(0), m_ValuesX(1))
                         End If
-                        m_LastX = CInt((dr.GetInt32(m_XFieldPos) \ Math.Max(m_ScaleDivisor, 1)))
+                        m_LastX = dr.GetInt64(m_XFieldPos) \ Math.Max(m_ScaleDivisor, 1)
 
                     Else
                         m_ValuesX(0) = dr.GetInt64(m_XFieldPos) \ Math.Max(m_ScaleDivisor, 1)
@@ -1141,7 +1152,7 @@ Imports System.Drawing.Drawing2D
 
                     If m_Differental Then
                         If m_LastY > 0 Then
-                            m_ValuesY(0) = dr.GetInt32(m_YFieldPos) \ Math.Max(m_ScaleDivisor, 1) - m_LastY
+                            m_ValuesY(0) = dr.GetInt64(m_YFieldPos) \ Math.Max(m_ScaleDivisor, 1) - m_LastY
                             m_MaxY = Math.Max(m_ValuesY(0), m_ValuesY(1))
                         End If
                         m_LastY = dr.GetInt64(m_YFieldPos) \ Math.Max(m_ScaleDivisor, 1)
