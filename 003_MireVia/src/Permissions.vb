@@ -38,9 +38,9 @@ End Structure
 <StructLayout(LayoutKind.Sequential)> Friend Structure ACL
     Friend AclRevision As Byte
     Friend Sbz1 As Byte
-    Friend AclSize As Integer
-    Friend AceCount As Integer
-    Friend Sbz2 As Integer
+    Friend AclSize As Short
+    Friend AceCount As Short
+    Friend Sbz2 As Short
 End Structure
 
 ''' <summary>
@@ -69,26 +69,26 @@ End Structure
     ''' ByValTStr with SizeConst 32 is a fixed buffer. Longer names are cut off when marshalled.
     ''' </summary>
     <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> Friend dmDeviceName As String
-    Friend dmSpecVersion As Int32
-    Friend dmDriverVersion As Int32
-    Friend dmSize As Int32
-    Friend dmDriverExtra As Int32
+    Friend dmSpecVersion As Short
+    Friend dmDriverVersion As Short
+    Friend dmSize As Short
+    Friend dmDriverExtra As Short
     Friend dmFields As Int32
-    Friend dmOrientation As Int32
-    Friend dmPaperSize As Int32
-    Friend dmPaperLength As Int32
-    Friend dmPaperWidth As Int32
-    Friend dmScale As Int32
-    Friend dmCopies As Int32
-    Friend dmDefaultSource As Int32
-    Friend dmPrintQuality As Int32
-    Friend dmColor As Int32
-    Friend dmDuplex As Int32
-    Friend dmYResolution As Int32
-    Friend dmTTOption As Int32
-    Friend dmCollate As Int32
+    Friend dmOrientation As Short
+    Friend dmPaperSize As Short
+    Friend dmPaperLength As Short
+    Friend dmPaperWidth As Short
+    Friend dmScale As Short
+    Friend dmCopies As Short
+    Friend dmDefaultSource As Short
+    Friend dmPrintQuality As Short
+    Friend dmColor As Short
+    Friend dmDuplex As Short
+    Friend dmYResolution As Short
+    Friend dmTTOption As Short
+    Friend dmCollate As Short
     <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> Friend dmFormName As String
-    Friend dmUnusedPadding As Int32
+    Friend dmUnusedPadding As Short
     Friend dmBitsPerPel As Int32
     Friend dmPelsWidth As Int32
     Friend dmPelsHeight As Int32
