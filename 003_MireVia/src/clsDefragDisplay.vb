@@ -85,7 +85,7 @@ Public Class clsDefragDisplay : Inherits PictureBox
         ' many white cells are scattered early.
         FreeFrag = BoxCount - (UnFragged + BarHeight2 + BarHeight)
         FreeFrag = FreeFrag * m_FreeFrag
-        AutoDefrag.FillRectangle(Brushes.White, New Rectangle(0, 0, Height, Width))
+        AutoDefrag.FillRectangle(Brushes.White, New Rectangle(0, 0, Width, Height))
         ' Seeded from the timer, so each redraw gives a different pattern.
         Randomize(DateAndTime.Timer)
         ' Each cell takes the first rule that applies, in order: MFT run, pagefile run, random
@@ -94,13 +94,13 @@ Public Class clsDefragDisplay : Inherits PictureBox
             If BarHeight > 0 And RandomMFT = False Then
                 clsNodeColor = Color.Yellow
                 BarHeight = BarHeight - 1
-                If BarHeight Mod FragSkip = 0 Then
+                If FragSkip = 0 OrElse BarHeight Mod FragSkip = 0 Then
                     RandomMFT = True
                 End If
             ElseIf BarHeight2 > 0 And RandomPage = False Then
                 clsNodeColor = Color.LightGreen
                 BarHeight2 = BarHeight2 - 1
-                If BarHeight2 Mod FragSkip2 = 0 Then
+                If FragSkip2 = 0 OrElse BarHeight2 Mod FragSkip2 = 0 Then
                     RandomPage = True
                 End If
             ElseIf Int(Rnd(1) * 100 + 1) < (m_FreeFrag * 100) And FreeFrag > 0 Then
@@ -114,7 +114,7 @@ Public Class clsDefragDisplay : Inherits PictureBox
                     clsNodeColor = Color.Blue
                 End If
                 UnFragged = UnFragged - 1
-                If UnFragged Mod InterleaveSpeed = 0 Then
+                If InterleaveSpeed = 0 OrElse UnFragged Mod InterleaveSpeed = 0 Then
                     RandomPage = False
                     RandomMFT = False
                 End If
@@ -125,9 +125,12 @@ Public Class clsDefragDisplay : Inherits PictureBox
             ' Cells fill row by row: the column is i Mod columns and the row is i \ columns, each
             ' times 2. The index starts at 1, so the first cell lands in column 1.
             AutoDefrag.FillRectangle(SolidNode, (i Mod (Width \ 2)) * 2, (i \ (Width \ 2)) * 2, BoxSizeh, BoxSizew)
+            SolidNode.Dispose()
         Next
         AutoDefrag.Dispose()
+        Dim OldImage As System.Drawing.Image = Image
         Image = hdd
+        If OldImage IsNot Nothing Then OldImage.Dispose()
 
     End Sub
 
