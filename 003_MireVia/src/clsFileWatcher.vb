@@ -16,7 +16,9 @@ Public Class clsFileWatcher
     ''' </summary>
     Public Sub Watch(ByVal dirName As String, Optional ByVal filter As String = Nothing)
         If filter Is Nothing Then filter = "*.*"
-        m_Watcher = New IO.FileSystemWatcher(dirName, filter)
+        Dim newWatcher As New IO.FileSystemWatcher(dirName, filter)
+        If m_Watcher IsNot Nothing Then m_Watcher.Dispose()
+        m_Watcher = newWatcher
         m_Watcher.EnableRaisingEvents = True
     End Sub
 
