@@ -53,18 +53,19 @@ Public Class clsIconMenu
 #Region " Public Methods "
 
     ''' <summary>
-    ''' This is Shadows, not Overrides, so it runs only when called through a clsIconMenu reference.
-    ''' It releases the font and icon before the base disposal.
+    ''' Runs for every disposal, also when the parent menu disposes the item through a MenuItem
+    ''' reference. It releases the font and icon before the base disposal.
     ''' </summary>
-    Public Shadows Sub Dispose()
-        font.Dispose()
-        font = Nothing
-        If Not (icon Is Nothing) Then
-            icon.Dispose()
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (font Is Nothing) Then font.Dispose()
+            font = Nothing
+            If Not (icon Is Nothing) Then
+                icon.Dispose()
+            End If
+            icon = Nothing
         End If
-        icon = Nothing
-
-        MyBase.Dispose()
+        MyBase.Dispose(disposing)
     End Sub
 
 #End Region
@@ -87,8 +88,8 @@ Public Class clsIconMenu
         ' shortcut away from the caption.
         sFormat.SetTabStops(50, New Single() {0})
 
-        e.ItemHeight = icon.Height + 2
-        e.ItemWidth = CInt(e.Graphics.MeasureString(AppendShortcut(), font, 1000, sFormat).Width) + icon.Width + 10
+        e.ItemHeight = IconSize().Height + 2
+        e.ItemWidth = CInt(e.Graphics.MeasureString(AppendShortcut(), font, 1000, sFormat).Width) + IconSize().Width + 10
 
         sFormat.Dispose()
         sFormat = Nothing
@@ -105,10 +106,10 @@ Public Class clsIconMenu
 
             MyBase.OnDrawItem(e)
 
-            ' Disabled and Selected are checked only when NoAccelerator is set. Otherwise the Else
-            ' branch paints the item in normal colours. Disabled is tested before Selected, so a
-            ' disabled item never shows the highlight.
-            If (e.State And DrawItemState.NoAccelerator) <> 0 Then
+            ' Disabled and Selected items, and items with NoAccelerator set, take the first branch.
+            ' Otherwise the Else branch paints the item in normal colours. Disabled is tested before
+            ' Selected, so a disabled item never shows the highlight.
+            If (e.State And DrawItemState.NoAccelerator) <> 0 OrElse (e.State And (DrawItemState.Disabled Or DrawItemState.Selected)) <> 0 Then
                 e.Graphics.FillRectangle(SystemBrushes.Control, e.Bounds)
 
                 sFormat = New StringFormat()
@@ -118,7 +119,7 @@ Public Class clsIconMenu
                 textBrush = New SolidBrush(SystemColors.ControlText)
                 ' The text starts 5 pixels right of the icon, and the icon sits 1 pixel inside the
                 ' item bounds.
-                e.Graphics.DrawString(AppendShortcut, font, textBrush, e.Bounds.Left + icon.Width + 5, e.Bounds.Top + 2, sFormat)
+                e.Graphics.DrawString(AppendShortcut, font, textBrush, e.Bounds.Left + IconSize().Width + 5, e.Bounds.Top + 2, sFormat)
 
                 If Not (icon Is Nothing) Then
                     e.Graphics.DrawIcon(icon, e.Bounds.Left + 1, e.Bounds.Top + 1)
@@ -132,19 +133,21 @@ Public Class clsIconMenu
                     ' above.
                     e.Graphics.FillRectangle(SystemBrushes.Control, e.Bounds)
 
+                    sFormat.Dispose()
                     sFormat = New StringFormat()
                     sFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.Show
                     sFormat.SetTabStops(50, New Single() {0})
 
+                    textBrush.Dispose()
                     textBrush = New SolidBrush(SystemColors.GrayText)
-                    e.Graphics.DrawString(AppendShortcut, font, textBrush, e.Bounds.Left + icon.Width + 5, e.Bounds.Top + 2, sFormat)
+                    e.Graphics.DrawString(AppendShortcut, font, textBrush, e.Bounds.Left + IconSize().Width + 5, e.Bounds.Top + 2, sFormat)
 
                     If Not (icon Is Nothing) Then
 
                         ' Greys the icon by ANDing each pixel's ARGB with GrayText, keeping only
                         ' the bits set in both. A white pixel becomes GrayText itself and a black
                         ' pixel stays black.
-                        Dim bm As Bitmap = New Bitmap(icon.ToBitmap)
+                        Dim bm As Bitmap = icon.ToBitmap
                         For nCountW As Integer = 0 To bm.Size.Width - 1
                             For nCountH As Integer = 0 To bm.Size.Height - 1
                                 Dim pixel As Color
@@ -154,21 +157,22 @@ Public Class clsIconMenu
                         Next
 
                         ' The grey copy is made on each paint of a disabled item.
-                        Dim icoDisabled As Icon = System.Drawing.Icon.FromHandle(New Bitmap(bm).GetHicon())
-
-                        e.Graphics.DrawIcon(icoDisabled, e.Bounds.Left + 1, e.Bounds.Top + 1)
+                        e.Graphics.DrawImage(bm, e.Bounds.Left + 1, e.Bounds.Top + 1, bm.Width, bm.Height)
+                        bm.Dispose()
                     End If
 
                 ElseIf (e.State And DrawItemState.Selected) <> 0 Then
 
                     e.Graphics.FillRectangle(SystemBrushes.Highlight, e.Bounds)
 
+                    sFormat.Dispose()
                     sFormat = New StringFormat()
                     sFormat.HotkeyPrefix = Drawing.Text.HotkeyPrefix.Show
                     sFormat.SetTabStops(50, New Single() {0})
 
+                    textBrush.Dispose()
                     textBrush = New SolidBrush(SystemColors.HighlightText)
-                    e.Graphics.DrawString(AppendShortcut, font, textBrush, e.Bounds.Left + icon.Width + 5, e.Bounds.Top + 2, sFormat)
+                    e.Graphics.DrawString(AppendShortcut, font, textBrush, e.Bounds.Left + IconSize().Width + 5, e.Bounds.Top + 2, sFormat)
 
                     If Not (icon Is Nothing) Then
                         e.Graphics.DrawIcon(icon, e.Bounds.Left + 1, e.Bounds.Top + 1)
@@ -184,7 +188,7 @@ Public Class clsIconMenu
                 sFormat.SetTabStops(50, New Single() {0})
 
                 textBrush = New SolidBrush(SystemColors.ControlText)
-                e.Graphics.DrawString(AppendShortcut, font, textBrush, e.Bounds.Left + icon.Width + 5, e.Bounds.Top + 2, sFormat)
+                e.Graphics.DrawString(AppendShortcut, font, textBrush, e.Bounds.Left + IconSize().Width + 5, e.Bounds.Top + 2, sFormat)
 
                 If Not (icon Is Nothing) Then
                     e.Graphics.DrawIcon(icon, e.Bounds.Left + 1, e.Bounds.Top + 1)
@@ -228,6 +232,13 @@ Public Class clsIconMenu
         End If
 
         Return strFull
+    End Function
+
+    Private Function IconSize() As Size
+        If icon Is Nothing Then
+            Return SystemInformation.SmallIconSize
+        End If
+        Return icon.Size
     End Function
 
 #End Region
