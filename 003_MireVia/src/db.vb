@@ -129,6 +129,7 @@ Friend Class db
             If m_dbConn.State = ConnectionState.Closed Then
                 m_dbConn.Open()
             End If
+            cmd = New MySqlCommand(SQL, m_dbConn)
             Try
                 ExecuteReader = cmd.ExecuteReader()
 
@@ -193,20 +194,22 @@ Friend Class db
             m_dbConn.Open()
         End If
         Dim cmd As New MySqlCommand(SQL, m_dbConn)
+        Dim prowset As MySqlDataReader = Nothing
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
-            Dim prowset As MySqlDataReader = cmd.ExecuteReader
+            prowset = cmd.ExecuteReader
 
 
             If prowset.Read Then
-                Dim sw As New System.IO.StreamWriter(System.Environment.ExpandEnvironmentVariables(Filename), False)
+                sw = New System.IO.StreamWriter(System.Environment.ExpandEnvironmentVariables(Filename), False)
                 sw.WriteLine("<?xml version=""1.0"" encoding=""UTF-8""?>")
                 sw.WriteLine("<dataroot>")
                 Do
                     For i As Integer = 0 To prowset.FieldCount - 1
-                        ' Names and values are URL-encoded so they cannot break the markup: a
-                        ' space becomes "+" and "<" becomes "%3c". The fields of all rows are
-                        ' written as flat siblings under dataroot.
-                        Dim fldname As String = System.Web.HttpUtility.UrlEncode(prowset.GetName(i))
+                        ' Names are encoded as valid XML names and values are URL-encoded so they
+                        ' cannot break the markup: in a value a space becomes "+" and "<" becomes
+                        ' "%3c". The fields of all rows are written as flat siblings under dataroot.
+                        Dim fldname As String = XmlConvert.EncodeName(prowset.GetName(i))
                         sw.WriteLine("<" & fldname & ">" & System.Web.HttpUtility.UrlEncode(prowset.GetString(i)) & "</" & fldname & ">")
                     Next
                 Loop While prowset.Read
@@ -216,8 +219,13 @@ Friend Class db
                 sw = Nothing
             End If
             prowset.Close()
+            SaveAsXML = True
         Catch exp As Exception
-
+            If prowset IsNot Nothing Then prowset.Close()
+            Try
+                If sw IsNot Nothing Then sw.Close()
+            Catch
+            End Try
         End Try
         cmd.Dispose()
     End Function
@@ -236,12 +244,14 @@ Friend Class db
             m_dbConn.Open()
         End If
         Dim cmd As New MySqlCommand(SQL, m_dbConn)
+        Dim prowset As MySqlDataReader = Nothing
+        Dim sw As System.IO.StreamWriter = Nothing
         Try
-            Dim prowset As MySqlDataReader = cmd.ExecuteReader
+            prowset = cmd.ExecuteReader
 
 
             If prowset.Read Then
-                Dim sw As New System.IO.StreamWriter(System.Environment.ExpandEnvironmentVariables(Filename), False)
+                sw = New System.IO.StreamWriter(System.Environment.ExpandEnvironmentVariables(Filename), False)
                 Dim line As String = ""
                 For i As Integer = 0 To prowset.FieldCount - 1
                     line &= """" & prowset.GetName(i) & ""","
@@ -266,8 +276,13 @@ Friend Class db
                 sw = Nothing
             End If
             prowset.Close()
+            SaveAsCSV = True
         Catch exp As Exception
-
+            If prowset IsNot Nothing Then prowset.Close()
+            Try
+                If sw IsNot Nothing Then sw.Close()
+            Catch
+            End Try
         End Try
         cmd.Dispose()
 
