@@ -229,20 +229,30 @@ Partial Public Class frmAgentWizard
             ChkFileSize.Checked = True
         End If
     End Sub
+    Private m_SizeSync As Boolean
     ''' <summary>
     ''' A non-numeric entry, including an empty box, is replaced with "0". A numeric entry sets the
-    ''' opposite bound to "0", and that change raises the other box's TextChanged in turn.
+    ''' opposite bound to "0", and that change raises the other box's TextChanged, which then
+    ''' leaves this box as it is.
     ''' </summary>
     Private Sub txtFileDirSizeG_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFileDirSizeG.TextChanged
         If IsNumeric(txtFileDirSizeG.Text) Then
-            txtFileDirSizeL.Text = "0"
+            If Not m_SizeSync Then
+                m_SizeSync = True
+                txtFileDirSizeL.Text = "0"
+                m_SizeSync = False
+            End If
         Else
             txtFileDirSizeG.Text = "0"
         End If
     End Sub
     Private Sub txtFileDirSizeL_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtFileDirSizeL.TextChanged
         If IsNumeric(txtFileDirSizeL.Text) Then
-            txtFileDirSizeG.Text = "0"
+            If Not m_SizeSync Then
+                m_SizeSync = True
+                txtFileDirSizeG.Text = "0"
+                m_SizeSync = False
+            End If
         Else
             txtFileDirSizeL.Text = "0"
         End If
@@ -492,10 +502,10 @@ Partial Public Class frmAgentWizard
             cbxClients.Items.AddRange(objDB.GetValues("select concat(Name,CHAR(0),ClientID) from clients order by clientid").ToArray)
             cbxClients.SelectedIndex = 0
             cbxComputers.Items.Clear()
-            cbxComputers.Items.Add("All Computers" & Chr(0) & "0")
+            cbxComputers.Items.Add(CStr(IIf(SQLAgent = True, "All Computers", "Not Specified")) & Chr(0) & "0")
             cbxComputers.SelectedIndex = 0
             cbxLocations.Items.Clear()
-            cbxLocations.Items.Add("All Locations" & Chr(0) & "0")
+            cbxLocations.Items.Add(CStr(IIf(SQLAgent = True, "All Locations", "Not Specified")) & Chr(0) & "0")
             cbxLocations.SelectedIndex = 0
             cbxAgentGroup.Items.Clear()
             cbxAgentGroup.Items.Add("Not Specified" & Chr(0) & "0")
@@ -547,9 +557,10 @@ Partial Public Class frmAgentWizard
         If cbxSvcProcess.SelectedIndex = -1 Then cbxSvcProcess.SelectedIndex = 0
     End Sub
     Private Sub LoadTCP()
-        ' The preset list is rebuilt only while the port text is shorter than two characters, so
-        ' an entered port survives a revisit. TCP and UDP get different presets.
-        If cbxPort.Text.Length < 2 Then
+        ' The preset list is rebuilt only while the port text is shorter than two characters or
+        ' the list holds the other protocol's presets, so an entered port survives a revisit.
+        ' TCP and UDP get different presets.
+        If cbxPort.Text.Length < 2 OrElse cbxPort.Items.Contains("21") <> rbPTCP.Checked Then
             cbxPort.Items.Clear()
             If rbPTCP.Checked Then
                 cbxPort.Items.AddRange(New Object() {"21", "23", "25", "80", "110", "119", "143", "1433"})
