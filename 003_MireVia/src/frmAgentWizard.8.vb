@@ -29,8 +29,9 @@ Partial Public Class frmAgentWizard
 
 
     Private Sub btnGroupEd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGroupEd.Click
-        Dim frmGroups As New frmAgentGroups()
-        frmGroups.ShowDialog(Me)
+        Using frmGroups As New frmAgentGroups()
+            frmGroups.ShowDialog(Me)
+        End Using
 
         cbxAgentGroup.Items.Clear()
         ' Each item holds the name and group ID separated by a null character; ID 0 means no
