@@ -5,6 +5,8 @@ Public Class frmAgentsList
 
 	Private tTip As ToolTip
 
+	Private hRefreshIcon As IntPtr = IntPtr.Zero
+
 	''' <summary>
 	''' Any failure in the tab hit test or the page lookup is ignored, and the tooltip is left
 	''' as it was.
@@ -29,8 +31,8 @@ Public Class frmAgentsList
 	Private Sub refreshToolTips()
 		With Me
 			tTip = New ToolTip()
-			If CBool(g_configWindows("ShowToolTips")) = True Then
-				tTip.RemoveAll()
+			If CBool(g_configWindows("ShowToolTips")) = False Then
+				tTip.Active = False
 			End If
 		End With
 	End Sub
@@ -60,11 +62,17 @@ Public Class frmAgentsList
 		Dim cMenu As New ContextMenu()
 
 
-		' ImageList1 must hold at least 7 images. A new icon handle is created on every call.
-		Dim refreshicon As Icon = System.Drawing.Icon.FromHandle(New Bitmap(ImageList1.Images(6)).GetHicon)
+		' ImageList1 must hold at least 7 images. The icon handle is made once for the window.
+		If hRefreshIcon = IntPtr.Zero Then
+			Using img As Image = ImageList1.Images(6), bmp As New Bitmap(img)
+				hRefreshIcon = bmp.GetHicon()
+			End Using
+		End If
+		Dim refreshicon As Icon = System.Drawing.Icon.FromHandle(hRefreshIcon)
 		Dim menuItem As MenuItem = New clsIconMenu("Refresh", New EventHandler(AddressOf displayData), Shortcut.None, refreshicon)
 		cMenu.MenuItems.Add(menuItem)
 
+		If tabAlerts.ContextMenu IsNot Nothing Then tabAlerts.ContextMenu.Dispose()
 		tabAlerts.ContextMenu = cMenu
 
 		'Create task menu for this list
@@ -78,6 +86,7 @@ Public Class frmAgentsList
 		cMenu.MenuItems.Add(menuItem)
 
 
+		If lstDAgentDisplay.ContextMenu IsNot Nothing Then lstDAgentDisplay.ContextMenu.Dispose()
 		lstDAgentDisplay.ContextMenu = cMenu
 
 	End Sub
@@ -99,7 +108,11 @@ Public Class frmAgentsList
 	''' displayData.
 	''' </summary>
 	Private Sub displayData(ByVal sender As Object, ByVal e As System.EventArgs)
-		displayData()
+		Try
+			displayData()
+		Catch ex As Exception
+			g_Logger.LogEvent(ex.TargetSite.Name & " " & ex.Message, Nothing)
+		End Try
 
 	End Sub
 
@@ -246,6 +259,7 @@ Public Class frmAgentsList
 			.ListViewItemSorter = Nothing
 			.BeginUpdate()
 		End With
+		Try
 		l_ds = objDB.ExecuteDataTable("Select * from Agents,h_Agents where Agents.AgentID=h_Agents.AgentID and Agents.CheckAction > 4 order by Agents.Where,Agents.What")
 
 		If l_ds IsNot Nothing AndAlso l_ds.Tables(0).Rows.Count > 0 Then
@@ -371,9 +385,10 @@ Public Class frmAgentsList
 		End If
 
 		setColumnWidth(lstSAgentDisplay)
-
+		Finally
 		'Must call the EndUpdate method to enable redrawing of listview_ The BeginUpdate method disables the redrawing of the ListView.
 		lstSAgentDisplay.EndUpdate()
+		End Try
 
 	End Sub
 	''' <summary>
@@ -400,6 +415,7 @@ Public Class frmAgentsList
 			.ListViewItemSorter = Nothing
 			.BeginUpdate()
 		End With
+		Try
 		l_ds = objDB.ExecuteDataTable("Select * from Agents,h_Agents where Agents.AgentID=h_Agents.AgentID and Agents.CheckAction > 0 and Agents.CheckAction < 5 order by Agents.Where,Agents.What")
 
 		If l_ds IsNot Nothing AndAlso l_ds.Tables(0).Rows.Count > 0 Then
@@ -505,14 +521,15 @@ Public Class frmAgentsList
 		End If
 
 		setColumnWidth(lstNAgentDisplay)
-
+		Finally
 		'Must call the EndUpdate method to enable redrawing of listview_ The BeginUpdate method disables the redrawing of the ListView.
 		lstNAgentDisplay.EndUpdate()
+		End Try
 
 	End Sub
 	''' <summary>
 	''' The timer fires every 120000 ms (two minutes). Only this path catches and logs
-	''' exceptions; F5 and the menu refresh do not.
+	''' exceptions here; F5 and the menu refresh catch and log them as well.
 	''' </summary>
 	Private Sub tmrAlert_Tick(sender As Object, e As EventArgs) Handles tmrAlert.Tick
 		Try
@@ -529,7 +546,11 @@ Public Class frmAgentsList
 	Private Sub frmAlerts_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 		Select Case e.KeyCode
 			Case Keys.F5
-				displayData()
+				Try
+					displayData()
+				Catch ex As Exception
+					g_Logger.LogEvent(ex.TargetSite.Name & " " & ex.Message, Nothing)
+				End Try
 
 		End Select
 	End Sub
