@@ -42,8 +42,9 @@ Public Class frmAlerts
         Dim frm As Object = Me
         ' tTip must exist before any mouse move over the tabs and before Closing disposes it.
         tTip = New System.Windows.Forms.ToolTip
-        If CBool(g_configWindows.Item("ShowToolTips")) Then
+        If Not CBool(g_configWindows.Item("ShowToolTips")) Then
             tTip.RemoveAll()
+            tTip.Active = False
             frm = Nothing
         End If
     End Sub
@@ -66,12 +67,27 @@ Public Class frmAlerts
         tmrAlert.Start()
     End Sub
 
+    Private m_hMenuIcon As IntPtr = IntPtr.Zero
+
+    Private Sub releaseMenus()
+        If Not Me.tabAlerts.ContextMenu Is Nothing Then Me.tabAlerts.ContextMenu.Dispose()
+        If Not Me.lstTechs.ContextMenu Is Nothing Then Me.lstTechs.ContextMenu.Dispose()
+        If Not Me.lstMSGS.ContextMenu Is Nothing Then Me.lstMSGS.ContextMenu.Dispose()
+        If Not Me.lstAlerts.ContextMenu Is Nothing Then Me.lstAlerts.ContextMenu.Dispose()
+    End Sub
+
     Public Sub buildMenus()
         ' Context Menus
+        releaseMenus()
         Dim cMenu As New ContextMenu
         Dim tMenu As ContextMenu
-        Dim bm As New Bitmap(ImageList1.Images(6))
-        Dim iIcon As Icon = Icon.FromHandle(bm.GetHicon)
+        ' The icon handle is made once for the window.
+        If m_hMenuIcon.Equals(IntPtr.Zero) Then
+            Dim bm As New Bitmap(ImageList1.Images(6))
+            m_hMenuIcon = bm.GetHicon
+            bm.Dispose()
+        End If
+        Dim iIcon As Icon = Icon.FromHandle(m_hMenuIcon)
         Dim x As New clsIconMenu("Refresh", AddressOf displayData, Shortcut.None, iIcon)
         cMenu.MenuItems.Add(x)
         Me.tabAlerts.ContextMenu = cMenu
@@ -157,6 +173,7 @@ Public Class frmAlerts
             .BeginUpdate()
         End With
         intCount = 0
+        Try
         While MyReader.Read
             ' swapColor alternates the row background; SC starts as an empty Color.
             SC = modUtil.swapColor(SC)
@@ -170,9 +187,9 @@ Public Class frmAlerts
                 strTechStatus = "OUT"
             End If
 
-            ' GetString throws if StatusMSG is NULL. A client ID above 0 replaces this text with
+            ' A NULL StatusMSG shows as an empty string. A client ID above 0 replaces this text with
             ' the client name.
-            strDetails = MyReader.GetString(4)
+            strDetails = MyReader(4).ToString
             If MyReader.GetInt32(3) > 0 Then
                 ' A second db object is used for the client name lookup while objDB's reader is
                 ' still open on the technician rows.
@@ -192,8 +209,10 @@ Public Class frmAlerts
             End With
             intCount += 1
         End While
+        Finally
         MyReader.Close()
         Me.lstTechs.EndUpdate()
+        End Try
     End Sub
 
     Public Sub getMSGs()
