@@ -63,6 +63,7 @@ Partial Public Class frmClients
                 LoadData(m_ClientID)
             Catch ex As Exception
                 modUtil.LogEvent(ex.Message)
+                If txtName.Text = "" Then btnAddNew.Enabled = False
             End Try
 
         End If
@@ -83,6 +84,12 @@ Partial Public Class frmClients
 
     Private Sub DeselectText()
         Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectTextOnUI()
         cbxSupportContract.Select(0, 0)
         Me.BringToFront()
         Me.Focus()
@@ -168,7 +175,7 @@ Partial Public Class frmClients
                 txtSupportHours.Text = "0"
             Else
                 cbxSupportContract.SelectedIndex = 1
-                txtSupportHours.Text = myReader.GetInt32(16) \ 60
+                txtSupportHours.Text = myReader.GetInt32(16) / 60
             End If
 
             Try
@@ -276,7 +283,7 @@ Partial Public Class frmClients
                 .SubItems.Add(objDataReader.GetInt32(4).ToString) 'Hours
                 .SubItems.Add(objDataReader.GetInt32(5).ToString) 'Mins
                 .SubItems.Add(objDataReader.GetDateTime(6).ToString) 'Date
-                .SubItems.Add(objDataReader.GetString(7).Substring(0, Math.Max(objDataReader.GetString(7).IndexOf(ControlChars.Cr), Math.Min(50, objDataReader.GetString(7).Length))).Replace(vbCr, " ").Replace(vbLf, "")) 'Description
+                .SubItems.Add(objDataReader.GetString(7).Substring(0, Math.Min(50, objDataReader.GetString(7).Length)).Replace(vbCr, " ").Replace(vbLf, "")) 'Description
                 .BackColor = swapColor(colorTemp)
             End With
             count = count + 1
@@ -303,13 +310,14 @@ Partial Public Class frmClients
 
         myReader = objDB.ExecuteReader(objDB.SQLString)
 
+        Try
         Do While myReader.Read
             With lvDocuments.Items.Add(myReader.GetString(1))
                 .Tag = myReader.GetInt32(0).ToString 'DocID
                 .ImageIndex = GetExtensionImage(myReader.GetString(1))
                 .SubItems.Add((myReader.GetInt32(2) \ 1024) & "kb")
                 If Not (myReader.IsDBNull(4)) Then
-                    .SubItems.Add(myReader.GetString(4).Substring(0, myReader.GetString(4).IndexOf("@"c)))
+                    .SubItems.Add(myReader.GetString(4).Split("@"c)(0))
                 Else
                     .SubItems.Add("")
                 End If
@@ -320,8 +328,9 @@ Partial Public Class frmClients
                 End If
             End With
         Loop
-
+        Finally
         myReader.Close()
+        End Try
 
             setColumnWidth(lvDocuments)
         lvDocuments.EndUpdate()
@@ -458,7 +467,7 @@ Partial Public Class frmClients
                     Else
                         .SubItems.Add("")
                     End If
-                    If objDataReader.GetDateTime(5) = objDataReader.GetDateTime(4) Then
+                    If objDataReader.IsDBNull(5) OrElse objDataReader.GetDateTime(5) = objDataReader.GetDateTime(4) Then
                         .SubItems.Add("")
                     Else
                         .SubItems.Add(objDataReader.GetString(5)) 'Due
