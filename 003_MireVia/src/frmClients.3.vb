@@ -87,6 +87,7 @@ Partial Public Class frmClients
                             End If
                         End If
                     Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
                         Exit Sub
                     End Try
                     SaveFileFromSql(tmpstr, "Select data,length(data) from documents where documentid=" & lvDocuments.SelectedItems(0).Tag)
@@ -240,13 +241,13 @@ MenuItem13.Click, MenuItem14.Click, MenuItem16.Click, MenuItem17.Click, MenuItem
 
     Private Function MakeURL() As String
         Dim tmpURL As String
-        tmpURL = lvPasswords.SelectedItems(0).SubItems(2).Text.ToLower
+        tmpURL = lvPasswords.SelectedItems(0).SubItems(2).Text
         tmpURL = tmpURL.Replace("%title%", HttpUtility.UrlEncode(lvPasswords.SelectedItems(0).SubItems(0).Text))
         tmpURL = tmpURL.Replace("%username%", HttpUtility.UrlEncode(lvPasswords.SelectedItems(0).SubItems(1).Text))
         tmpURL = tmpURL.Replace("%password%", HttpUtility.UrlEncode(lvPasswords.SelectedItems(0).SubItems(6).Text))
         tmpURL = tmpURL.Replace("%notes%", HttpUtility.UrlEncode(lvPasswords.SelectedItems(0).SubItems(4).Text))
         tmpURL = tmpURL.Replace("%router%", HttpUtility.UrlEncode(objDB.GetValue("Select RouterAddress from computers where locationid=" _
-        & lvPasswords.SelectedItems(0).SubItems(7).Text & " and date_sub(curdate(),interval 7 minute) <= LastContact", "-9999")))
+        & lvPasswords.SelectedItems(0).SubItems(7).Text & " and date_sub(now(),interval 7 minute) <= LastContact", "-9999")))
         Return tmpURL
     End Function
 
@@ -287,11 +288,11 @@ MenuItem13.Click, MenuItem14.Click, MenuItem16.Click, MenuItem17.Click, MenuItem
         objDB.SQLString = "select PasswordID,Title,UserName,URL,AES_DECRYPT(Password,SHA(' " & m_ClientID + 1 & "')),Notes,ExpireDate,Last_User,Last_Date,LocationID From Passwords where PasswordID= " & lvPasswords.SelectedItems(0).Tag
         Dim mdr As MySqlDataReader = objDB.ExecuteReader(objDB.SQLString)
         Do While mdr.Read
-            frm.txtNotes.Text = mdr.GetString(5)
-            frm.txtPassword.Text = mdr.GetString(4)
-            frm.txtRepeat.Text = mdr.GetString(4)
+            frm.txtNotes.Text = If(mdr.IsDBNull(5), "", mdr.GetString(5))
+            frm.txtPassword.Text = If(mdr.IsDBNull(4), "", mdr.GetString(4))
+            frm.txtRepeat.Text = If(mdr.IsDBNull(4), "", mdr.GetString(4))
             frm.txtTitle.Text = mdr.GetString(1)
-            frm.txtURL.Text = mdr.GetString(3)
+            frm.txtURL.Text = If(mdr.IsDBNull(3), "", mdr.GetString(3))
             frm.txtUserName.Text = mdr.GetString(2)
 
             Try
@@ -418,10 +419,11 @@ MenuItem24.Click, MenuItem25.Click, MenuItem26.Click
         Try
             With txtPhone
                 tmpText = .Text
-                tapiRequestMakeCall(tmpText, Nothing, Nothing, Nothing)
+                If tapiRequestMakeCall(tmpText, Nothing, Nothing, Nothing) <> 0 Then MsgBox("Unable to place the call.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
                 .Text = tmpText
             End With
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class
