@@ -100,7 +100,7 @@ Public Class frmConfig
                 OrderBY = " order by ActionID,Sort"
                 Me.Text = "Auto Fix Actions"
                 permission = modEnums.Permissions.Agents
-                AddNew = "Insert Into commandactions (ActionID,ActionName,Sort) (Select MAX(ActionID)+1,'NEW ACTION',1 From commandactions group by actionid order by actionid)"
+                AddNew = "Insert Into commandactions (ActionID,ActionName,Sort) (Select MAX(ActionID)+1,'NEW ACTION',1 From commandactions)"
             Case 9
                 TableName = "processlist"
                 OrderBY = " order by ExeName"
@@ -133,6 +133,7 @@ Public Class frmConfig
             If Not g_Permissions.AccessRead(permission) Then
                 Exit Sub
             End If
+            RemoveHandler lstTickets.MouseUp, AddressOf lstTickets_MouseUp
             If g_Permissions.AccessUpdate(permission) Then
                 AddHandler lstTickets.MouseUp, AddressOf lstTickets_MouseUp
             End If
@@ -159,6 +160,7 @@ Public Class frmConfig
             .BeginUpdate()
         End With
         Dim rs As MySql.Data.MySqlClient.MySqlDataReader = objDB.ExecuteReader(objDB.SQLString)
+        Try
         Dim rowCount As Integer
         Dim temp As String
 
@@ -196,7 +198,7 @@ Public Class frmConfig
                 Dim li As ListViewItem
 
                 c1 = swapColor(c1)
-                li = Me.lstTickets.Items.Add(rs.GetString(1))
+                li = Me.lstTickets.Items.Add(Convert.ToString(rs.GetValue(1)))
                 li.Tag = "Update " & TableName & " Set %ColName%=%Value% Where " & rs.GetName(0) & "='" & rs.GetInt32(0) & "';"
                 li.UseItemStyleForSubItems = True
                 For i As Integer = 2 To (rs.FieldCount - 1)
@@ -208,6 +210,8 @@ Public Class frmConfig
                         li.SubItems.Add(rs.GetDateTime(i).ToString)
                     ElseIf temp = "System.String" Then
                         li.SubItems.Add(rs.GetString(i))
+                    Else
+                        li.SubItems.Add(Convert.ToString(rs.GetValue(i)))
                     End If
                 Next
 
@@ -236,9 +240,11 @@ Public Class frmConfig
                 Next
             End If
         End If
-        rs.Close()
-        setColumnWidth(lstTickets)
-        Me.lstTickets.EndUpdate()
+            setColumnWidth(lstTickets)
+        Finally
+            rs.Close()
+            Me.lstTickets.EndUpdate()
+        End Try
     End Sub
 
     Private Sub displayData(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -317,8 +323,12 @@ Public Class frmConfig
         If Me.txtEditField.Visible Then
             If (e.KeyCode = Keys.Return) Or (e.KeyCode = Keys.Enter) Then
                 Me.txtEditField.Visible = False
-                objDB.Execute(CStr(Me.txtEditField.Tag).Replace("%Value%", CheckString(Me.txtEditField.Text, "")))
-                displayData()
+                Try
+                    objDB.Execute(CStr(Me.txtEditField.Tag).Replace("%Value%", CheckString(Me.txtEditField.Text, "")))
+                    displayData()
+                Catch ex As Exception
+                    MsgBox("Error in your SQL Statement. " & ex.Message, MsgBoxStyle.Critical)
+                End Try
             End If
         End If
     End Sub
@@ -345,7 +355,8 @@ Public Class frmConfig
             End Select
             Try
                 displayData()
-            Catch
+            Catch ex As Exception
+                MsgBox("Error in your SQL Statement. " & ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
     End Sub
