@@ -78,8 +78,8 @@ Public Class frmCrossRef
             End While
             RecSet.Close()
             Call setColumnWidth(lstCrossRef)
-            lstCrossRef.EndUpdate()
         End If
+        lstCrossRef.EndUpdate()
 
         ' Make sure the database is closed
         myDB.Close()
