@@ -106,7 +106,7 @@ Public Class frmDAgents
         Try
             cbxContacts.SelectedIndex = 0
         Catch
-            cbxContacts.SelectedIndex = 0
+            cbxContacts.SelectedIndex = -1
         End Try
 
         ' Every entry carries display text, Chr(0) and an ID. The fixed "Do Nothing" and "Not
@@ -263,6 +263,7 @@ Public Class frmDAgents
         lstAgentsDisable.Items.AddRange(objDB.GetValues("Select CONCAT(Computers.Name,CHAR(0),Computers.ComputerID) From Computers,AgentIgnore where Computers.ComputerID=AgentIgnore.ComputerID and AgentIgnore.AgentID=" & m_AgentID).ToArray)
         cmxAutofix.MenuItems.Clear()
         Dim MenuItem As MenuItem
+        Dim ClientMenuItem As MenuItem
         Dim clientID As Integer, locID As Integer
         ' Rows are ordered by client and location so the menu can be built in one pass. A new
         ' client submenu opens when ClientID changes, and a new location submenu opens under it
@@ -271,11 +272,12 @@ Public Class frmDAgents
         While rs.Read
             If clientID <> rs.GetInt32(2) Then
                 clientID = rs.GetInt32(2)
-                MenuItem = cmxAutofix.MenuItems.Add(rs.GetString(3))
+                ClientMenuItem = cmxAutofix.MenuItems.Add(rs.GetString(3))
+                MenuItem = ClientMenuItem
             End If
             If locID <> rs.GetInt32(1) Then
                 locID = rs.GetInt32(1)
-                MenuItem = MenuItem.MenuItems.Add(rs.GetString(4))
+                MenuItem = ClientMenuItem.MenuItems.Add(rs.GetString(4))
             End If
             ' Menu text is "Name-ID", then Chr(0), then the ID; AutoFixClick reads the part after
             ' Chr(0).
@@ -285,15 +287,17 @@ Public Class frmDAgents
 
         cmxAgents.MenuItems.Clear()
         clientID = 0
+        locID = 0
         rs = objDB.ExecuteReader("Select CONCAT(Computers.Name,'-',Computers.ComputerID,CHAR(0),Computers.ComputerID),Computers.LocationID,Computers.ClientID,Clients.Name,Locations.Name From (Computers left join Clients on Computers.ClientID=Clients.ClientID) left join Locations on Computers.LocationID=Locations.LocationID where Computers.ComputerID not in (Select ComputerID from AgentIgnore where AgentIgnore.AgentID=" & m_AgentID & ") Order By Clients.ClientID,Computers.LocationID,Computers.Name;")
         While rs.Read
             If clientID <> rs.GetInt32(2) Then
                 clientID = rs.GetInt32(2)
-                MenuItem = cmxAgents.MenuItems.Add(rs.GetString(3))
+                ClientMenuItem = cmxAgents.MenuItems.Add(rs.GetString(3))
+                MenuItem = ClientMenuItem
             End If
             If locID <> rs.GetInt32(1) Then
                 locID = rs.GetInt32(1)
-                MenuItem = MenuItem.MenuItems.Add(rs.GetString(4))
+                MenuItem = ClientMenuItem.MenuItems.Add(rs.GetString(4))
             End If
             MenuItem.MenuItems.Add(rs.GetString(0), AddressOf AgentClick)
         End While
@@ -601,6 +605,12 @@ Public Class frmDAgents
 
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectTextOnUI()
         cbxComputers.Select(0, 0)
 
         cbxContacts.Select(0, 0)
