@@ -176,7 +176,7 @@ Public Class frmDashBoard
         lvMain.EndUpdate()
 
         lvMain.ListViewItemSorter = New ListViewItemComparer(13, True)
-        lblStatus.Text = lvMain.Items(0).Text
+        If lvMain.Items.Count > 0 Then lblStatus.Text = lvMain.Items(0).Text
 
     End Sub
 
@@ -270,6 +270,12 @@ Public Class frmDashBoard
 
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectTextOnUI()
         Me.BringToFront()
         Me.Focus()
         Activate()
@@ -398,6 +404,7 @@ Public Class frmDashBoard
             Next
         Catch
         End Try
+        Return -1
     End Function
 
     ' This will pop up Add sensor form.
@@ -432,8 +439,10 @@ Public Class frmDashBoard
             Case "Remove Sensor"
                 If TypeOf DirectCast(me1, MenuItem).GetContextMenu.SourceControl Is LTGauge Then
                     Dim newsensor As LTGauge = CType(DirectCast(me1, MenuItem).GetContextMenu.SourceControl, LTGauge)
+                    newsensor.StopThread()
                     Sensors.Remove(newsensor)
                     pnlSensors.Controls.Remove(newsensor)
+                    newsensor.Dispose()
                     PositionSensors()
                 End If
             Case "Wide"
@@ -550,7 +559,9 @@ Public Class frmDashBoard
                 ' Copy the sensor into the outline box.
                 Outline.Height = newheight
                 Outline.Width = newwidth
+                Dim oldimage As Image = Outline.Image
                 Outline.Image = sensorimage
+                If Not oldimage Is Nothing Then oldimage.Dispose()
 
                 ' Save new location and turn on redraw of outline box.
                 DisplayMoveSensorBox = True
@@ -573,17 +584,18 @@ Public Class frmDashBoard
                 Outline.SendToBack()
             Case MouseButtons.Left
                 If DisplayMoveSensorBox = True Then
-                    Dim theControl As LTGauge = CType(sender, LTGauge)
+                    Dim theControl As Form = CType(sender, Control).FindForm()
                     Debug.WriteLine(((MousePosition.X - ( _
                     pnlData.Width + _
-                    theControl.ParentForm.Left + 10)).ToString & " " & (MousePosition.Y - ( _
+                    theControl.Left + 10)).ToString & " " & (MousePosition.Y - ( _
                     pnlDash.Height + _
-                    theControl.ParentForm.Top + 30)).ToString))
-                    SwapSensors(SensorHold, FindSensor(MousePosition.X - ( _
+                    theControl.Top + 30)).ToString))
+                    Dim target As Integer = FindSensor(MousePosition.X - ( _
                     pnlData.Width + _
-                    theControl.ParentForm.Left + 10), MousePosition.Y - ( _
+                    theControl.Left + 10), MousePosition.Y - ( _
                     pnlDash.Height + _
-                    theControl.ParentForm.Top + 30)))
+                    theControl.Top + 30))
+                    If target >= 0 Then SwapSensors(SensorHold, target)
                     DisplayMoveSensorBox = False
                     Outline.Visible = False
                     Outline.SendToBack()
