@@ -54,6 +54,9 @@ Public Class frmDistributedApps
     End Sub
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
+        Me.Invoke(New MethodInvoker(AddressOf DoDeselectText))
+    End Sub
+    Private Sub DoDeselectText()
         txtDescription.Select(0, 0)
         Me.BringToFront()
         Me.Focus()
@@ -65,6 +68,10 @@ Public Class frmDistributedApps
             GetData(AppID, True)
         End If
     End Sub
+    Private Function DecodeField(ByVal s As String) As String
+        ' Left to right, so "%%1" (a stored "%1") is not read as "%" then "|".
+        Return System.Text.RegularExpressions.Regex.Replace(s, "%([%1])", Function(m) If(m.Groups(1).Value = "%", "%", "|"))
+    End Function
     Private Function GetData(ByVal AppID As Integer, Optional ByVal removeReg As Boolean = False) As Boolean
         Dim ThisReader As MySql.Data.MySqlClient.MySqlDataReader
         m_AppID = AppID
@@ -80,8 +87,8 @@ Public Class frmDistributedApps
                 txtName.Text = ThisReader.GetString(0)
                 txtFileBrowse.Text = ThisReader.GetString(1)
                 txtCmdArgs.Text = ThisReader.GetString(2)
-                txtPostInstall.Text = CStr(ThisReader.GetString(3)).Replace("%%", "%").Replace("%1", "|")
-                txtUnInstall.Text = CStr(ThisReader.GetString(4)).Replace("%%", "%").Replace("%1", "|")
+                txtPostInstall.Text = DecodeField(CStr(ThisReader.GetString(3)))
+                txtUnInstall.Text = DecodeField(CStr(ThisReader.GetString(4)))
                 txtDescription.Text = ThisReader.GetString(5)
 
                 If Not removeReg Then
@@ -143,7 +150,7 @@ Public Class frmDistributedApps
         Dim FileName As String
         FileName = Me.txtFileBrowse.Text.Substring(txtFileBrowse.Text.LastIndexOfAny("\/".ToCharArray) + 1)
         If System.IO.Directory.Exists(g_LTConfig.Item("LTShare").ToString & "\Transfer\Apps\") Then
-            If Not System.IO.File.Exists(g_LTConfig.Item("LTShare").ToString & "\Transfer\Apps\" & FileName) Then
+            If Not System.IO.File.Exists(g_LTConfig.Item("LTShare").ToString & "\Transfer\Apps\" & FileName) AndAlso System.IO.File.Exists(txtFileBrowse.Text) Then
                 System.IO.File.Copy(txtFileBrowse.Text, g_LTConfig.Item("LTShare").ToString & "\Transfer\Apps\" & FileName, True)
             End If
         End If
@@ -162,6 +169,7 @@ Public Class frmDistributedApps
                 SQLString += " Where AppID=" & m_AppID
 
                 objDB.Execute(SQLString)
+                objFrmMain.refreshNodes()
 
             Case "NEW"
                 SQLString = "Insert into availableapps (Name,FileName,Arguments,postinstall,AddReg,Uninstall,Description) Values("
