@@ -87,6 +87,7 @@ Public Class frmExport
         End With
         objDB.SQLString = ViewQuery & WhereClause & OrderBy
         myreader = objDB.ExecuteReader(objDB.SQLString)
+        Try
         ' Reader column 0 holds the ID and column GroupBy holds the heading text, so the visible
         ' columns start after both. With GroupBy 1, list column 0 is reader column 2.
         For i = GroupBy + 1 To myreader.FieldCount - 1
@@ -133,7 +134,7 @@ Public Class frmExport
                     Case "System.DateTime"
                         SubItem.SubItems.Add(myreader.GetDateTime(i).ToString)
                     Case "System.String"
-                        SubItem.SubItems.Add(myreader.GetString(i))
+                        SubItem.SubItems.Add(myreader(i).ToString)
                 End Select
             Next
             ' Every reload ticks all rows again, including the reload after an edit is saved.
@@ -155,9 +156,11 @@ Public Class frmExport
             CurrentGroup = Nothing
             GroupTotal = 0
         End If
+        Finally
         myreader.Close()
         setColumnWidth(lstData)
         lstData.EndUpdate()
+        End Try
     End Sub
     Private Sub lstTickets_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim ch As ColumnHeader
@@ -434,7 +437,7 @@ Public Class frmExport
         If MsgBox("Mark Checked Items Billed?", MsgBoxStyle.YesNo, Nothing) = MsgBoxResult.Yes Then
             ' The ticked Tags are read as TimeSlipIDs. The button sits in pnlInvoices, which is
             ' shown only for templates 0 and 5, where that holds.
-            objDB.Execute("Update TimeSlips Set Billed=1 Where TimeSlipID in (" & GetChecked() & ");")
+            If GetChecked().Length > 0 Then objDB.Execute("Update TimeSlips Set Billed=1 Where TimeSlipID in (" & GetChecked() & ");")
         End If
     End Sub
 End Class
