@@ -210,6 +210,10 @@ Public Class frmGroups
       .Close()
     End With
     LoadGroups()
+    With btnAddSave
+      .Text = "Add"
+      .Tag = "ADD"
+    End With
   End Sub
 
   Private Sub btnAddSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) _
@@ -255,7 +259,7 @@ Public Class frmGroups
       Case MsgBoxResult.Yes
         Dim db As New db
         With db
-          SetPermissions(.GetValue("Select Permissions from Groups where name='" & SqlText(cbxReportID.Text) & "';", "-9999"))
+          SetPermissions(.GetValue("Select Permissions from Groups where name='" & SqlText(cbxReportID.Text) & "';", ""))
           .Close()
         End With
         With btnAddSave
