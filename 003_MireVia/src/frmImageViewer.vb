@@ -92,19 +92,21 @@ Public Class frmImageViewer
                 strPath = saveFile("Windows Bitmap(*.bmp)|*.bmp|JPEG(*.jpg)|*.jpg|GIF(*.gif)|*.gif|PNG(*.png)|*.png|TIFF(*.tiff)|*.tiff")
 
                 If strPath <> "" Then
-                    ' The format is picked by the first of these names found anywhere in the
-                    ' lowercased path, checked in this order. A path containing none of them is
-                    ' not saved.
-                    If InStr(strPath.ToLower, "jpg") Then
+                    ' The format is picked by the file's extension. Any other extension is
+                    ' saved in the image's own format.
+                    Dim strExt As String = System.IO.Path.GetExtension(strPath).ToLower
+                    If strExt = ".jpg" Then
                         pbxScreenShot.Image.Save(strPath, Drawing.Imaging.ImageFormat.Jpeg)
-                    ElseIf InStr(strPath.ToLower, "bmp") Then
+                    ElseIf strExt = ".bmp" Then
                         pbxScreenShot.Image.Save(strPath, Drawing.Imaging.ImageFormat.Bmp)
-                    ElseIf InStr(strPath.ToLower, "gif") Then
+                    ElseIf strExt = ".gif" Then
                         pbxScreenShot.Image.Save(strPath, Drawing.Imaging.ImageFormat.Gif)
-                    ElseIf InStr(strPath.ToLower, "png") Then
+                    ElseIf strExt = ".png" Then
                         pbxScreenShot.Image.Save(strPath, Drawing.Imaging.ImageFormat.Png)
-                    ElseIf InStr(strPath.ToLower, "tiff") Then
+                    ElseIf strExt = ".tiff" Then
                         pbxScreenShot.Image.Save(strPath, Drawing.Imaging.ImageFormat.Tiff)
+                    Else
+                        pbxScreenShot.Image.Save(strPath)
                     End If
                 End If
         End Select
