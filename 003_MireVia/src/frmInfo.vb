@@ -4,6 +4,7 @@ Public Class frmInfo
     Dim objDB As db = New db
     Dim objDB2 As New db
     Private tTip As ToolTip
+    Private hRefreshIcon As IntPtr = IntPtr.Zero
 
     Private Sub refreshToolTips()
         With Me
@@ -39,7 +40,14 @@ Public Class frmInfo
     Sub buildMenus()
 
         Dim ctxMain As New ContextMenu
-        Dim ic As Icon = Icon.FromHandle(New Bitmap(Me.ImageList1.Images.Item(6)).GetHicon)
+        Dim oldTabMenu As ContextMenu = Me.tabAlerts.ContextMenu
+        Dim oldListMenu As ContextMenu = lstOutDated.ContextMenu
+        If hRefreshIcon = IntPtr.Zero Then
+            Using img As Image = Me.ImageList1.Images.Item(6), bmp As New Bitmap(img)
+                hRefreshIcon = bmp.GetHicon
+            End Using
+        End If
+        Dim ic As Icon = Icon.FromHandle(hRefreshIcon)
         Dim imnuitem As New clsIconMenu("Refresh", AddressOf displayData, Shortcut.None, ic)
         ctxMain.MenuItems.Add(imnuitem)
         Me.tabAlerts.ContextMenu = ctxMain
@@ -56,6 +64,11 @@ Public Class frmInfo
             objFrmMain.mnuInstallApp.Enabled = True
         End If
         lstOutDated.ContextMenu = ctxMain
+        If Not oldTabMenu Is Nothing Then oldTabMenu.Dispose()
+        If Not oldListMenu Is Nothing Then
+            If oldListMenu.MenuItems.Contains(objFrmMain.mnuInstallApp) Then oldListMenu.MenuItems.Remove(objFrmMain.mnuInstallApp)
+            oldListMenu.Dispose()
+        End If
     End Sub
 
     Friend Sub displayData()
