@@ -9,6 +9,8 @@ Public Class frmLocation
     Dim V2ID As Integer = 0
     Dim V1Date As Date
     Dim V2Date As Date
+    Dim V1Temp As String
+    Dim V2Temp As String
     Dim RecordDate As Date
 
     Public Sub New(ByVal parent As Form, Optional ByVal ClientID As Integer = 0, Optional ByVal LocationID As Integer = 0)
@@ -19,6 +21,12 @@ Public Class frmLocation
 
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectTextOnUI()
         Me.BringToFront()
         Me.Focus()
         Me.Activate()
@@ -82,10 +90,10 @@ Public Class frmLocation
         objDB.Close()
         Dim FNAME As String = AxViewer1.SRC
         AxViewer1.SRC = Nothing
-        If FNAME IsNot Nothing AndAlso V1Date <> #12:00:00 AM# AndAlso IO.File.Exists(FNAME) Then IO.File.Delete(FNAME)
+        If FNAME IsNot Nothing AndAlso FNAME = V1Temp AndAlso IO.File.Exists(FNAME) Then IO.File.Delete(FNAME)
         FNAME = AxViewer2.SRC
         AxViewer2.SRC = Nothing
-        If FNAME IsNot Nothing AndAlso V2Date <> #12:00:00 AM# AndAlso IO.File.Exists(FNAME) Then IO.File.Delete(FNAME)
+        If FNAME IsNot Nothing AndAlso FNAME = V2Temp AndAlso IO.File.Exists(FNAME) Then IO.File.Delete(FNAME)
         Settings.setObjectBounds(Me)
         g_OpenWindows.Close(sender, e)
     End Sub
@@ -166,6 +174,7 @@ Public Class frmLocation
                 V1Date = reader1.GetDateTime(1)
                 fifo.LastWriteTime = reader1.GetDateTime(1)
                 AxViewer1.SRC = FName
+                V1Temp = FName
                 AxViewer1.Zoom = -1
             End If
             reader1.Close()
@@ -181,6 +190,7 @@ Public Class frmLocation
                 V2Date = reader1.GetDateTime(1)
                 fifo.LastWriteTime = reader1.GetDateTime(1)
                 AxViewer2.SRC = FName
+                V2Temp = FName
                 AxViewer2.Zoom = -1
             End If
             reader1.Close()
@@ -359,14 +369,14 @@ Public Class frmLocation
             FNAME = AxViewer1.SRC
             AxViewer1.SRC = Nothing
             AxViewer1.Unload()
-            If FNAME IsNot Nothing AndAlso V1ID > 0 Then
+            If FNAME IsNot Nothing AndAlso FNAME = V1Temp Then
                 If IO.File.Exists(FNAME) Then IO.File.Delete(FNAME)
             End If
         ElseIf TabControl1.SelectedTab.Text = "Visio #2" Then
             FNAME = AxViewer2.SRC
             AxViewer2.SRC = Nothing
             AxViewer2.Refresh()
-            If FNAME IsNot Nothing AndAlso V2ID > 0 AndAlso IO.File.Exists(FNAME) Then IO.File.Delete(FNAME)
+            If FNAME IsNot Nothing AndAlso FNAME = V2Temp AndAlso IO.File.Exists(FNAME) Then IO.File.Delete(FNAME)
         End If
     End Sub
 
