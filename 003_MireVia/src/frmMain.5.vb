@@ -176,9 +176,9 @@ Partial Public Class frmMain
                     ' Index 12 of the permission string is read as one hex digit, and bit 2 marks
                     ' a super admin. For example 'A' (10) And 2 gives 2, so the user is a super
                     ' admin, while '5' And 2 gives 0, so the user goes under Custom. A string
-                    ' shorter than 13 characters, or one that is not hex at that spot, throws; the
-                    ' Catch swallows it and the remaining users are not added.
-                    If (CInt("&H" & objReader.GetString(2).Substring(12, 1)) And 2) <> 0 Then
+                    ' shorter than 13 characters, or one that is not hex at that spot, also goes
+                    ' under Custom.
+                    If isSuperAdminPermission(objReader.GetString(2)) Then
                         'We have a SuperAdmin
                         'Add them as a superadmin
                         If Not strLastName = objReader.GetString(0) Then
@@ -212,6 +212,13 @@ Partial Public Class frmMain
 
 
     End Sub
+
+    Private Function isSuperAdminPermission(ByVal strPermissions As String) As Boolean
+        Dim intDigit As Integer
+        If strPermissions.Length < 13 Then Return False
+        If Not Integer.TryParse(strPermissions.Substring(12, 1), System.Globalization.NumberStyles.HexNumber, Nothing, intDigit) Then Return False
+        Return (intDigit And 2) <> 0
+    End Function
 
     Private Sub fillAppsNodes(ByRef objdb As db)
         Dim intParent As Integer = 1
