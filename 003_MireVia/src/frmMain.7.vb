@@ -157,6 +157,7 @@ Partial Public Class frmMain
         If selectedNode Is Nothing Then ' this is from a searchform double click
             If TypeOf (theControl.GetContextMenu.SourceControl.FindForm) Is frmDataMine Then
                 Dim LV As ListView = CType(theControl.GetContextMenu.SourceControl.FindForm, frmDataMine).lvMain
+                If LV.Items.Count = 0 Then Exit Sub
                 ' Crystal selection formula over every row in the search results. Tags 5 and 9
                 ' give "{computers.ComputerID} in [5,9]".
                 filter = "{computers.ComputerID} in ["
@@ -375,6 +376,7 @@ Partial Public Class frmMain
         If TypeOf (sender) Is ListView Then
             Dim lv As ListView = CType(sender, ListView)
             Dim dbLookup As New db
+            Try
             If lv.SelectedItems.Count = 0 Then Exit Sub
             ComputerID = CType(lv.SelectedItems(0).Tag, Integer)
             ' In lstAlerts the item Tag is an AlertID, not a ComputerID, so the ID read above is
@@ -391,7 +393,9 @@ Partial Public Class frmMain
             ' A ListView request and a tree request find the same window only if this key equals
             ' the computer node's FullPath.
             WinName = getnodekey(ComputerID, dbLookup)
-            dbLookup.Close()
+            Finally
+                dbLookup.Close()
+            End Try
         ElseIf Not selectedNode Is Nothing Then
             WinName = selectedNode.FullPath
             ComputerID = CType(selectedNode.Tag, Integer)
