@@ -35,7 +35,15 @@ Partial Public Class frmMain
     ''' EvvaLin\Client if it already exists and creates it otherwise, so repeated starts reuse the
     ''' same key. The key is opened writable so per-user settings can be saved back to it.
     ''' </summary>
-    Dim RegTech As RegistryKey = BaseKey.OpenSubKey("SOFTWARE", True).CreateSubKey("EvvaLin").CreateSubKey("Client")
+    Dim RegTech As RegistryKey = OpenClientKey(BaseKey)
+
+    Private Shared Function OpenClientKey(ByVal root As RegistryKey) As RegistryKey
+        Using software As RegistryKey = root.OpenSubKey("SOFTWARE", True)
+            Using evva As RegistryKey = software.CreateSubKey("EvvaLin")
+                Return evva.CreateSubKey("Client")
+            End Using
+        End Using
+    End Function
 
     'Scroll
     Dim Scroll As Integer, LastClick As Date
@@ -193,6 +201,9 @@ Partial Public Class frmMain
             ' so this check guards against that case.
             If Not (components Is Nothing) Then
                 components.Dispose()
+            End If
+            If Not (RegTech Is Nothing) Then
+                RegTech.Close()
             End If
         End If
         MyBase.Dispose(disposing)
