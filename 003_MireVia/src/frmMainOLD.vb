@@ -239,7 +239,7 @@ Partial Public Class frmMain
         Dim TreeView1 As System.Windows.Forms.TreeView = CType(sender, System.Windows.Forms.TreeView)
         Dim tmpKey As String
         Dim tmpNode As Windows.Forms.TreeNode
-        tmpNode = getSelectedNode(sender, e)
+        tmpNode = TryCast(e.Item, Windows.Forms.TreeNode)
         If tmpNode Is Nothing Then
             tmpNode = TreeView1.SelectedNode
         End If
@@ -253,8 +253,7 @@ Partial Public Class frmMain
         Select Case strRootName
             Case "Clients"
                 ' Only depth-4 Clients nodes whose parent is not "Network" can be dragged.
-                ' These tests read the node from getSelectedNode, which returns the tree's
-                ' selected node for a TreeView sender, while the data dragged is e.Item.
+                ' These tests read the dragged node, e.Item, which is also the data dragged.
                 Select Case intDepth
                     Case 4
                         'drag location networks only
