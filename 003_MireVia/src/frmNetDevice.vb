@@ -125,6 +125,9 @@ Public Class frmNetDevice
                 cbxType.SelectedIndex = dr.GetInt32(10)
             Loop
         Catch ex As Exception
+            ' A partly loaded record must not be saved back over the stored data.
+            btnOK.Enabled = False
+            MsgBox("Unable to load this device: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
         'We are done with the data reader, close it.
