@@ -754,7 +754,7 @@ Partial Public Class frmOutput
         Me.lblTimeZone.Name = "lblTimeZone"
         Me.lblTimeZone.Size = New System.Drawing.Size(70, 20)
         Me.lblTimeZone.TabIndex = 2
-        Me.lblTimeZone.Tag = "computers|TimeZone|%RVF%||Computers.Name|txtOS|1"
+        Me.lblTimeZone.Tag = "computers|TimeZone|%RVF%||Computers.Name|txtTimeZone|1"
         Me.lblTimeZone.Text = "TimeZone"
         '
         'lblPCDate
