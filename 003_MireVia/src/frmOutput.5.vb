@@ -150,7 +150,7 @@ Partial Public Class frmOutput
         Me.lblRouterAddress.Name = "lblRouterAddress"
         Me.lblRouterAddress.Size = New System.Drawing.Size(90, 13)
         Me.lblRouterAddress.TabIndex = 4
-        Me.lblRouterAddress.Tag = "computers|LocalAddress|%RVF%||Computers.Name|txtLocalAddress|1"
+        Me.lblRouterAddress.Tag = "computers|RouterAddress|%RVF%||Computers.Name|txtRouterAddress|1"
         Me.lblRouterAddress.Text = "Router Address"
         Me.lblRouterAddress.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.pnlIPs_lbls.Controls.Add(Me.txtLocalAddress)
@@ -175,7 +175,7 @@ Partial Public Class frmOutput
         Me.lblLocalAddress.Name = "lblLocalAddress"
         Me.lblLocalAddress.Size = New System.Drawing.Size(90, 13)
         Me.lblLocalAddress.TabIndex = 4
-        Me.lblLocalAddress.Tag = "computers|RouterAddress|%RVF%||Computers.Name|txtRouterAddress|1"
+        Me.lblLocalAddress.Tag = "computers|LocalAddress|%RVF%||Computers.Name|txtLocalAddress|1"
         Me.lblLocalAddress.Text = "Local Address"
         Me.lblLocalAddress.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.boxLogin.BackColor = System.Drawing.Color.Gray
