@@ -385,8 +385,8 @@ bottom:
     ''' </summary>
     Private Sub doPostEvents()
         barStatus.Text = "Base Data Load Complete, Starting Timer"
-        ' A failure anywhere in this block silently skips the rest of it, including the timer
-        ' start and the file watcher.
+        ' A failure anywhere in this block skips the rest of it, including the timer start and
+        ' the file watcher; the error is logged and shown in the status bar.
         Try
             strComments = CStr(Me.txtComment.Text)
             m_strComputerName = computersHash.Item("Name").ToString
@@ -414,12 +414,14 @@ bottom:
             Dim strPath As String = IO.Path.Combine(g_LTConfig.Item("LTShare").ToString, "ScreenShots")
             If Directory.Exists(IO.Path.Combine(g_LTConfig.Item("LTShare").ToString, "ScreenShots")) Then
                 Try
-                    m_ssWatcher = New clsFileWatcher
+                    If m_ssWatcher Is Nothing Then m_ssWatcher = New clsFileWatcher
                     m_ssWatcher.Watch(strPath, "*.jpg")
                 Catch
                 End Try
             End If
-        Catch
+        Catch er As Exception
+            barStatus.Text = "Error Starting Timer: " & er.Message
+            g_Logger.LogEvent("OutPut PostEvents " & er.Message, Nothing)
         End Try
 
         ' These menu items are enabled even when the block above failed.
