@@ -58,6 +58,7 @@ Partial Public Class frmOutput
             .Tag = m_intComputerID
         End With
 
+        Try
         ' Cleared before refilling so SMART status from a previously shown computer does not
         ' linger.
         m_DriveSmartStatus.Clear()
@@ -160,7 +161,9 @@ Partial Public Class frmOutput
         If lstDrives.Items.Count > 0 Then
             lstDrives.Items(0).Selected = True
         End If
-        lstDrives.EndUpdate()
+        Finally
+            lstDrives.EndUpdate()
+        End Try
     End Sub
     ''' <summary>
     ''' Shows the defrag map, the tooltip report and the SMART attribute list for one drive.
@@ -369,6 +372,7 @@ Partial Public Class frmOutput
             .Tag = m_intComputerID
         End With
 
+        Try
         ' Cleared so adapter details are rebuilt only from the current computer's Video string.
         m_videoDetails.Clear()
         arRows = SplitString(computersHash("Video").ToString, "|")
@@ -401,7 +405,9 @@ Partial Public Class frmOutput
             Next
         End If
         setColumnWidth(lstVideo)
-        lstVideo.EndUpdate()
+        Finally
+            lstVideo.EndUpdate()
+        End Try
     End Sub
     Private Sub fillDevices_VideoDetails()
         If lstVideo.SelectedItems.Count = 0 Then Return
@@ -422,10 +428,11 @@ Partial Public Class frmOutput
             .Tag = m_intComputerID
         End With
 
+        Try
         arRows = SplitString(computersHash("Processors").ToString, "|")
         If arRows IsNot Nothing Then
 
-            Dim rowColor As Color
+            Dim rowColor As Color = Color.WhiteSmoke
             For Each row In arRows
                 ' In Visual Basic a Nothing string compares equal to "", so this test only skips
                 ' empty rows.
@@ -435,7 +442,6 @@ Partial Public Class frmOutput
                         ' Field 0 is the name, 1 the architecture code, 2 the speed in MHz and 4
                         ' the type code. Fields 3, 5, 6 and 7 are shown as they stand.
                         arCols = SplitString(row, ":")
-                        rowColor = Color.WhiteSmoke
                         ' The item is added before its subitems. A row with fewer than eight
                         ' fields therefore leaves a partial item in the list when the index
                         ' exception is caught below.
@@ -448,7 +454,8 @@ Partial Public Class frmOutput
                         li.SubItems.Add(arCols(5))
                         li.SubItems.Add(arCols(6))
                         li.SubItems.Add(arCols(7))
-                        li.BackColor = swapColor(rowColor)
+                        rowColor = swapColor(rowColor)
+                        li.BackColor = rowColor
                         li = Nothing
 
                         ' The meter is rewritten for each processor row, so the caption shows the
@@ -470,7 +477,9 @@ Partial Public Class frmOutput
             Next
         End If
         setColumnWidth(lstProcessors)
-        lstProcessors.EndUpdate()
+        Finally
+            lstProcessors.EndUpdate()
+        End Try
     End Sub
 
     ''' <summary>
