@@ -103,7 +103,7 @@ Public Class frmProjects
                     txtDueDate.Value = theDataReader.GetDateTime(3).Date
                     ' A due date on the same day as Started is how an unset date was saved, so the
                     ' "Due Date Not Set" overlay stays visible.
-                    If theDataReader.GetDateTime(3).Date <> theDataReader.GetDateTime(7).Date Then
+                    If theDataReader.IsDBNull(7) OrElse theDataReader.GetDateTime(3).Date <> theDataReader.GetDateTime(7).Date Then
                         txtDueHider.Visible = False
                     End If
                 End If
