@@ -115,6 +115,7 @@ Public Class frmQuoteParts
                           " Where OrderParts.Status<3"
 
         RS = objDB.ExecuteReader(objDB.SQLString)
+        Try
 
         'Go until last record
         Do While RS.Read
@@ -141,9 +142,11 @@ Public Class frmQuoteParts
             mItem = Nothing
         Loop
 
+        Finally
         RS.Close()
         modMainHelper.setColumnWidth(lstPartQuotes)
         lstPartQuotes.EndUpdate()
+        End Try
     End Sub
     Private Sub displayDataQuotes()
 
@@ -171,6 +174,7 @@ Public Class frmQuoteParts
                           " Where Quotes.Status<3"
 
         RS = objDB.ExecuteReader(objDB.SQLString)
+        Try
 
         'Go until last record
         Do While RS.Read
@@ -194,9 +198,11 @@ Public Class frmQuoteParts
             mItem = Nothing
         Loop
 
+        Finally
         RS.Close()
         modMainHelper.setColumnWidth(lstPartQuotes)
         lstPartQuotes.EndUpdate()
+        End Try
     End Sub
 
     Private Sub lstAlerts_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lstPartQuotes.ColumnClick
