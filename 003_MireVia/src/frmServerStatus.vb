@@ -19,7 +19,7 @@ Public Class frmServerStatus
     ''' Slots 0 to 9 hold the status values. They carry over between ticks, so a name missing from a
     ''' result keeps its last value.
     ''' </summary>
-    Dim Counters(30) As Integer
+    Dim Counters(30) As Long
 
 #End Region
 
@@ -45,6 +45,7 @@ Public Class frmServerStatus
 
         Dim Key As String
 
+        Try
         While dr.Read = True
             Key = dr.GetString(0)
             If Key = "Uptime" Then
@@ -56,9 +57,9 @@ Public Class frmServerStatus
             ElseIf Key = "Max_used_connections" Then
                 Counters(3) = dr.GetInt32(1)
             ElseIf Key = "Bytes_sent" Then
-                Counters(4) = dr.GetInt32(1)
+                Counters(4) = dr.GetInt64(1)
             ElseIf Key = "Bytes_received" Then
-                Counters(5) = dr.GetInt32(1)
+                Counters(5) = dr.GetInt64(1)
             ElseIf Key = "Threads_cached" Then
                 Counters(6) = dr.GetInt32(1)
             ElseIf Key = "Select_full_join" Then
@@ -69,15 +70,17 @@ Public Class frmServerStatus
                 Counters(9) = dr.GetInt32(1)
             End If
         End While
+        Finally
         ' Closed before the next tick's query, since a connection allows one open reader at a
         ' time.
         dr.Close()
+        End Try
 
         With Me
             .lblQuerys.Text = "Full Joins: " & Counters(7)
             ' Shows the current connections over the peak since the server started.
             .lblConnections.Text = "Connections: " & Counters(2) & "/" & Counters(3)
-            .lblKeyReads.Text = "Key Reads: " & Counters(8) & " miss " & Counters(8) / Counters(9) & "%"
+            .lblKeyReads.Text = "Key Reads: " & Counters(8) & " miss " & If(Counters(9) = 0, 0, Counters(8) * 100 / Counters(9)) & "%"
             .lblThreads.Text = "Threads Running: " & Counters(1) & "    Cached: " & Counters(6)
             ' Uptime is in seconds, so 90061 shows as 1.01:01:01.
             .lbluptime.Text = "Uptime: " + New TimeSpan(0, 0, Counters(0)).ToString
