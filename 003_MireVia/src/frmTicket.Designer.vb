@@ -583,7 +583,7 @@ Partial Class frmTicket
         '
         'txtDueDate
         '
-        Me.txtDueDate.CustomFormat = "h:mm ddd MMM d yyyy"
+        Me.txtDueDate.CustomFormat = "H:mm ddd MMM d yyyy"
         Me.txtDueDate.Dock = System.Windows.Forms.DockStyle.Left
         Me.txtDueDate.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.txtDueDate.Location = New System.Drawing.Point(224, 0)
