@@ -134,9 +134,9 @@ Public Class frmTicketData
                 Dim ClientID As Integer
                 'get client ID for this ticketid.
                 ClientID = CInt(objdb.GetSQL("Select ClientID From tickets where ticketid=" & mTicketID, "-9999"))
-                ' txtMins must hold a whole number, or CInt throws before anything is saved.
+                ' Val reads an empty or non-numeric minutes box as 0.
                 ' ClientID is -9999 when the ticket lookup returns nothing.
-                Dim mID As Integer = CreateTicketItem(mTicketID, mTDataType, Editor.Text, lblAttach.Text, g_Permissions.UserID, ClientID, CInt(txtMins.Text), objdb.Conn, Nothing, "", "", 1)
+                Dim mID As Integer = CreateTicketItem(mTicketID, mTDataType, Editor.Text, lblAttach.Text, g_Permissions.UserID, ClientID, CInt(Val(txtMins.Text)), objdb.Conn, Nothing, "", "", 1)
 
                 ' The audit entry runs after the item is created because it records the new item's
                 ' ID.
@@ -173,6 +173,8 @@ Public Class frmTicketData
                 Dim Result As DialogResult = OpenFileDialog1.ShowDialog(Me)
                 If Result = DialogResult.OK Then
                     lblAttach.Text = OpenFileDialog1.FileName
+                    ' Grows back only what a Remove took; the designed height holds the row.
+                    If pnlHeader.Height < Panel2.Bottom Then pnlHeader.Height += lblAttach.Height
                     lblAttach.Visible = True
                     lblAttachLabel.Visible = True
                     Me.tbbAttach.Text = "Remove"
