@@ -15,6 +15,7 @@ Public Class frmTicketDialog
         cbxClients.Items.Add("Leave as is")
         cbxClients.Items.AddRange(objdb.GetValues("Select CONCAT(Name,CHAR(0),ClientID) From Clients Order by Name").ToArray)
         cbxClients.SelectedIndex = 0
+        cbxComputers.Items.Clear()
         cbxComputers.Items.Add("Leave as is")
         ' This lists every computer. Once a client is picked, the list is narrowed to that
         ' client's computers.
