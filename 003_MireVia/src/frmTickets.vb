@@ -85,6 +85,12 @@ Public Class frmTickets
     End Sub
     Private Sub DeselectComboBoxes()
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectComboBoxesOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectComboBoxesOnUI()
         Me.cbxClients.Select(0, 0)
         Me.BringToFront()
         Me.Focus()
@@ -224,7 +230,7 @@ Public Class frmTickets
                             ' or unreadable date leaves the cell empty.
                             If CDate(dRow(7)) >= CDate(dRow(5)) Then
                                 lItem.SubItems.Add(dRow(7).ToString)
-                                If CDate(dRow(7)).Date < Now() Then
+                                If CDate(dRow(7)).Date < Now().Date Then
                                     lItem.BackColor = System.Drawing.Color.FromArgb(CInt(g_configColors("TicketOverDue")))
                                 End If
                             Else
