@@ -62,7 +62,7 @@ Public Class frmTimerDialog
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         ' Non-numeric minutes become 0 so the caller always reads a number.
         If Not IsNumeric(txtMinutes.Text) Then txtMinutes.Text = "0"
-        If cbxTicket.SelectedIndex = -1 Then
+        If cbxTicket.SelectedIndex <= 0 Then
             MsgBox("Select a Ticket to Associate this Timer with.", MsgBoxStyle.Exclamation)
             Return
         End If
@@ -76,7 +76,8 @@ Public Class frmTimerDialog
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         If Not IsNumeric(txtMinutes.Text) Then txtMinutes.Text = "0"
-        If cbxTicket.SelectedIndex = -1 Then
+        ' Finish hides OK and finishes the timer's own ticket, which may no longer be listed.
+        If cbxTicket.SelectedIndex = -1 OrElse (cbxTicket.SelectedIndex = 0 AndAlso btnOK.Visible) Then
             MsgBox("Select a Ticket to Associate this Timer with.", MsgBoxStyle.Exclamation)
             Return
         End If
