@@ -55,6 +55,7 @@ Public Class frmTips
         Dim x As Integer
         ' A new Random is seeded from the current millisecond (0-999) on every call, and nothing
         ' excludes the tip already shown, so Next Tip can show the same tip again.
+        If m_Tips.Count = 0 Then Return String.Empty
         Dim modrand As New Random(Now.Millisecond)
         ' The upper bound is exclusive, so with the five built-in tips x falls in 0..4.
         x = modrand.Next(0, m_Tips.Count)
