@@ -87,6 +87,12 @@ Public Class frmUsers
     End Sub
     Private Sub DeselectText()
         Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectTextOnUI()
         cbxAuditLevel.Select(0, 0)
         cbxCommandLevel.Select(0, 0)
         cbxMapiProfile.Select(0, 0)
