@@ -46,7 +46,9 @@ Module modFileIO
         Dim img As Image
         Dim istream As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream(Assembly.GetExecutingAssembly.GetName.Name.ToString & IIf(ImageName.StartsWith("."), "", ".") & ImageName.Replace("\", ".").Replace("/", "."))
         If Not istream Is Nothing Then
-            img = New Bitmap(istream)
+            Using tmp As New Bitmap(istream)
+                img = New Bitmap(tmp)
+            End Using
             istream.Close()
             istream = Nothing
         Else
