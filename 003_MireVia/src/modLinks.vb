@@ -26,9 +26,9 @@ Module modLinks
                 Dim content As String = sr.ReadToEnd()
                 sr.Close()
                 Dim oMatch As Match = Regex.Match(content, "URL=(.*)")
-                Dim Link As String = oMatch.Groups(1).ToString
+                Dim Link As String = oMatch.Groups(1).ToString.TrimEnd(ControlChars.Cr)
                 Dim Name As String = sFile.Substring(sFile.LastIndexOfAny("\/".ToCharArray) + 1)
-                Name = Name.Substring(0, Name.LastIndexOf("."))
+                If Name.LastIndexOf(".") >= 0 Then Name = Name.Substring(0, Name.LastIndexOf("."))
                 Dim Group As String = path.Substring(path.LastIndexOfAny("\/".ToCharArray) + 1)
 
                 str = str & "(" & CheckString(Name, ",") & CheckString(Link, ",") & CheckString(Group, "),")
