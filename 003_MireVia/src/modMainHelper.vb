@@ -167,9 +167,9 @@ Module modMainHelper
     Friend Function TestTab(ByRef tab As TabControl, ByVal pt As Point) As Integer
         TestTab = -1
         For Each page As TabPage In tab.TabPages
-            Dim tabrect As Rectangle = tab.GetTabRect(page.TabIndex)
+            Dim tabrect As Rectangle = tab.GetTabRect(tab.TabPages.IndexOf(page))
             If tabrect.Contains(pt.X, pt.Y) Then
-                TestTab = page.TabIndex
+                TestTab = tab.TabPages.IndexOf(page)
             End If
         Next
     End Function
@@ -281,11 +281,11 @@ Module modMainHelper
                             Try
                                 For j = 0 To UBound(logs)
                                     log2 = Split(logs(j), ",,,")
-                                    For y = 0 To UBound(log2) Step 3
-                                        list.Items.Add(log2(0))
-                                        list.Items(intRow).SubItems.Add(log2(1))
-                                        list.Items(intRow).SubItems.Add(log2(2))
-                                        list.Items(intRow).SubItems.Add(log2(3))
+                                    For y = 0 To UBound(log2) - 3 Step 4
+                                        list.Items.Add(log2(y))
+                                        list.Items(intRow).SubItems.Add(log2(y + 1))
+                                        list.Items(intRow).SubItems.Add(log2(y + 2))
+                                        list.Items(intRow).SubItems.Add(log2(y + 3))
                                         ' Points intRow at the index the next added row will have.
                                         intRow = list.Items.Count
                                     Next
@@ -316,10 +316,10 @@ Module modMainHelper
         'calculate mft size
         mft = max * (m_MFTSize / m_DriveSize)
         ' Cells per MFT extent. With 250 MFT cells and 4 fragments this is 250\5 = 50.
-        mftfrggap = mft \ (m_MFTFragments + 1)
+        mftfrggap = Math.Max(1, mft \ (m_MFTFragments + 1))
         'calculate pagefile
         pagefile = max * (m_PageSize / m_DriveSize)
-        pgfilefrggap = pagefile \ (m_PageFragments + 1)
+        pgfilefrggap = Math.Max(1, pagefile \ (m_PageFragments + 1))
         'calc rest used data
         blocks = max * ((m_UsedSize - (m_PageSize + m_MFTSize)) / m_DriveSize)
         'min size of a fragment
@@ -329,7 +329,7 @@ Module modMainHelper
         ' allow at most 100 red cells.
         usedfrgCtr = blocks * m_DriveFrag
         freefrgCtr = (max - (blocks + pagefile + mft)) * m_FreeFrag
-        g.FillRectangle(Brushes.White, New Rectangle(0, 0, pb.Height, pb.Width))
+        g.FillRectangle(Brushes.White, New Rectangle(0, 0, pb.Width, pb.Height))
         ' Seeds from the clock, so each call draws a different map.
         Randomize(DateAndTime.Timer)
         For i = 1 To max
@@ -377,7 +377,9 @@ Module modMainHelper
 
         Next
         g.Dispose()
+        Dim OldImage As Image = pb.Image
         pb.Image = bmp
+        If OldImage IsNot Nothing Then OldImage.Dispose()
     End Sub
 
     ''' <summary>
