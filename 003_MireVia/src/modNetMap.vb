@@ -36,7 +36,7 @@ Module modNetMap
         ' The trailing " and " lets the filter be pasted straight before the next condition. A
         ' non-empty value also switches GetSQLStmt to its filtered queries and lifts the level cap
         ' in DrawItems.
-        If ClientID > 0 Then CustomWhere = " Computers.ClientID=" & ClientID & " and "
+        If ClientID > 0 Then CustomWhere = " Computers.ClientID=" & ClientID & " and " Else CustomWhere = ""
 
         'Load Icons
         Icons(OSType.Win95) = GetImage("Windows98.gif")
@@ -164,17 +164,20 @@ Module modNetMap
         MySqlClass = New db
         MySqlReader = MySqlClass.ExecuteReader(GetSQLStmt(itmRouter.Level, itmRouter.IP))
 
-        Do While MySqlReader.Read
-            ' Rows are kept once per distinct next hop, and the seen set is a colon-joined string.
-            ' Rows with an empty next hop, which are computers, are always kept.
-            If MySqlReader.GetString(3).Trim() = "" OrElse str.IndexOf(MySqlReader.GetString(3)) = -1 Then
-                str = str & MySqlReader.GetString(3) & ":"
-                Items.Add(New RouterItem(MySqlReader.GetString(0), MySqlReader.GetInt32(1), MySqlReader.GetString(2)))
-            End If
+        Try
+            Do While MySqlReader.Read
+                ' Rows are kept once per distinct next hop, and the seen set is a colon-joined string.
+                ' Rows with an empty next hop, which are computers, are always kept.
+                If MySqlReader.GetString(3).Trim() = "" OrElse (":" & str).IndexOf(":" & MySqlReader.GetString(3) & ":") = -1 Then
+                    str = str & MySqlReader.GetString(3) & ":"
+                    Items.Add(New RouterItem(MySqlReader.GetString(0), MySqlReader.GetInt32(1), MySqlReader.GetString(2)))
+                End If
 
-        Loop
-        MySqlReader.Close()
-        MySqlClass.Close()
+            Loop
+        Finally
+            MySqlReader.Close()
+            MySqlClass.Close()
+        End Try
         MySqlClass = Nothing
         If Items.Count = 0 Then Exit Sub
 
@@ -182,11 +185,11 @@ Module modNetMap
         classB = True
         ' classB is True, so each test reduces to the count check. Under 10 items gives radius
         ' 200, under 15 gives 275, under 20 gives 350, and anything else gives 375.
-        If classB = Items.Count < 10 Then
+        If classB = (Items.Count < 10) Then
             iPointCount = 200
-        ElseIf classB = Items.Count < 15 Then
+        ElseIf classB = (Items.Count < 15) Then
             iPointCount = 275
-        ElseIf classB = Items.Count < 20 Then
+        ElseIf classB = (Items.Count < 20) Then
             iPointCount = 350
         Else
             iPointCount = 375
@@ -282,12 +285,14 @@ Module modNetMap
         Else
             Exit Sub
         End If
-        ' The box width is the wider of "(IP)" and the name, plus 5 pixels.
-        rc.Width = 5 + Math.Max(getStringWidth("(" & itmRouter.IP & ")", New Font("Arial", 7)), getStringWidth(dspName, New Font("Arial", 7)))
-        rc.X = itmRouter.P.X - rc.Width / 2
-        ' The white fill hides connector lines behind the label text.
-        gr.FillRectangle(Brushes.White, rc)
-        gr.DrawString(IIf(dspName.Length > 0, dspName, "").ToString & IIf(itmRouter.IP.Length > 0 And dspName.Length > 0, Chr(13) & Chr(10), "").ToString & IIf(itmRouter.IP.Length > 0, "(" & itmRouter.IP & ")", "").ToString, New Font("Arial", 7), Brushes.Black, rc, sf)
+        Using lblFont As New Font("Arial", 7)
+            ' The box width is the wider of "(IP)" and the name, plus 5 pixels.
+            rc.Width = 5 + Math.Max(getStringWidth("(" & itmRouter.IP & ")", lblFont), getStringWidth(dspName, lblFont))
+            rc.X = itmRouter.P.X - rc.Width / 2
+            ' The white fill hides connector lines behind the label text.
+            gr.FillRectangle(Brushes.White, rc)
+            gr.DrawString(IIf(dspName.Length > 0, dspName, "").ToString & IIf(itmRouter.IP.Length > 0 And dspName.Length > 0, Chr(13) & Chr(10), "").ToString & IIf(itmRouter.IP.Length > 0, "(" & itmRouter.IP & ")", "").ToString, lblFont, Brushes.Black, rc, sf)
+        End Using
 
     End Sub
     Public Sub DrawConnectors(ByVal fp As Point, ByRef items As ArrayList, ByRef gr As Graphics)
@@ -297,7 +302,7 @@ Module modNetMap
         For iStart = 0 To items.Count - 1
             ip = items.Item(iStart)
             fItem = items.Item(iStart)
-            gr.DrawLine(New Pen(Color.Black, 1), fp.X, fp.Y, ip.P.X, fItem.P.Y)
+            gr.DrawLine(Pens.Black, fp.X, fp.Y, ip.P.X, fItem.P.Y)
         Next
     End Sub
     Private Function GetPoints(ByRef Items As ArrayList, ByVal Center As Point, ByVal RadiusofCircle As Integer, ByVal startdeg As Integer, ByVal level As Integer) As SortedList
@@ -362,18 +367,20 @@ Module modNetMap
 
         Dim x As Integer = 0
         Dim y As Integer = 0
-        ' The image grows by 550 on each axis where p is within 550 of an edge. The bottom and
+        ' The image grows by 550 at each edge that p is within 550 of. The bottom and
         ' right sides are checked before the top and left. For example, 500x500 at (250,250)
-        ' becomes 1050x1050, extended down and right.
+        ' becomes 1600x1600, extended on all four sides.
         If p.Y + 550 > o.Height Then
             yLen += 550
-        ElseIf p.Y - 550 < 0 Then
+        End If
+        If p.Y - 550 < 0 Then
             yLen += 550
             y = 550
         End If
         If p.X + 550 > o.Width Then
             xLen += 550
-        ElseIf p.X - 550 < 0 Then
+        End If
+        If p.X - 550 < 0 Then
             xLen += 550
             x = 550
         End If
@@ -387,6 +394,7 @@ Module modNetMap
             ' When growth is at the top or left, the old picture is drawn offset. Every queued
             ' point and p are then shifted by the same amount so they stay aligned.
             h.DrawImageUnscaled(o, x, y)
+            o.Dispose()
             o = b
             Dim lst As Queue = New Queue
             Do While items.Count > 0
