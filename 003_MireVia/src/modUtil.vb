@@ -158,7 +158,7 @@ Module modUtil
         Else
             strResult &= "-"
         End If
-        strResult &= (Math.Abs(utcOffset.Ticks) / 600000000.0).ToString("###")
+        strResult &= (Math.Abs(utcOffset.Ticks) / 600000000.0).ToString("000")
         Return strResult
     End Function
 
@@ -192,10 +192,13 @@ Module modUtil
     Friend Function getStringWidth(ByVal s As String, ByVal f As Font) As Integer
         Dim g As Graphics
         'Create a new 1x1 bitmap image.
-        Dim newImage As New Bitmap(1, 1, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
+        Using newImage As New Bitmap(1, 1, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
 
-        g = Graphics.FromImage(newImage)
-        Return CInt(g.MeasureString(s, f).Width)
+            g = Graphics.FromImage(newImage)
+            Using g
+                Return CInt(g.MeasureString(s, f).Width)
+            End Using
+        End Using
     End Function
 
     'Return the file picked from the user as full path
