@@ -34,7 +34,8 @@ Module EventLogs
                     RCount = 0
                     Try
                         ' Loop Through Log Entries
-                        For Each AgentEntry In logEvents.Entries
+                        For EntryIndex As Integer = logEvents.Entries.Count - 1 To 0 Step -1
+                            AgentEntry = logEvents.Entries(EntryIndex)
                             ' An entry that throws is skipped without advancing RCount, so the row
                             ' numbers stay contiguous.
                             Try
@@ -73,7 +74,7 @@ Module EventLogs
                                     End Try
                                     ' Grab Entry Date
                                     Try
-                                        EntryLogs.Add("eg" & logindex & "a" & RCount, FormatString(tmpevent.TimeGenerated.ToString("MM/dd/yyyy hh:mm:ss")))
+                                        EntryLogs.Add("eg" & logindex & "a" & RCount, FormatString(tmpevent.TimeGenerated.ToString("MM/dd/yyyy HH:mm:ss")))
                                     Catch
                                         EntryLogs.Add("eg" & logindex & "a" & RCount, "")
                                     End Try
@@ -118,6 +119,7 @@ Module EventLogs
                     ' apart only by being sent separately.
                     EntryLogs.Add("SCMD", "6")
                     ProcessIncomingCommands(SendInfo(3, EntryLogs, ""))
+                    logEvents.Close()
                     EntryLogs = Nothing
                     EntryLogs = New NameValueCollection
                 Next
@@ -151,7 +153,7 @@ Module EventLogs
                             If DateDiff(DateInterval.Hour, usdatetime, Now) < maxAge Then
                                 EntryLogs.Add("et" & logindex & "a" & RCount, FormatString(uspmch.Groups(9).ToString))
                                 EntryLogs.Add("es" & logindex & "a" & RCount, FormatString("2"))
-                                EntryLogs.Add("eg" & logindex & "a" & RCount, FormatString(usdatetime.ToString))
+                                EntryLogs.Add("eg" & logindex & "a" & RCount, FormatString(usdatetime.ToString("MM/dd/yyyy HH:mm:ss")))
                                 ' Limit Event Message to 60 chars.. we can truncate on server
                                 Dim usErrString As String
                                 Try
@@ -211,7 +213,7 @@ Module EventLogs
                                     Else
                                         EntryLogs.Add("es" & logindex & "a" & RCount, FormatString("2"))
                                     End If
-                                    EntryLogs.Add("eg" & logindex & "a" & RCount, FormatString(usdatetime.ToString))
+                                    EntryLogs.Add("eg" & logindex & "a" & RCount, FormatString(usdatetime.ToString("MM/dd/yyyy HH:mm:ss")))
                                     ' Limit Event Message to 60 chars.. we can truncate on server
                                     Dim usErrString As String
                                     Try
