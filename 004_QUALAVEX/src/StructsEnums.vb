@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 
 Friend Structure SECURITY_ATTRIBUTES
     Dim nLength As Integer
-    Dim lpSecurityDescriptor As Integer
+    Dim lpSecurityDescriptor As IntPtr
     Dim bInheritHandle As Integer
 End Structure
 Friend Structure ACL_SIZE_INFORMATION
@@ -13,9 +13,9 @@ End Structure
 Friend Structure ACL
     Friend AclRevision As Byte
     Friend Sbz1 As Byte
-    Friend AclSize As Integer
-    Friend AceCount As Integer
-    Friend Sbz2 As Integer
+    Friend AclSize As Short
+    Friend AceCount As Short
+    Friend Sbz2 As Short
 End Structure
 Friend Structure ACE_HEADER
     Friend AceType As Byte
@@ -30,11 +30,11 @@ End Structure
 Friend Structure SECURITY_DESCRIPTOR
     Friend Revision As Byte
     Friend Sbz1 As Byte
-    Friend Control As Long
-    Friend Owner As Long
-    Friend Group As Long
-    Friend sACL As ACL
-    Friend Dacl As ACL
+    Friend Control As Short
+    Friend Owner As IntPtr
+    Friend Group As IntPtr
+    Friend sACL As IntPtr
+    Friend Dacl As IntPtr
 End Structure
 Friend Enum PrinterAccessRights
     PRINTER_ACCESS_ADMINISTER = 4
@@ -121,7 +121,7 @@ Friend Enum MULTIPLE_TRUSTEE_OPERATION
     NO_MULTIPLE_TRUSTEE
     TRUSTEE_IS_IMPERSONATE
 End Enum
-<StructLayout(LayoutKind.Sequential, Pack:=1)> Friend Structure TRUSTEE
+<StructLayout(LayoutKind.Sequential)> Friend Structure TRUSTEE
     Friend pMultipleTrustee As IntPtr
     ' Set to Nothing
     Friend MultipleTrusteeOperation As MULTIPLE_TRUSTEE_OPERATION
