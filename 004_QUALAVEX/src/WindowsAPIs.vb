@@ -70,26 +70,26 @@ End Structure
 #Region "DevModeStructure"
 <StructLayout(LayoutKind.Sequential)> Friend Structure DEVMODE
     <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> Friend dmDeviceName As String
-    Friend dmSpecVersion As Integer
-    Friend dmDriverVersion As Integer
-    Friend dmSize As Integer
-    Friend dmDriverExtra As Integer
+    Friend dmSpecVersion As Short
+    Friend dmDriverVersion As Short
+    Friend dmSize As Short
+    Friend dmDriverExtra As Short
     Friend dmFields As Integer
-    Friend dmOrientation As Integer
-    Friend dmPaperSize As Integer
-    Friend dmPaperLength As Integer
-    Friend dmPaperWidth As Integer
-    Friend dmScale As Integer
-    Friend dmCopies As Integer
-    Friend dmDefaultSource As Integer
-    Friend dmPrintQuality As Integer
-    Friend dmColor As Integer
-    Friend dmDuplex As Integer
-    Friend dmYResolution As Integer
-    Friend dmTTOption As Integer
-    Friend dmCollate As Integer
+    Friend dmOrientation As Short
+    Friend dmPaperSize As Short
+    Friend dmPaperLength As Short
+    Friend dmPaperWidth As Short
+    Friend dmScale As Short
+    Friend dmCopies As Short
+    Friend dmDefaultSource As Short
+    Friend dmPrintQuality As Short
+    Friend dmColor As Short
+    Friend dmDuplex As Short
+    Friend dmYResolution As Short
+    Friend dmTTOption As Short
+    Friend dmCollate As Short
     <MarshalAs(UnmanagedType.ByValTStr, SizeConst:=32)> Friend dmFormName As String
-    Friend dmUnusedPadding As Integer
+    Friend dmUnusedPadding As Short
     Friend dmBitsPerPel As Integer
     Friend dmPelsWidth As Integer
     Friend dmPelsHeight As Integer
