@@ -40,7 +40,7 @@ Module modDiskCleanUp
             LogError.LogEvent("Disk CleanUp " & ex.Message)
         End Try
         EnableWOW()
-        Return CStr(ReturnVal)
+        If CleanDisk Is Nothing Then CleanDisk = CStr(ReturnVal)
     End Function
     ''' <summary>
     ''' Applies one rule to a folder and returns the bytes matched. A missing folder counts as 0.
