@@ -162,9 +162,10 @@ Public Class Report
     End Sub
     Private Sub txtCC_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCC.TextChanged, txtEmail.TextChanged
         Dim tmpString As TextBox = CType(sender, TextBox)
+        Dim caretPos As Integer = tmpString.SelectionStart
         tmpString.Text = tmpString.Text.Replace(":", ";").Replace(",", ";")
-        ' Reassigning Text moves the caret, so it is put back at the end for continued typing.
-        tmpString.SelectionStart = tmpString.Text.Length
+        ' Reassigning Text moves the caret, so it is put back where it was for continued typing.
+        tmpString.SelectionStart = caretPos
     End Sub
     Private Sub txtCC_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtCC.Validating, txtEmail.Validating
         Dim tmpString As TextBox = CType(sender, TextBox)
