@@ -37,7 +37,7 @@ Public Class DocumentPage
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
 
-        If Session("DocumentID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
+        If Session("DocumentID") = 0 Then db.Close() : RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
 
         RS = ExecuteSQLRR("Select data,length(data),FileName from documents where documentid=" & Val(Session("DocumentID")), db)
         If RS.Read Then

@@ -43,7 +43,7 @@ Public Class Location
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
 
-        If Session("LocationID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
+        If Session("LocationID") = 0 Then db.Close() : RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
 
         RS = ExecuteSQLRR("Select LocationID,Name,Address,CONCAT(City,', ',State,' ',Zip),Phone From Locations Where LocationID=" & Val(Session("LocationID")), db)
         If RS.Read Then

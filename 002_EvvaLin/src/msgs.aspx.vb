@@ -54,7 +54,7 @@ Public Class msgs
             RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         Else
 
-            If Session("UserID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
+            If Session("UserID") = 0 Then con.Close() : RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
 
             msgs = GetSQL("Select Messages From Users_extend where userid=" & Session("UserID"), con)
             If msgs.IndexOf("|") = -1 Then

@@ -42,7 +42,7 @@ Public Class password
             RedirectToMobilePage("/EvvaLin/Mobile/Default.aspx")
         End If
 
-        If Session("ClientID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
+        If Session("ClientID") = 0 Then con.Close() : RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
 
         lblStatus.Text = "EvvaLin Mobile - Password"
 

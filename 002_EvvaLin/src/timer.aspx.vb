@@ -57,7 +57,7 @@ Public Class timer
             cnT.Close()
             RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         ElseIf Session("Action") = 3 Then   'New Quick
-            If Session("TicketID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
+            If Session("TicketID") = 0 Then cnT.Close() : RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
             DR = ExecuteSQLRR("Select Left(Tickets.Subject,30) From Tickets where Tickets.TicketID=" & Session("TicketID"), cnT)
             If DR.Read() Then
                 With Me
@@ -89,7 +89,7 @@ Public Class timer
             cnT.Close()
             RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
         Else
-            If Session("TimerID") = 0 Then RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
+            If Session("TimerID") = 0 Then cnT.Close() : RedirectToMobilePage("/EvvaLin/Mobile/main.aspx")
             DR = ExecuteSQLRR("Select Left(Tickets.Subject,30),Timers.`Minutes`,Timers.Notes From Tickets,Timers where Tickets.TicketID=Timers.TicketID and Timers.TimerID=" & Session("TimerID"), cnT)
             If DR.Read() Then
                 With Me
