@@ -813,7 +813,7 @@ Public Class frmTicket
 
                         ' An appointment stores its date, time and text in one string, with a
                         ' colon before the text.
-                        NewTicketDataID = CreateTicketItem(mTicketID, m_Type, IIf(m_Type = 7, dtApointment.Value.Date.ToString & " " & cbxAptTime.Text & ":" & txtData.Text, txtData.Text), m_FileName, g_Permissions.UserID, GetIDFromCombo(cbxClients), CInt(txtMins.Text), objdb.Conn, Nothing, "", "", GetIDFromCombo(cbxTimeCategory))
+                        NewTicketDataID = CreateTicketItem(mTicketID, m_Type, IIf(m_Type = 7, dtApointment.Value.Date.ToString & " " & cbxAptTime.Text & ":" & txtData.Text, txtData.Text), m_FileName, g_Permissions.UserID, GetIDFromCombo(cbxClients), CInt(Val(txtMins.Text)), objdb.Conn, Nothing, "", "", GetIDFromCombo(cbxTimeCategory))
                         g_Audit.AuditAction(mTicketID.ToString, 6, NewTicketDataID, objdb)
                         If m_Type = 7 Then
                             NotifyUserAddress = getUserEmail(m_OwnerID)
