@@ -555,7 +555,7 @@ Public Class Test
                         Try
 
                             If (SqlDataReader.GetDateTime(7) > SqlDataReader.GetDateTime(5)) Then
-                                If (SqlDataReader.GetDateTime(7).Date < Now()) Then
+                                If (SqlDataReader.GetDateTime(7).Date < Now().Date) Then
                                     Response.Write("red")
                                     Exit Try
                                 End If
