@@ -193,6 +193,12 @@ Public Class frmContacts
     Private Sub DeselectText()
         ' these actions reqire a delay
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectTextOnUI()
         cbxClients.Select(0, 0)
         cbxLocations.Select(0, 0)
         Me.BringToFront()

@@ -62,6 +62,12 @@ Public Class frmCustomCommands
 
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectTextOnUI()
         cbxAppid.Select(0, 0)
         cbxExtraField.Select(0, 0)
         Me.BringToFront()

@@ -77,6 +77,12 @@ Public Class frmTicket
     ''' </summary>
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectTextOnUI()
         cbxClients.Select(0, 0)
         cbxComputer.Select(0, 0)
         cbxPriority.Select(0, 0)
@@ -1027,6 +1033,12 @@ Public Class frmTicket
     ''' </summary>
     Private Sub DeselectComboBoxes()
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectComboBoxesOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectComboBoxesOnUI()
         Me.cbxClients.Select(0, 0)
         Me.cbxPriority.Select(0, 0)
         Me.cbxContacts.Select(0, 0)

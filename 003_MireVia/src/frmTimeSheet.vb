@@ -299,6 +299,12 @@ Public Class frmTimeSheet
 
     Private Sub DeselectComboBoxes()
         System.Threading.Thread.Sleep(100)
+        Try
+            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectComboBoxesOnUI))
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+    Private Sub DeselectComboBoxesOnUI()
         Me.cbxClients.Select(0, 0)
     End Sub
     Private Sub txtDesc_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDesc.TextChanged, _
