@@ -186,18 +186,19 @@ Public Class frmStatus
     ''' </summary>
     Private Sub SwapSensors(ByVal X As Integer, ByVal Y As Integer)
         Dim tempsensor As LTGauge
+        If Y < 0 Then Exit Sub
         tempsensor = CType(Sensors(X), LTGauge)
         Sensors(X) = Sensors(Y)
         Sensors(Y) = tempsensor
     End Sub
 
     ''' <summary>
-    ''' This follows the same row wrapping as PositionSensors, but against Width - 7. It returns 0
+    ''' This follows the same row wrapping as PositionSensors, but against Width - 7. It returns -1
     ''' when no gauge contains the point or when an error occurs. Edges are excluded because the
     ''' comparisons are strict.
     ''' </summary>
     Private Function FindSensor(ByVal x As Integer, ByVal y As Integer) As Integer
-        Dim temp As Integer
+        Dim temp As Integer = -1
         Dim xp, yp As Integer
         Try
             Dim c As Integer
@@ -261,8 +262,10 @@ Public Class frmStatus
                 ' area, SourceControl is not a gauge and these actions do nothing.
                 If TypeOf smenu.GetContextMenu.SourceControl Is LTGauge Then
                     Dim temp As LTGauge = CType(smenu.GetContextMenu.SourceControl, LTGauge)
+                    temp.StopThread()
                     Sensors.Remove(temp)
                     Controls.Remove(temp)
+                    temp.Dispose()
                     PositionSensors()
                 End If
             Case "Wide"
@@ -384,6 +387,7 @@ Public Class frmStatus
                 LibWrap.DeleteObject(hBmp)
                 Outline.Height = ih
                 Outline.Width = iw
+                If Not Outline.Image Is Nothing Then Outline.Image.Dispose()
                 Outline.Image = tbMap
                 DisplayMoveSensorBox = True
                 MoveSensorX = e.X
@@ -403,11 +407,11 @@ Public Class frmStatus
     Private Sub SensorMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Outline.MouseUp
         Select Case e.Button
             Case MouseButtons.Left
-                Dim temp As LTGauge = CType(sender, LTGauge)
+                Dim temp As Control = CType(sender, Control)
                 If MdiParent Is Nothing Then
                     SwapSensors(SensorHold, FindSensor(MousePosition.X - temp.Parent.Left, MousePosition.Y - temp.Parent.Top))
                 Else
-                    SwapSensors(SensorHold, FindSensor(MousePosition.X - (temp.Parent.Left + temp.ParentForm.MdiParent.Left + CInt(IIf(objFrmMain.pnlTree.Visible = True, objFrmMain.pnlTree.Width, 0))), MousePosition.Y - (temp.Parent.Top + temp.ParentForm.MdiParent.Top + CInt(IIf(objFrmMain.pnlTaskBar.Visible = True, objFrmMain.pnlTaskBar.Height, 0)) + CInt(IIf(objFrmMain.barTools.Visible = True, objFrmMain.barTools.Height, 0)))))
+                    SwapSensors(SensorHold, FindSensor(MousePosition.X - (temp.Parent.Left + MdiParent.Left + CInt(IIf(objFrmMain.pnlTree.Visible = True, objFrmMain.pnlTree.Width, 0))), MousePosition.Y - (temp.Parent.Top + MdiParent.Top + CInt(IIf(objFrmMain.pnlTaskBar.Visible = True, objFrmMain.pnlTaskBar.Height, 0)) + CInt(IIf(objFrmMain.barTools.Visible = True, objFrmMain.barTools.Height, 0)))))
                 End If
                 DisplayMoveSensorBox = False
                 Outline.Visible = False
