@@ -139,6 +139,7 @@ Public Class frmCustomCommands
                 strStatement &= "ExtraField=" & GetIDFromCombo(cbxExtraField)
                 strStatement &= " Where ID=" & m_CMDID
                 objDB.Execute(strStatement)
+                objFrmMain.refreshNodes()
             Case "NEW"
                 Dim strStatement As String = "Insert into CustomCommands (Name,Command,Parameters,AppID,ExtraField) Values("
                 strStatement &= CheckString(txtName.Text, ",")
@@ -148,7 +149,6 @@ Public Class frmCustomCommands
                 strStatement &= GetIDFromCombo(cbxExtraField) & ");"
                 objDB.Execute(strStatement)
                 Application.DoEvents()
-                ' The tree is refreshed only after an insert.
                 objFrmMain.refreshNodes()
         End Select
         Me.Close()
