@@ -80,7 +80,7 @@ Public Class frmUsers
             btnOK.Tag = "ADD"
             Me.Text = "Add a New User"
             SetClients("0,", "0,")
-            SetPermissions(objDB.GetValue("Select Permissions from Groups where name='Users';", "-9999"))
+            SetPermissions(objDB.GetValue("Select Permissions from Groups where name='Users';", ""))
         End If
         Dim x As New Threading.Thread(AddressOf DeselectText)
         x.Start()
@@ -458,7 +458,7 @@ Public Class frmUsers
     Private Sub cbxPermissions_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxPermissions.SelectedIndexChanged
         Select Case MsgBox("Load Permissions for " & cbxPermissions.Text, MsgBoxStyle.YesNo, "Load Permissions")
             Case MsgBoxResult.Yes
-                SetPermissions(objDB.GetValue("Select Permissions from Groups where name='" & cbxPermissions.Text.Replace("\", "\\").Replace("'", "''") & "';", "-9999"))
+                SetPermissions(objDB.GetValue("Select Permissions from Groups where name='" & cbxPermissions.Text.Replace("\", "\\").Replace("'", "''") & "';", ""))
         End Select
     End Sub
 
