@@ -46,6 +46,17 @@ Public Class DataserverTests
     End Sub
 
     <Fact>
+    Public Sub InstalledAndRemovedAppsKeepTheOtherIDsOfTheList()
+        Dim pc As New Agent
+        Agent.Insert("Update computers Set DistributedApps='15,' Where ComputerID=@0", pc.ComputerID)
+        For Each Result As String In {"3", "91"}
+            Dim cmd As Integer = Agent.Insert("Insert Into commands (ComputerID,Command,Status) Values(@0," & Result & ",2)", pc.ComputerID)
+            pc.Send(2, "E=0&D=" & cmd & "&R=" & Result & "&O=" & Web.HttpUtility.UrlEncode(Compress("5")))
+            Assert.Equal(If(Result = "3", "15,5,", "15,"), Agent.Scalar("Select DistributedApps From computers Where ComputerID=@0", pc.ComputerID))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub CommandResultWithoutRLeavesTheCommandOpen()
         Dim pc As New Agent
         Dim cmd As Integer = Agent.Insert("Insert Into commands (ComputerID,Command,Status) Values(@0,17,2)", pc.ComputerID)

@@ -191,6 +191,16 @@ Public Class ClientWindowTests
 
         Assert.Equal("2 Harbour Road", Value("Select Address From locations Where LocationID=@id", intLocation))
         Assert.Equal("Drawing " & strTag, Value("Select CAST(Data AS CHAR) From documents Where DocumentID=(Select Data1 From locations Where LocationID=@id)", intLocation))
+
+        ' The stored drawing is removed and the user's own file put in its place: closing deletes
+        ' only the copy written from the database.
+        objFrmMain.OpenWindow_Location(, , intLocation)
+        frm = g_OpenWindows.List.Values.OfType(Of frmLocation).Single(Function(f) f.Text.EndsWith("(" & intLocation & ")"))
+        frm.TabControl1.SelectedTab = frm.tpgVisio
+        frm.MenuItem2.PerformClick()
+        Answer(Sub() frm.MenuItem1.PerformClick(), Sub(f) Choose(f, strFile))
+        frm.Close()
+        Assert.True(IO.File.Exists(strFile))
     End Sub
 
     <Fact>

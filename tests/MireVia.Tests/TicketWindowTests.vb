@@ -259,6 +259,8 @@ Public Class TicketWindowTests
                                                                 SayYes(Sub() Menu("Assign").PerformClick(), Sub(dlg) Act(CType(dlg, frmTicketDialog)))
                                                             End Sub
         Bulk(Sub(dlg)
+                 ' A second "Leave as is" would set every ticket's computer to none.
+                 Assert.Single(dlg.cbxComputers.Items.Cast(Of Object).Where(Function(i) CStr(i) = "Leave as is"))
                  dlg.cbxUsers.SelectedIndex = dlg.cbxUsers.Items.IndexOf("O" & strTag & ChrW(0) & intOther)
                  dlg.btnUpdate.PerformClick()
              End Sub)
