@@ -328,9 +328,9 @@ Public Class frmContacts
 
     Private Sub btnPhone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPhone.Click
         Try
-            ' Dialing errors are ignored, so the form stays usable when telephony is unavailable.
-            LibWrap.tapiRequestMakeCall(txtPhone.Text, Nothing, Nothing, Nothing)
+            If LibWrap.tapiRequestMakeCall(txtPhone.Text, Nothing, Nothing, Nothing) <> 0 Then MsgBox("Unable to place the call.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class

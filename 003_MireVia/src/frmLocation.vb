@@ -394,8 +394,9 @@ Public Class frmLocation
 
     Private Sub btnPhone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPhone.Click
         Try
-            LibWrap.tapiRequestMakeCall(txtPhone.Text, Nothing, Nothing, Nothing)
+            If LibWrap.tapiRequestMakeCall(txtPhone.Text, Nothing, Nothing, Nothing) <> 0 Then MsgBox("Unable to place the call.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
 
         End Try
 

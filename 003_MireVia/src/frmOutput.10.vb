@@ -289,8 +289,9 @@ Partial Public Class frmOutput
 
     Private Sub txtCPhone_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCPhone.DoubleClick, txtCCell.DoubleClick
         Try
-            LibWrap.tapiRequestMakeCall(CType(sender, TextBox).Text, Nothing, Nothing, Nothing)
-        Catch
+            If LibWrap.tapiRequestMakeCall(CType(sender, TextBox).Text, Nothing, Nothing, Nothing) <> 0 Then MsgBox("Unable to place the call.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
