@@ -209,7 +209,7 @@ Public Class frmDAgents
                     cbxContacts.SelectedIndex = 0
                 End Try
             Else
-                cbxContacts.SelectedIndex = 0
+                cbxContacts.SelectedIndex = If(cbxContacts.Items.Count > 0, 0, -1)
             End If
 
             txtIDField.Text = rs("IDField").ToString
