@@ -185,6 +185,8 @@ Public Class frmConfig
                         End Try
                     ElseIf temp = "System.String" Then
                         li.SubItems.Add(rs.GetString(i))
+                    Else
+                        li.SubItems.Add(Convert.ToString(rs.GetValue(i)))
                     End If
                 Next
                 li = Nothing
