@@ -40,8 +40,8 @@ Public Class frmHistory
 
         tTip = New ToolTip
 
-        If CBool(g_configWindows.Item("ShowToolTips")) Then
-            tTip.RemoveAll()
+        If Not CBool(g_configWindows.Item("ShowToolTips")) Then
+            tTip.Active = False
         End If
     End Sub
 #Region " Native Methodes "
