@@ -586,7 +586,7 @@ Public Class frmTickets
                 Next
                 Dim obj As New frmTicketDialog(strTickets.TrimEnd(","c))
                 obj.ShowDialog(Me)
-                obj = Nothing
+                obj.Dispose()
 
         End Select
         ' The list reloads after every action, including a cancelled dialog and the non-modal
