@@ -84,6 +84,11 @@ Public Class ClientWindowTests
         Press(frm, "Save")
         Assert.Equal("Porto", Value("Select City From clients Where ClientID=@id", intClient))
         Assert.Equal(180, CInt(Value("Select SupportMins From clients Where ClientID=@id", intClient)))
+        ' Minutes that make no whole hour are shown as 1.5 hours and saved back unchanged.
+        Value("Update clients Set SupportMins=90 Where ClientID=@id", intClient)
+        frm = OpenClient(intClient)
+        Press(frm, "Save")
+        Assert.Equal(90, CInt(Value("Select SupportMins From clients Where ClientID=@id", intClient)))
     End Sub
 
     <Fact>
