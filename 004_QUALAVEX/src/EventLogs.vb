@@ -144,9 +144,9 @@ Module EventLogs
                         ' Groups 1-3 are year-month-day and 4-6 are the time. Group 7 becomes the
                         ' ID, 9 the source and 10 the message. A final line without a line break
                         ' does not match.
-                        Dim usastchqs As MatchCollection = Regex.Matches(usfile, "(\d+)-(\d+)-(\d+)\s+(\d+):(\d+):(\d+)\s+(\S+)\s+(\S+)\s+(\S+)\s+(.+)\r?\n")
+                        Dim usMatches As MatchCollection = Regex.Matches(usfile, "(\d+)-(\d+)-(\d+)\s+(\d+):(\d+):(\d+)\s+(\S+)\s+(\S+)\s+(\S+)\s+(.+)\r?\n")
                         usfile = Nothing
-                        For Each uspmch As Match In usastchqs
+                        For Each uspmch As Match In usMatches
                             ' An out-of-range date part throws here, which ends the whole Update
                             ' section before its batch is sent.
                             Dim usdatetime As Date = New Date(CInt(uspmch.Groups(1).ToString), CInt(uspmch.Groups(2).ToString), CInt(uspmch.Groups(3).ToString), CInt(uspmch.Groups(4).ToString), CInt(uspmch.Groups(5).ToString), CInt(uspmch.Groups(6).ToString))
@@ -173,7 +173,7 @@ Module EventLogs
                             If RCount > 200 Then Exit For
                             Threading.Thread.Sleep(0)
                         Next
-                        usastchqs = Nothing
+                        usMatches = Nothing
                     End If
                     ' Event Log Name
                     EntryLogs.Add("EL" & logindex, "Windows Update")
@@ -192,23 +192,23 @@ Module EventLogs
                         sr.Close()
                         ' Expected line form: date,source,<PRI>message. Group 1 goes to
                         ' Date.Parse, so it is read with the current culture.
-                        Dim usastchqs As MatchCollection = Regex.Matches(usfile, "(.+)\,(\S+)\,\<(\d+)\>(.+)\r?\n")
+                        Dim usMatches As MatchCollection = Regex.Matches(usfile, "(.+)\,(\S+)\,\<(\d+)\>(.+)\r?\n")
                         usfile = Nothing
-                        For Each uspmch As Match In usastchqs
+                        For Each uspmch As Match In usMatches
                             ' Per-line handler so one unparsable date skips only that line.
                             Try
                                 Dim usdatetime As Date = Date.Parse(uspmch.Groups(1).ToString)
                                 If DateDiff(DateInterval.Hour, usdatetime, Now) < maxAge Then
                                     ' PRI is facility * 8 + severity, e.g. <34> gives 4 here,
                                     ' which is sent as the ID, and 2 below.
-                                    Dim xsev As Integer = CInt(uspmch.Groups(3).ToString) \ 8
-                                    Dim xsevT As Integer = CInt(uspmch.Groups(3).ToString) Mod 8
+                                    Dim xFacility As Integer = CInt(uspmch.Groups(3).ToString) \ 8
+                                    Dim xSeverity As Integer = CInt(uspmch.Groups(3).ToString) Mod 8
                                     EntryLogs.Add("et" & logindex & "a" & RCount, FormatString(uspmch.Groups(2).ToString))
                                     ' Severities 0-3 map to status 1, 4 to status 3 and 5-7 to
                                     ' status 2.
-                                    If xsevT < 4 Then
+                                    If xSeverity < 4 Then
                                         EntryLogs.Add("es" & logindex & "a" & RCount, FormatString("1"))
-                                    ElseIf xsevT = 4 Then
+                                    ElseIf xSeverity = 4 Then
                                         EntryLogs.Add("es" & logindex & "a" & RCount, FormatString("3"))
                                     Else
                                         EntryLogs.Add("es" & logindex & "a" & RCount, FormatString("2"))
@@ -227,7 +227,7 @@ Module EventLogs
 
                                         EntryLogs.Add("em" & logindex & "a" & RCount, "Error Reading Message")
                                     End Try
-                                    EntryLogs.Add("ei" & logindex & "a" & RCount, FormatString(xsev.ToString))
+                                    EntryLogs.Add("ei" & logindex & "a" & RCount, FormatString(xFacility.ToString))
                                     RCount += 1
                                 End If
                             Catch
@@ -236,7 +236,7 @@ Module EventLogs
                             If RCount > 300 Then Exit For
                             Threading.Thread.Sleep(0)
                         Next
-                        usastchqs = Nothing
+                        usMatches = Nothing
                     End If
                     ' Event Log Name
                     EntryLogs.Add("EL" & logindex, "Syslog")
