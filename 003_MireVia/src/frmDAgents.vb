@@ -356,7 +356,7 @@ Public Class frmDAgents
         End If
     End Sub
 
-    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim btn As Button
         btn = CType(sender, Button)
         Dim tInterval As String = "0"
@@ -656,7 +656,7 @@ Public Class frmDAgents
             txtWhat.Items.AddRange(objDB.GetValues("Describe " & txtWhere.Text).ToArray)
         End If
     End Sub
-    Private Sub btnClose_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         Me.Close()
     End Sub
     Private Sub btnTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTest.Click

@@ -319,7 +319,7 @@ Public Class frmDashBoard
 
     End Sub
 
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlSensors.Resize
+    Private Sub pnlSensors_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlSensors.Resize
         PositionSensors()
     End Sub
 

@@ -44,7 +44,7 @@ Public Class frmTicketDialog
         Return String.Join(",", ids.ToArray())
     End Function
 
-    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         ' Delete goes ahead only when no time slips, projects or timers refer to any of the
         ' tickets. The -9999 fallback is nonzero, so if it is returned, deletion is refused.
         If 0 = CInt(objdb.GetValue("Select Count(*) from TimeSlips Where TicketID in (" & m_Tickets & ");", "-9999")) Then
@@ -69,7 +69,7 @@ Public Class frmTicketDialog
         Me.Close()
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
+    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
         Dim myTixID As String
         objdb.SQLString = ""
         If cbxClients.SelectedIndex > 0 Then
