@@ -66,9 +66,9 @@ Public Class msg
             If msgs.IndexOf("|") = -1 Then
                 msgs = msgs & "|"
             End If
-            txta = msgs.Split(CType("|", Char))
+            txta = msgs.Split("|"c)
             If txta(Request("MsgID")).IndexOf("~") > -1 Then
-                msg = txta(Request("MsgID")).Split(CType("~", Char))
+                msg = txta(Request("MsgID")).Split("~"c)
                 lblFrom.Text = getUserName(CType(msg(0), Integer), con)
                 lblWhen.Text = msg(1)
                 txtMSG.Text = msg(2)

@@ -60,10 +60,10 @@ Public Class msgs
             If msgs.IndexOf("|") = -1 Then
                 msgs = msgs & "|"
             End If
-            txta = msgs.Split(CType("|", Char))
+            txta = msgs.Split("|"c)
             For Each j As String In txta
                 If j.IndexOf("~") > -1 Then
-                    msg = j.Split(CType("~", Char))
+                    msg = j.Split("~"c)
 
                     lnk = New Link
                     lnk.NavigateUrl = "/EvvaLin/Mobile/msg.aspx?msgID=" & Array.IndexOf(txta, j)

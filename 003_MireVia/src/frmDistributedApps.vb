@@ -87,12 +87,12 @@ Public Class frmDistributedApps
                 txtName.Text = ThisReader.GetString(0)
                 txtFileBrowse.Text = ThisReader.GetString(1)
                 txtCmdArgs.Text = ThisReader.GetString(2)
-                txtPostInstall.Text = DecodeField(CStr(ThisReader.GetString(3)))
-                txtUnInstall.Text = DecodeField(CStr(ThisReader.GetString(4)))
+                txtPostInstall.Text = DecodeField(ThisReader.GetString(3))
+                txtUnInstall.Text = DecodeField(ThisReader.GetString(4))
                 txtDescription.Text = ThisReader.GetString(5)
 
                 If Not removeReg Then
-                    txtRegFile.Text = System.Web.HttpUtility.UrlDecode(CStr(ThisReader.GetString(6)).Replace("%%", "%").Replace("%1", "|"))
+                    txtRegFile.Text = System.Web.HttpUtility.UrlDecode(ThisReader.GetString(6).Replace("%%", "%").Replace("%1", "|"))
                 End If
             End If
         Catch

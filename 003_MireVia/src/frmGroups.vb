@@ -95,16 +95,16 @@ Public Class frmGroups
     For Each lstitem As ListViewItem In lstPermissions.Items
       Dim n As Integer = 0
       With lstitem
-        If CStr(.SubItems(1).Text) = "P" Then
+        If .SubItems(1).Text = "P" Then
           n += 1
         End If
-        If CStr(.SubItems(2).Text) = "P" Then
+        If .SubItems(2).Text = "P" Then
           n += 2
         End If
-        If CStr(.SubItems(3).Text) = "P" Then
+        If .SubItems(3).Text = "P" Then
           n += 4
         End If
-        If CStr(.SubItems(4).Text) = "P" Then
+        If .SubItems(4).Text = "P" Then
           n += 8
         End If
         GetPermissions = GetPermissions & Hex(n)
@@ -140,7 +140,7 @@ Public Class frmGroups
           Debug.WriteLine("Delete")
           ' A click below the last row gives no item, and the exception this raises is caught and
           ' ignored below.
-          If CStr(lv.GetItemAt(e.X, e.Y).SubItems(4).Text) = "P" Then
+          If lv.GetItemAt(e.X, e.Y).SubItems(4).Text = "P" Then
             With lv.GetItemAt(e.X, e.Y).SubItems(4)
               .Text = "O"
               .ForeColor = Color.Red
@@ -153,7 +153,7 @@ Public Class frmGroups
           End If
         Case e.X > lv.Columns(2).Width + lv.Columns(1).Width + lv.Columns(0).Width
           Debug.WriteLine("Update")
-          If CStr(lv.GetItemAt(e.X, e.Y).SubItems(3).Text) = "P" Then
+          If lv.GetItemAt(e.X, e.Y).SubItems(3).Text = "P" Then
             With lv.GetItemAt(e.X, e.Y).SubItems(3)
               .Text = "O"
               .ForeColor = Color.Red
@@ -166,7 +166,7 @@ Public Class frmGroups
           End If
         Case e.X > lv.Columns(1).Width + lv.Columns(0).Width
           Debug.WriteLine("Insert")
-          If CStr(lv.GetItemAt(e.X, e.Y).SubItems(2).Text) = "P" Then
+          If lv.GetItemAt(e.X, e.Y).SubItems(2).Text = "P" Then
             With lv.GetItemAt(e.X, e.Y).SubItems(2)
               .Text = "O"
               .ForeColor = Color.Red
@@ -179,7 +179,7 @@ Public Class frmGroups
           End If
         Case e.X > lv.Columns(0).Width
           Debug.WriteLine("Read")
-          If CStr(lv.GetItemAt(e.X, e.Y).SubItems(1).Text) = "P" Then
+          If lv.GetItemAt(e.X, e.Y).SubItems(1).Text = "P" Then
             With lv.GetItemAt(e.X, e.Y).SubItems(1)
               .Text = "O"
               .ForeColor = Color.Red

@@ -235,7 +235,7 @@ Public Class frmHistory
         Dim objListView As ListView
 
         objMnuItem = CType(sender, MenuItem)
-        objContext = CType(objMnuItem.GetContextMenu, ContextMenu)
+        objContext = objMnuItem.GetContextMenu
 
         objListView = CType(objContext.SourceControl, ListView)
 

@@ -381,7 +381,7 @@ Partial Public Class frmMain
             ComputerID = CType(lv.SelectedItems(0).Tag, Integer)
             ' In lstAlerts the item Tag is an AlertID, not a ComputerID, so the ID read above is
             ' replaced by the alert's ComputerID. -9999 means no such alert.
-            If CType(lv, ListView).Name = "lstAlerts" Then      'ticket alerts form
+            If lv.Name = "lstAlerts" Then      'ticket alerts form
                 Dim AlertID As Integer
                 ' The Tag must parse as an integer. Otherwise nothing opens.
                 If Not Integer.TryParse(lv.SelectedItems(0).Tag.ToString, AlertID) Then Exit Sub

@@ -382,7 +382,7 @@ Partial Public Class frmMain
             ' A client is skipped unless its ID is one of the comma lists Clients and SecClients,
             ' or Clients is "0" after trailing commas are trimmed, which admits every client.
             If InStr("," & g_Permissions.Clients & "," & g_Permissions.SecClients & ",", "," & r("clientID").ToString & ",") <= 0 Then
-                If g_Permissions.Clients.TrimEnd(CStr(","c)) <> "0" Then
+                If g_Permissions.Clients.TrimEnd(","c) <> "0" Then
                     Continue For
                 End If
             End If
@@ -632,7 +632,7 @@ Partial Public Class frmMain
                     ' Only the primary Clients list is checked here, not SecClients. A trimmed
                     ' value of 0 admits every client.
                     If InStr("," & g_Permissions.Clients & ",", "," & rsData("clientID").ToString & ",") <= 0 Then
-                        If g_Permissions.Clients.TrimEnd(CStr(","c)) <> "0" Then
+                        If g_Permissions.Clients.TrimEnd(","c) <> "0" Then
                             Continue While
                         End If
                     End If

@@ -344,7 +344,7 @@ Partial Public Class frmMain
         End If
 
 
-        Dim strFullPath As String = CStr(TreeView1.SelectedNode.FullPath)
+        Dim strFullPath As String = TreeView1.SelectedNode.FullPath
         Dim intDepth As Integer = modMainHelper.NodeDepth(strFullPath)
         Dim nodes() As String = SplitString(strFullPath, "\")
         Dim strRootName As String = nodes(0)

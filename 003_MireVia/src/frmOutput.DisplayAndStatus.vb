@@ -388,7 +388,7 @@ bottom:
         ' A failure anywhere in this block skips the rest of it, including the timer start and
         ' the file watcher; the error is logged and shown in the status bar.
         Try
-            strComments = CStr(Me.txtComment.Text)
+            strComments = Me.txtComment.Text
             m_strComputerName = computersHash.Item("Name").ToString
             m_intClientID = computersHash.Item("ClientID")
             ' Update_Status reuses this title and adds the lock-down marker to it.

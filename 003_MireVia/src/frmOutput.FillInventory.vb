@@ -464,7 +464,7 @@ Partial Public Class frmOutput
                         barMeter.Total = 100
                         barMeter.Value = CInt(computersHash("CPUUsage"))
 
-                        barMeter.Caption = "CPU Usage " & CInt(barMeter.Value) & "%" & "/" & arCols(2) & "mhz"
+                        barMeter.Caption = "CPU Usage " & barMeter.Value & "%" & "/" & arCols(2) & "mhz"
 
                         barMeter.FillColor = Color.FromArgb(CType(g_configColors("CPUBar"), Integer))
                         barMeter.HatchColor = Color.Black

@@ -802,7 +802,7 @@ Public Class frmTicket
 
                     Else
                         sql = "Update Tickets set "
-                        sql = sql & "Priority=" & CInt(Me.cbxPriority.SelectedIndex) & ","
+                        sql = sql & "Priority=" & Me.cbxPriority.SelectedIndex & ","
                         sql = sql & "ClientID=" & GetIDFromCombo(Me.cbxClients) & ","
                         sql = sql & "ComputerID=" & GetIDFromCombo(Me.cbxComputer) & ","
                         sql = sql & "ProjectID=" & GetIDFromCombo(cbxProjects) & ","

@@ -60,7 +60,7 @@ Public Class frmTips
         ' The upper bound is exclusive, so with the five built-in tips x falls in 0..4.
         x = modrand.Next(0, m_Tips.Count)
 
-        Return CStr(m_Tips.Item(x).ToString)
+        Return m_Tips.Item(x).ToString
     End Function
 
     ''' <summary>

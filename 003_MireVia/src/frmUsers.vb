@@ -385,13 +385,13 @@ Public Class frmUsers
                 Case Is > lsv.Columns(3).Width + lsv.Columns(2).Width + lsv.Columns(1).Width + lsv.Columns(0).Width
                     Debug.WriteLine("Delete")
                     'simply grab which item we're in, plus the Click event of the listview gives us enough info to say which item's been clicked on in MouseDown
-                    If CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(4).Text = "P" Then
-                        With CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(4)
+                    If lsv.GetItemAt(e.X, e.Y).SubItems(4).Text = "P" Then
+                        With lsv.GetItemAt(e.X, e.Y).SubItems(4)
                             .Text = "O"
                             .ForeColor = Color.Red
                         End With
                     Else
-                        With CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(4)
+                        With lsv.GetItemAt(e.X, e.Y).SubItems(4)
                             .Text = "P"
                             .ForeColor = Color.DarkGreen
                         End With
@@ -400,13 +400,13 @@ Public Class frmUsers
                 Case Is > lsv.Columns(2).Width + lsv.Columns(1).Width + lsv.Columns(0).Width
                     Debug.WriteLine("Update")
                     'simply grab which item we're in, plus the Click event of the listview gives us enough info to say which item's been clicked on in MouseDown
-                    If CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(3).Text = "P" Then
-                        With CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(3)
+                    If lsv.GetItemAt(e.X, e.Y).SubItems(3).Text = "P" Then
+                        With lsv.GetItemAt(e.X, e.Y).SubItems(3)
                             .Text = "O"
                             .ForeColor = Color.Red
                         End With
                     Else
-                        With CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(3)
+                        With lsv.GetItemAt(e.X, e.Y).SubItems(3)
                             .Text = "P"
                             .ForeColor = Color.DarkGreen
                         End With
@@ -415,13 +415,13 @@ Public Class frmUsers
                 Case Is > lsv.Columns(1).Width + lsv.Columns(0).Width
                     Debug.WriteLine("Insert")
                     'simply grab which item we're in, plus the Click event of the listview gives us enough info to say which item's been clicked on in MouseDown
-                    If CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(2).Text = "P" Then
-                        With CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(2)
+                    If lsv.GetItemAt(e.X, e.Y).SubItems(2).Text = "P" Then
+                        With lsv.GetItemAt(e.X, e.Y).SubItems(2)
                             .Text = "O"
                             .ForeColor = Color.Red
                         End With
                     Else
-                        With CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(2)
+                        With lsv.GetItemAt(e.X, e.Y).SubItems(2)
                             .Text = "P"
                             .ForeColor = Color.DarkGreen
                         End With
@@ -429,13 +429,13 @@ Public Class frmUsers
                 Case Is > lsv.Columns(0).Width
                     Debug.WriteLine("Read")
                     'simply grab which item we're in, plus the Click event of the listview gives us enough info to say which item's been clicked on in MouseDown
-                    If CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(1).Text = "P" Then
-                        With CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(1)
+                    If lsv.GetItemAt(e.X, e.Y).SubItems(1).Text = "P" Then
+                        With lsv.GetItemAt(e.X, e.Y).SubItems(1)
                             .Text = "O"
                             .ForeColor = Color.Red
                         End With
                     Else
-                        With CType(lsv.GetItemAt(e.X, e.Y), ListViewItem).SubItems(1)
+                        With lsv.GetItemAt(e.X, e.Y).SubItems(1)
                             .Text = "P"
                             .ForeColor = Color.DarkGreen
                         End With

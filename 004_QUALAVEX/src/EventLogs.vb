@@ -83,7 +83,7 @@ Module EventLogs
                                     Try
                                         ErrString = tmpevent.Message
                                         If ErrString.Length > msgSize Then
-                                            EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(ErrString.Substring(0, msgSize - 1).ToString))
+                                            EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(ErrString.Substring(0, msgSize - 1)))
                                         Else
                                             EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(ErrString))
                                         End If
@@ -159,7 +159,7 @@ Module EventLogs
                                 Try
                                     usErrString = uspmch.Groups(10).ToString
                                     If usErrString.Length > 60 Then
-                                        EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(usErrString.Substring(0, 59).ToString))
+                                        EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(usErrString.Substring(0, 59)))
                                     Else
                                         EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(usErrString))
                                     End If
@@ -219,7 +219,7 @@ Module EventLogs
                                     Try
                                         usErrString = uspmch.Groups(4).ToString
                                         If usErrString.Length > 60 Then
-                                            EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(usErrString.Substring(0, 59).ToString))
+                                            EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(usErrString.Substring(0, 59)))
                                         Else
                                             EntryLogs.Add("em" & logindex & "a" & RCount, FormatString(usErrString))
                                         End If
