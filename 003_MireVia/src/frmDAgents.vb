@@ -392,11 +392,9 @@ Public Class frmDAgents
         If chkNot.Checked Then
             comparor = comparor * -1
         End If
-        Dim tmp As String
-        tmp = btn.Text.ToString
         ' The branch depends on the button text set in Load: "ADD" when no agent ID was given,
         ' "SAVE" otherwise. Any other text saves nothing, and the form closes either way.
-        Select Case tmp
+        Select Case btn.Text
             Case "ADD"
                 ' Values are appended in the order of this column list. Each CheckString call is
                 ' given its own trailing separator, and the last one closes VALUES with ")". A new

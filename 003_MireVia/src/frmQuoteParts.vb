@@ -320,7 +320,7 @@ Public Class frmQuoteParts
                     SQL(3) = lstPartQuotes.SelectedItems(0).Tag
                     SQL(4) = ");"
                     TicketDataID = objDB.ExecuteSQLL(String.Concat(SQL))
-                    g_Audit.AuditAction("", 6, TicketDataID, objDB)
+                    g_Audit.AuditAction("", AuditCat.CreateTicketItem, TicketDataID, objDB)
 
                     TicketID = CInt(objDB.GetValue("Select TicketID from TicketData where Ticketdataid=" & TicketDataID, "-9999"))
 
@@ -335,7 +335,7 @@ Public Class frmQuoteParts
                     SQL(3) = lstPartQuotes.SelectedItems(0).Tag
                     SQL(4) = ");"
                     DataID = objDB.ExecuteSQLL(String.Concat(SQL))
-                    g_Audit.AuditAction("", 6, DataID, objDB)
+                    g_Audit.AuditAction("", AuditCat.CreateTicketItem, DataID, objDB)
                 Case "Quote Approved"
                     ' set quote.status to 3 ( approved)
                     objDB.Execute("Update Quotes Set Status=3 where QuoteID=" & CStr(lstPartQuotes.SelectedItems(0).Tag))
@@ -345,7 +345,7 @@ Public Class frmQuoteParts
                     SQL(3) = lstPartQuotes.SelectedItems(0).Tag
                     SQL(4) = ");"
                     TicketDataID = objDB.ExecuteSQLL(String.Concat(SQL))
-                    g_Audit.AuditAction("", 6, TicketDataID, objDB)
+                    g_Audit.AuditAction("", AuditCat.CreateTicketItem, TicketDataID, objDB)
                     TicketID = CInt(objDB.GetValue("Select TicketID from TicketData where Ticketdataid=" & TicketDataID, "-9999"))
 
                     'update the contactdate

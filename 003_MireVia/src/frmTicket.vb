@@ -669,8 +669,8 @@ Public Class frmTicket
                     Else
                         NotifyUser = g_Permissions.UserID
                     End If
-                    NewTicketItemID = CreateTicketItem(mTicketID, 5, g_UserName, "", NotifyUser, m_ClientID, 0, objdb.Conn, Nothing, "", "", 1)
-                    g_Audit.AuditAction(mTicketID.ToString, 6, NewTicketItemID, objdb)
+                    NewTicketItemID = CreateTicketItem(mTicketID, TicketDataTypes.Pulled_Assigned, g_UserName, "", NotifyUser, m_ClientID, 0, objdb.Conn, Nothing, "", "", 1)
+                    g_Audit.AuditAction(mTicketID.ToString, AuditCat.CreateTicketItem, NewTicketItemID, objdb)
 
 
                     If NotifyUser = g_Permissions.UserID Then
@@ -693,8 +693,8 @@ Public Class frmTicket
                 ElseIf MsgBox("Steal Ticket #" & mTicketID & "?", MsgBoxStyle.YesNo, "Steal Ticket?") = MsgBoxResult.Yes Then
                     ' Item type 4 carries "previous owner by current user" as its text. A plain
                     ' take uses type 5.
-                    NewTicketItemID = CreateTicketItem(mTicketID, 4, modDBaseHelper.getUserName(m_OwnerID, objdb) & " by " & g_UserName, "", g_Permissions.UserID, m_ClientID, 0, objdb.Conn, Nothing, "", "", 1)
-                    g_Audit.AuditAction(mTicketID.ToString, 6, NewTicketItemID, objdb)
+                    NewTicketItemID = CreateTicketItem(mTicketID, TicketDataTypes.Pulled_Force, modDBaseHelper.getUserName(m_OwnerID, objdb) & " by " & g_UserName, "", g_Permissions.UserID, m_ClientID, 0, objdb.Conn, Nothing, "", "", 1)
+                    g_Audit.AuditAction(mTicketID.ToString, AuditCat.CreateTicketItem, NewTicketItemID, objdb)
                     If (cbxPriority.SelectedIndex > 15 And g_configOutlook(4)) Or (Not txtDueDateHidder.Visible And g_configOutlook(5)) Or g_configOutlook(3) Then
                         ClientLocation = objdb.GetValue("Select CONCAT(Company,'\r\n',Address1,', ',city,'\r\n',Phone,'\r\n') from clients where clientID=" & m_ClientID, "-9999")
                         ClientLocation = ClientLocation & vbCrLf & "Subject: " & Me.txtSubject.Text & vbCrLf & Me.txtData.Text
@@ -820,7 +820,7 @@ Public Class frmTicket
                         ' An appointment stores its date, time and text in one string, with a
                         ' colon before the text.
                         NewTicketDataID = CreateTicketItem(mTicketID, m_Type, IIf(m_Type = 7, dtApointment.Value.Date.ToString & " " & cbxAptTime.Text & ":" & txtData.Text, txtData.Text), m_FileName, g_Permissions.UserID, GetIDFromCombo(cbxClients), CInt(Val(txtMins.Text)), objdb.Conn, Nothing, "", "", GetIDFromCombo(cbxTimeCategory))
-                        g_Audit.AuditAction(mTicketID.ToString, 6, NewTicketDataID, objdb)
+                        g_Audit.AuditAction(mTicketID.ToString, AuditCat.CreateTicketItem, NewTicketDataID, objdb)
                         If m_Type = 7 Then
                             NotifyUserAddress = getUserEmail(m_OwnerID)
                             ' The owner's address is left out when it matches the requestor, so
@@ -1097,8 +1097,8 @@ Public Class frmTicket
             ' The menu text is the cbxUsers item, so the ID follows the Chr(0). "Unassigned"
             ' yields 0.
             NotifyUser = CInt(m.Text.Substring(m.Text.IndexOf(Chr(0)) + 1))
-            NewTicketItemID = CreateTicketItem(mTicketID, 4, getUserName(m_OwnerID, objdb) & " by " & g_UserName, "", NotifyUser, m_ClientID, 0, objdb.Conn, Nothing, "", "", 1)
-            g_Audit.AuditAction(mTicketID.ToString, 6, NewTicketItemID, objdb)
+            NewTicketItemID = CreateTicketItem(mTicketID, TicketDataTypes.Pulled_Force, getUserName(m_OwnerID, objdb) & " by " & g_UserName, "", NotifyUser, m_ClientID, 0, objdb.Conn, Nothing, "", "", 1)
+            g_Audit.AuditAction(mTicketID.ToString, AuditCat.CreateTicketItem, NewTicketItemID, objdb)
             Call DisplayData()
         End If
     End Sub

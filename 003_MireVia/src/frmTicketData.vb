@@ -140,7 +140,7 @@ Public Class frmTicketData
 
                 ' The audit entry runs after the item is created because it records the new item's
                 ' ID.
-                g_Audit.AuditAction(mTicketID.ToString, 6, mID, objdb)
+                g_Audit.AuditAction(mTicketID.ToString, AuditCat.CreateTicketItem, mID, objdb)
 
                 ' Types 4 and 5 are gated by Outlook setting 3, and type 6 by setting 6.
                 If (mTDataType = 5 Or mTDataType = 4) Then

@@ -277,7 +277,7 @@ Public Class frmTimeSheet
                     g_Audit.AuditAction(TicketID.ToString, 8, InsertID, objDB)
                     TicketDataID = objDB.ExecuteSQLL("Insert Into TicketData (UserID,TicketID,DataType,Address,Data) Values(" & m_userid & "," & TicketID & ",9,''," & _
                         CheckString(txtDesc.Text, ");"))
-                    g_Audit.AuditAction(TicketID.ToString, 6, TicketDataID, objDB)
+                    g_Audit.AuditAction(TicketID.ToString, AuditCat.CreateTicketItem, TicketDataID, objDB)
                 Else
                     sSQl = "Update TimeSlips Set "
                     sSQl = sSQl & "Hours=" & Val(txtHours.Text).ToString(System.Globalization.CultureInfo.InvariantCulture) & ","

@@ -20,9 +20,9 @@ Public Class frmTips
         'Drop the tips file into <LTShare>\WksInstall\Branding\
         'Tips file format : 1 Tip per line.
         'Support for custom tips
-        If CStr(Settings.Branding(7)).Length > 1 Then
-            If System.IO.File.Exists(g_LTConfig("LTShare").ToString & "\WksInstall\Branding\" & CStr(Settings.Branding(7))) Then
-                Dim sr As New System.IO.StreamReader(g_LTConfig("LTShare").ToString & "\WksInstall\Branding\" & CStr(Settings.Branding(7)))
+        If CStr(Settings.Branding(brndTipFile)).Length > 1 Then
+            If System.IO.File.Exists(g_LTConfig("LTShare").ToString & "\WksInstall\Branding\" & CStr(Settings.Branding(brndTipFile))) Then
+                Dim sr As New System.IO.StreamReader(g_LTConfig("LTShare").ToString & "\WksInstall\Branding\" & CStr(Settings.Branding(brndTipFile)))
                 Dim l As String = sr.ReadLine
                 While Not l Is Nothing
                     m_Tips.Add(l)
