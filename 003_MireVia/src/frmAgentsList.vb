@@ -62,13 +62,8 @@ Public Class frmAgentsList
 		Dim cMenu As New ContextMenu()
 
 
-		' ImageList1 must hold at least 7 images. The icon handle is made once for the window.
-		If hRefreshIcon = IntPtr.Zero Then
-			Using img As Image = ImageList1.Images(6), bmp As New Bitmap(img)
-				hRefreshIcon = bmp.GetHicon()
-			End Using
-		End If
-		Dim refreshicon As Icon = System.Drawing.Icon.FromHandle(hRefreshIcon)
+		' ImageList1 must hold at least 7 images.
+		Dim refreshicon As Icon = MenuIcon(ImageList1, 6, hRefreshIcon)
 		Dim menuItem As MenuItem = New clsIconMenu("Refresh", New EventHandler(AddressOf displayData), Shortcut.None, refreshicon)
 		cMenu.MenuItems.Add(menuItem)
 
@@ -105,7 +100,7 @@ Public Class frmAgentsList
 	End Sub
 	''' <summary>
 	''' This overload matches the EventHandler signature so the Refresh menu item can call
-	''' displayData.
+	''' displayData. It catches and logs exceptions, for the menu, F5 and the timer alike.
 	''' </summary>
 	Private Sub displayData(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
@@ -528,15 +523,10 @@ Public Class frmAgentsList
 
 	End Sub
 	''' <summary>
-	''' The timer fires every 120000 ms (two minutes). Only this path catches and logs
-	''' exceptions here; F5 and the menu refresh catch and log them as well.
+	''' The timer fires every 120000 ms (two minutes).
 	''' </summary>
 	Private Sub tmrAlert_Tick(sender As Object, e As EventArgs) Handles tmrAlert.Tick
-		Try
-			displayData()
-		Catch ex As Exception
-			g_Logger.LogEvent(ex.TargetSite.Name & " " & ex.Message, Nothing)
-		End Try
+		displayData(sender, e)
 
 	End Sub
 	Private Sub lstAlerts_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lstDAgentDisplay.ColumnClick, lstSAgentDisplay.ColumnClick, lstNAgentDisplay.ColumnClick
@@ -546,11 +536,7 @@ Public Class frmAgentsList
 	Private Sub frmAlerts_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
 		Select Case e.KeyCode
 			Case Keys.F5
-				Try
-					displayData()
-				Catch ex As Exception
-					g_Logger.LogEvent(ex.TargetSite.Name & " " & ex.Message, Nothing)
-				End Try
+				displayData(sender, e)
 
 		End Select
 	End Sub

@@ -81,13 +81,7 @@ Public Class frmAlerts
         releaseMenus()
         Dim cMenu As New ContextMenu
         Dim tMenu As ContextMenu
-        ' The icon handle is made once for the window.
-        If m_hMenuIcon.Equals(IntPtr.Zero) Then
-            Dim bm As New Bitmap(ImageList1.Images(6))
-            m_hMenuIcon = bm.GetHicon
-            bm.Dispose()
-        End If
-        Dim iIcon As Icon = Icon.FromHandle(m_hMenuIcon)
+        Dim iIcon As Icon = MenuIcon(ImageList1, 6, m_hMenuIcon)
         Dim x As New clsIconMenu("Refresh", AddressOf displayData, Shortcut.None, iIcon)
         cMenu.MenuItems.Add(x)
         Me.tabAlerts.ContextMenu = cMenu

@@ -419,11 +419,10 @@ MenuItem24.Click, MenuItem25.Click, MenuItem26.Click
         Try
             With txtPhone
                 tmpText = .Text
-                If tapiRequestMakeCall(tmpText, Nothing, Nothing, Nothing) <> 0 Then MsgBox("Unable to place the call.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
+                PlaceCall(tmpText)
                 .Text = tmpText
             End With
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class

@@ -84,10 +84,7 @@ Partial Public Class frmClients
 
     Private Sub DeselectText()
         Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectTextOnUI)
     End Sub
     Private Sub DeselectTextOnUI()
         cbxSupportContract.Select(0, 0)

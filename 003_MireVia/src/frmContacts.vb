@@ -193,10 +193,7 @@ Public Class frmContacts
     Private Sub DeselectText()
         ' these actions reqire a delay
         System.Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectTextOnUI)
     End Sub
     Private Sub DeselectTextOnUI()
         cbxClients.Select(0, 0)
@@ -328,9 +325,8 @@ Public Class frmContacts
 
     Private Sub btnPhone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPhone.Click
         Try
-            If LibWrap.tapiRequestMakeCall(txtPhone.Text, Nothing, Nothing, Nothing) <> 0 Then MsgBox("Unable to place the call.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
+            PlaceCall(txtPhone.Text)
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class

@@ -62,10 +62,7 @@ Public Class frmCustomCommands
 
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectTextOnUI)
     End Sub
     Private Sub DeselectTextOnUI()
         cbxAppid.Select(0, 0)

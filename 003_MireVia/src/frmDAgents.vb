@@ -603,10 +603,7 @@ Public Class frmDAgents
 
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectTextOnUI)
     End Sub
     Private Sub DeselectTextOnUI()
         cbxComputers.Select(0, 0)

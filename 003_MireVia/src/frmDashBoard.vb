@@ -270,10 +270,7 @@ Public Class frmDashBoard
 
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectTextOnUI)
     End Sub
     Private Sub DeselectTextOnUI()
         Me.BringToFront()

@@ -54,7 +54,7 @@ Public Class frmDistributedApps
     End Sub
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
-        Me.Invoke(New MethodInvoker(AddressOf DoDeselectText))
+        BeginInvokeIfOpen(Me, AddressOf DoDeselectText)
     End Sub
     Private Sub DoDeselectText()
         txtDescription.Select(0, 0)

@@ -42,12 +42,7 @@ Public Class frmInfo
         Dim ctxMain As New ContextMenu
         Dim oldTabMenu As ContextMenu = Me.tabAlerts.ContextMenu
         Dim oldListMenu As ContextMenu = lstOutDated.ContextMenu
-        If hRefreshIcon = IntPtr.Zero Then
-            Using img As Image = Me.ImageList1.Images.Item(6), bmp As New Bitmap(img)
-                hRefreshIcon = bmp.GetHicon
-            End Using
-        End If
-        Dim ic As Icon = Icon.FromHandle(hRefreshIcon)
+        Dim ic As Icon = MenuIcon(Me.ImageList1, 6, hRefreshIcon)
         Dim imnuitem As New clsIconMenu("Refresh", AddressOf displayData, Shortcut.None, ic)
         ctxMain.MenuItems.Add(imnuitem)
         Me.tabAlerts.ContextMenu = ctxMain

@@ -289,9 +289,8 @@ Partial Public Class frmOutput
 
     Private Sub txtCPhone_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCPhone.DoubleClick, txtCCell.DoubleClick
         Try
-            If LibWrap.tapiRequestMakeCall(CType(sender, TextBox).Text, Nothing, Nothing, Nothing) <> 0 Then MsgBox("Unable to place the call.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
-        Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
+            PlaceCall(CType(sender, TextBox).Text)
+        Catch
         End Try
     End Sub
 

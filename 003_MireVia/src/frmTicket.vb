@@ -77,10 +77,7 @@ Public Class frmTicket
     ''' </summary>
     Private Sub DeselectText()
         System.Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectTextOnUI)
     End Sub
     Private Sub DeselectTextOnUI()
         cbxClients.Select(0, 0)
@@ -1033,10 +1030,7 @@ Public Class frmTicket
     ''' </summary>
     Private Sub DeselectComboBoxes()
         System.Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectComboBoxesOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectComboBoxesOnUI)
     End Sub
     Private Sub DeselectComboBoxesOnUI()
         Me.cbxClients.Select(0, 0)

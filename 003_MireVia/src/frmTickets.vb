@@ -85,10 +85,7 @@ Public Class frmTickets
     End Sub
     Private Sub DeselectComboBoxes()
         System.Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectComboBoxesOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectComboBoxesOnUI)
     End Sub
     Private Sub DeselectComboBoxesOnUI()
         Me.cbxClients.Select(0, 0)

@@ -299,10 +299,7 @@ Public Class frmTimeSheet
 
     Private Sub DeselectComboBoxes()
         System.Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectComboBoxesOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectComboBoxesOnUI)
     End Sub
     Private Sub DeselectComboBoxesOnUI()
         Me.cbxClients.Select(0, 0)

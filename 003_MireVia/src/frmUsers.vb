@@ -87,10 +87,7 @@ Public Class frmUsers
     End Sub
     Private Sub DeselectText()
         Threading.Thread.Sleep(100)
-        Try
-            Me.BeginInvoke(New MethodInvoker(AddressOf DeselectTextOnUI))
-        Catch ex As InvalidOperationException
-        End Try
+        BeginInvokeIfOpen(Me, AddressOf DeselectTextOnUI)
     End Sub
     Private Sub DeselectTextOnUI()
         cbxAuditLevel.Select(0, 0)

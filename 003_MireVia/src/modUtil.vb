@@ -188,6 +188,35 @@ Module modUtil
         Return data.Replace("'", "''").Replace("\", "/")
     End Function
 
+    'Runs Work on the form's thread; called from a worker thread. A form that has closed meanwhile
+    'is left alone.
+    Friend Sub BeginInvokeIfOpen(ByVal frm As Form, ByVal Work As MethodInvoker)
+        Try
+            frm.BeginInvoke(Work)
+        Catch ex As InvalidOperationException
+        End Try
+    End Sub
+
+    'Dials the number through TAPI, and tells the user when the call can't be placed.
+    Friend Sub PlaceCall(ByVal Number As String)
+        Try
+            If LibWrap.tapiRequestMakeCall(Number, Nothing, Nothing, Nothing) <> 0 Then MsgBox("Unable to place the call.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
+    'A menu icon from an image list. Its handle is made on the first call and kept in hIcon, which
+    'lives as long as the caller's window, so each refresh of the menus reuses it.
+    Friend Function MenuIcon(ByVal Images As ImageList, ByVal Index As Integer, ByRef hIcon As IntPtr) As Icon
+        If hIcon = IntPtr.Zero Then
+            Using img As Image = Images.Images(Index), bmp As New Bitmap(img)
+                hIcon = bmp.GetHicon()
+            End Using
+        End If
+        Return Icon.FromHandle(hIcon)
+    End Function
+
     'Returns the width of in pixels of the string s in the font type passed
     Friend Function getStringWidth(ByVal s As String, ByVal f As Font) As Integer
         Dim g As Graphics
