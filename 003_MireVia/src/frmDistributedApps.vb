@@ -92,7 +92,7 @@ Public Class frmDistributedApps
                 txtDescription.Text = ThisReader.GetString(5)
 
                 If Not removeReg Then
-                    txtRegFile.Text = System.Web.HttpUtility.UrlDecode(ThisReader.GetString(6).Replace("%%", "%").Replace("%1", "|"))
+                    txtRegFile.Text = System.Web.HttpUtility.UrlDecode(DecodeField(ThisReader.GetString(6)))
                 End If
             End If
         Catch
