@@ -58,7 +58,7 @@ Public Class ManagementWindowTests
     End Sub
 
     Private Shared Function ComboIndex(ByVal cbx As ComboBox, ByVal ID As Integer) As Integer
-        Return cbx.Items.Cast(Of Object).ToList.FindIndex(Function(o) o.ToString.EndsWith(Chr(0) & ID))
+        Return cbx.Items.Cast(Of Object).ToList.FindIndex(Function(o) o.ToString.EndsWith(Chr(0) & ID, StringComparison.Ordinal))
     End Function
 
     <Fact>
@@ -74,7 +74,7 @@ Public Class ManagementWindowTests
         ' The new user starts from the Users group (read everything, tickets and time slips); an
         ' administrator adds deleting agents and gives him one client.
         ClickPermission(frm.lstPermissions, "Agents", 4)
-        frm.lbxClients.SelectedItem = frm.lbxClients.Items.Cast(Of String).First(Function(s) s.EndsWith(Chr(0) & intClient))
+        frm.lbxClients.SelectedItem = frm.lbxClients.Items.Cast(Of String).First(Function(s) s.EndsWith(Chr(0) & intClient, StringComparison.Ordinal))
         frm.btnAdd.PerformClick()
         Answer(Sub() frm.btnOK.PerformClick())
 
