@@ -120,7 +120,7 @@ Public Class Test
                     SQL = "Update Tickets set Priority=" & Val(Request.Form("tikpriority")) & ","
                     SQL &= "DueDate='" & CDate(Request.Form("tikduedate")).ToString("yyyy-MM-dd HH:mm:ss") & "',"
                     SQL &= "Subject='" & SqlText(Request.Form("tiksubject")) & "',RequestorEmail='" & SqlText(Request.Form("tikemail")) & "',"
-                    SQL &= "CCEmail='" & SqlText(Request.Form("tikCC")) & "' where TicketID=" & Session("ComputerID")
+                    SQL &= "CCEmail='" & SqlText(Request.Form("tikCC")) & "' where TicketID=" & Session("ComputerID") & " " & Session("TicketWhere")
                     ExecuteSQL(SQL, Me.SqlConn)
                 End If
                 If CBool(Request.Form("ticketdata") = "True") Then
@@ -289,7 +289,7 @@ Public Class Test
                 Menutext = ""
 
                 For Each drCol As DataRow In ds.Tables(0).Rows
-                    If Session("WhereClause").ToString.IndexOf(drCol("clientID").ToString & ",") > -1 Or Session("WhereClause").ToString.Trim = "" Then
+                    If ("," & Session("WhereClause").ToString).IndexOf("," & drCol("clientID").ToString & ",") > -1 Or Session("WhereClause").ToString.Trim = "" Then
                         If CInt(drCol("clientID")) <> ClientID AndAlso CInt(drCol("clientID")) <> 0 Then
                             RecordCount += 1
                             If RecordCounter > -1 Then
@@ -589,7 +589,7 @@ Public Class Test
                         If SqlDataReader.IsDBNull(2) Then
                             Response.Write("</nobr></td><td align=center>")
                         Else
-                            Response.Write(SqlDataReader.GetString(2) & "</nobr></td><td align=center>")
+                            Response.Write(HtmlText(SqlDataReader.GetString(2)) & "</nobr></td><td align=center>")
                         End If
                         If SqlDataReader.IsDBNull(3) Then
                             Response.Write("</td><td>")
@@ -640,7 +640,7 @@ Public Class Test
                         Response.Write("<td>DueDate: </td><td><Input type=text Name='tikduedate' Value='" + SqlDataReader.GetString(11) + "'></td></tr>")
                         Response.Write("<tr><td>Email: </td><td><Input type=text Name='tikemail' Value='" + SqlDataReader.GetString(15) + "'></td>")
                         Response.Write("<td>CC: </td><td><Input type=text size='30' Name='tikcc' Value='" + SqlDataReader.GetString(16) + "'></td></tr>")
-                        Response.Write("<tr><td>Subject: </td><td colspan=3><Input size='68' type=text Name='tiksubject' Value='" + SqlDataReader.GetString(6) + "'></td></tr>")
+                        Response.Write("<tr><td>Subject: </td><td colspan=3><Input size='68' type=text Name='tiksubject' Value='" + HtmlText(SqlDataReader.GetString(6)) + "'></td></tr>")
                         Response.Write("<tr><td>Client: </td><td>" & SqlDataReader.GetString(1) & "</td><td>Computer: </td><td>" & If(SqlDataReader.IsDBNull(3), "", SqlDataReader.GetString(3)) & "</td></tr>")
 
                         Response.Write("</table></td><td valign=top>")
@@ -680,7 +680,7 @@ Public Class Test
                             Case -9
                                 Response.Write("<input type=hidden name=datatype value=15>Parts Order</b></nobr></td><td>" & Session("UserName") & "</td><td align=right></td></tr>")
                         End Select
-                        Response.Write("<tr><td colspan=3><textArea rows=5 cols=80 Name=tikData>" & Menutext & "</textarea></td></tr>")
+                        Response.Write("<tr><td colspan=3><textArea rows=5 cols=80 Name=tikData>" & HtmlText(Menutext) & "</textarea></td></tr>")
                         Response.Write("</form></table><br>")
                     Else
                         Response.Write("<table width='95%' cellpadding=4 cellspacing=0 border=0 style='Border:solid 1 black;'><tr><th colspan=3 style='Background-Color:Gray;Font-Weight:Bold;Border:solid 1 black;'>Ticket Item</th></tr>")
@@ -709,7 +709,7 @@ Public Class Test
                             If Menutext.IndexOf("<-Message Headers->") > -1 Then
                                 Menutext = Menutext.Substring(0, Menutext.IndexOf("<-Message Headers->"))
                             End If
-                            Response.Write(Menutext & "</textarea></td></tr>")
+                            Response.Write(HtmlText(Menutext) & "</textarea></td></tr>")
                         End If
                         SqlDataReader.Close()
                         Response.Write("</table><br>")
@@ -738,7 +738,7 @@ Public Class Test
                         If Menutext.IndexOf("<-Message Headers->") > -1 Then
                             Menutext = Menutext.Substring(0, Menutext.IndexOf("<-Message Headers->"))
                         End If
-                        Response.Write(Menutext.Substring(0, Math.Min(Menutext.Length, 40)) & "</nobr></td><td ><nobr>" & SqlDataReader.GetString(9) & "</nobr></td>")
+                        Response.Write(HtmlText(Menutext.Substring(0, Math.Min(Menutext.Length, 40))) & "</nobr></td><td ><nobr>" & SqlDataReader.GetString(9) & "</nobr></td>")
                         Response.Write("</tr>")
 
                     End While
@@ -782,7 +782,7 @@ Public Class Test
                 If Session("ClientID") > 0 Then rvalue = "{Clients.ClientID}=" & Session("ClientID")
                 If Session("LocationID") > 0 Then rvalue = "{Locations.LocationID}=" & Session("LocationID")
                 If Session("ComputerID") > 0 Then rvalue = "{Computers.ComputerID}=" & Session("ComputerID")
-                If rvalue = "" And Session("WhereClause") <> " " Then rvalue = "{Computers.ClientID} in [" & Session("WhereClause").TrimEnd(","c) & "]"
+                If Session("WhereClause") <> " " Then rvalue = IIf(rvalue = "", "", rvalue & " and ") & "{Computers.ClientID} in [" & Session("WhereClause").TrimEnd(","c) & "]"
         End Select
         Return rvalue
     End Function

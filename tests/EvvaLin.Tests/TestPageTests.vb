@@ -17,9 +17,9 @@ Public Class TestPageTests
         Inherits WebClient
         Private ReadOnly Cookies As New CookieContainer
 
-        Friend Shared Function LogIn(Optional ByVal Password As String = "admin") As Browser
+        Friend Shared Function LogIn(Optional ByVal Password As String = "admin", Optional ByVal UserName As String = "Admin") As Browser
             Dim result As New Browser
-            result.Page = result.Post("UserName", "Admin", "Password", Password)
+            result.Page = result.Post("UserName", UserName, "Password", Password)
             Return result
         End Function
 
@@ -141,7 +141,7 @@ Public Class TestPageTests
         web.Post("ticket", "True", "tikpriority", "3", "tikduedate", "2031-02-03 10:00", "tiksubject", "It's fixed", "tikemail", "joe@example.com", "tikCC", "boss@example.com")
         Assert.Equal("3|2031-02-03 10:00:00|It's fixed|joe@example.com|boss@example.com", _
                      Agent.Scalar("Select CONCAT_WS('|',Priority,DueDate,Subject,RequestorEmail,CCEmail) From tickets Where TicketID=@0", ticket))
-        Assert.Contains("Value='It's fixed'", web.Page)
+        Assert.Contains("Value='It&#39;s fixed'", web.Page)
     End Sub
 
     <Fact>
@@ -154,10 +154,31 @@ Public Class TestPageTests
         Assert.Contains("<td>Computer: </td><td></td>", web.Page)
         Assert.Contains("<form id=TicketDataForm", web.Page)
         Assert.Contains("<th align=left><a onclick='TicketDataForm.submit();'", web.Page)
-        web.Post("ticketdata", "True", "ClientID", pc.ClientID, "datatype", "3", "txtMins", "7", "tikData", "Checked the queue")
-        Assert.Equal("3|Checked the queue|1", Agent.Scalar("Select CONCAT_WS('|',DataType,Data,UserID) From ticketdata Where TicketID=@0", ticket))
+        web.Post("ticketdata", "True", "ClientID", pc.ClientID, "datatype", "3", "txtMins", "7", "tikData", "Checked the <b>queue</b>")
+        Assert.Equal("3|Checked the <b>queue</b>|1", Agent.Scalar("Select CONCAT_WS('|',DataType,Data,UserID) From ticketdata Where TicketID=@0", ticket))
         Assert.Equal(pc.ClientID & "|0|7", Agent.Scalar("Select CONCAT_WS('|',ClientID,Hours,Mins) From timeslips Where TicketID=@0", ticket))
-        Assert.Contains("Checked the queue", web.Page)
+        Assert.Contains("Checked the &lt;b&gt;queue&lt;/b&gt;", web.Page)
+    End Sub
+
+    <Fact>
+    Public Sub AUserLimitedToSomeClientsSeesReportsAndChangesTicketsOfThoseAlone()
+        Dim mine As New Agent, other As New Agent
+        Dim name As String = "R" & Guid.NewGuid.ToString("N").Substring(0, 8)
+        Agent.Insert("CREATE USER '" & name & "'@'%' IDENTIFIED BY 'pw'")
+        Agent.Insert("GRANT ALL ON evvalin.* TO '" & name & "'@'%'")
+        ' The list holds an ID that ends in the other client's, as 11 ends in 1.
+        Dim allowed As String = mine.ClientID & ",9" & other.ClientID
+        Agent.Insert("Insert Into users (Name,ClientID,Permissions) Values(@0,@1,REPEAT('F',100))", name, allowed & ",")
+        Dim web As Browser = Browser.LogIn("pw", name)
+        Assert.Contains("onNavClick(1,0," & mine.ClientID & ",0)", web.Page)
+        Assert.DoesNotContain("onNavClick(1,0," & other.ClientID & ",0)", web.Page)
+        web.Nav(1, 0, other.ClientID, 0)
+        Assert.Equal(Share & "MiniStatus.rpt|{Clients.ClientID}=" & other.ClientID & " and {Computers.ClientID} in [" & allowed & "]", web.Report)
+        Dim ticket As Integer = NewTicket(other, 1, 2)
+        Dim subject As String = Agent.Scalar("Select Subject From tickets Where TicketID=@0", ticket)
+        web.Nav(32, 0, 0, ticket)
+        web.Post("ticket", "True", "tikpriority", "3", "tikduedate", "2031-02-03 10:00", "tiksubject", "Changed", "tikemail", "joe@example.com", "tikCC", "")
+        Assert.Equal(subject, Agent.Scalar("Select Subject From tickets Where TicketID=@0", ticket))
     End Sub
 
     <Fact>
