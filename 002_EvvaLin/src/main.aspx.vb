@@ -96,6 +96,7 @@ Public Class Main
         Else
             lnkMsgs.Visible = False
         End If
+        SQLConn.Close()
     End Sub
    Private Sub btnTimeslip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTimeslip.Click
       ' The posted value is read as an index into the list. This only holds because Page_Load

@@ -70,6 +70,11 @@ Public Class MobileTests
         Next
         Assert.Contains("newtickets.aspx", browser.Html)
         Assert.DoesNotContain("msgs.aspx", browser.Html)
+        ' Each load gives its connection back to the pool, so more loads open no more.
+        For n As Integer = 1 To 3
+            browser.Get("main.aspx")
+        Next
+        Assert.InRange(CInt(Agent.Scalar("Select Count(*) From information_schema.PROCESSLIST Where User=@0", Tag)), 0, 1)
     End Sub
 
     <Fact>
