@@ -92,8 +92,9 @@ Public Class clsTimers
 
         Dim objdb As New db
         ' The action prefixes are "Add N", "Finis", "Start", "Notes", "Prope", "Delet" and "Stop "
-        ' (with a trailing space). Any other text, such as a ticket subject, goes to Case Else.
-        strAction = mni.Text.Substring(0, 5)
+        ' (with a trailing space). A checked item is a running timer, whose text is its ticket
+        ' subject, so it goes to Case Else whatever that subject begins with.
+        strAction = If(mni.Checked, "", mni.Text.Substring(0, 5))
         Select Case strAction
             Case "Add N"
                 ' New timers are refused while any of this user's timers has a TimerStart more

@@ -116,7 +116,8 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ATimerStartedAndFinishedWritesItsTimeSlipAndTicketItem()
         Dim strUser As String = NewUser("0,")
-        Dim strSubject As String = "Timer " & strTag
+        ' A subject that begins as an action of the menu does.
+        Dim strSubject As String = "Delete " & strTag
         Dim intTicket As Integer = Insert("Insert Into tickets (ClientID,Subject,Status,UserID) Values(1,@s,2,(Select UserID From users Where Name=@u))", New MySqlParameter("@s", strSubject), New MySqlParameter("@u", strUser))
         Behind.SetUp(strUser)
         Dim frm As frmMain = Behind.OpenMain()
