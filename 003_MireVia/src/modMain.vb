@@ -161,7 +161,9 @@ Module modMain
                                         tmpKey.SetValue("DESCRIPTION", "EvvaLin NMS")
                                         tmpKey.SetValue("Driver", sDriver)
                                         tmpKey.SetValue("UID", "root")
-                                        tmpKey.SetValue("PWD", "password")
+                                        ' The reports log on with the user's own account (modReports), so the
+                                        ' data source keeps no password.
+                                        tmpKey.SetValue("PWD", "")
                                         tmpKey.SetValue("SERVER", RegTech.GetValue("dbServer", "").ToString)
                                         tmpKey.Close()
                                         tmpKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\ODBC\ODBC.INI\ODBC Data Sources", True)

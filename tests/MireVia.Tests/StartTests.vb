@@ -40,6 +40,12 @@ Public Class StartTests
     Public Sub WithTheSeededConfigTheStartSaysThereIsNoLicenceAndStops()
         Behind.SetUp()
         objFrmMain = Nothing : g_Permissions = Nothing : g_bLoggedIn = False : g_bExit = False
+        ' The MySQL ODBC driver is installed, and the data source not yet made.
+        Registry.LocalMachine.CreateSubKey("SOFTWARE\MySQL AB\MySQL Connector/ODBC 3.51")
+        Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBCINST.INI\MySQL ODBC 3.51 Driver").SetValue("Driver", "myodbc3.dll")
+        Dim keyOdbc As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\ODBC\ODBC.INI")
+        keyOdbc.CreateSubKey("ODBC Data Sources")
+        If keyOdbc.OpenSubKey("evvalin") IsNot Nothing Then keyOdbc.DeleteSubKeyTree("evvalin")
         Dim lstTexts As List(Of String) = Answer(Sub() modMain.Main(),
                                                 Sub(f)
                                                     If TypeOf f Is frmLogIn Then
@@ -55,6 +61,8 @@ Public Class StartTests
         Assert.True(g_bLoggedIn)
         Assert.Null(g_Permissions)
         Assert.Null(objFrmMain)
+        Assert.Equal("root|", keyOdbc.OpenSubKey("evvalin").GetValue("UID") & "|" & keyOdbc.OpenSubKey("evvalin").GetValue("PWD"))
+        Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\MySQL AB")
     End Sub
 
 End Class
