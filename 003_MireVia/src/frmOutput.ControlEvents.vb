@@ -477,6 +477,7 @@ Partial Public Class frmOutput
         If tnNode Is Nothing Then
             tnNode = tvTree.SelectedNode 'select the node right click instead
         End If
+        If tnNode Is Nothing Then Exit Sub
         Dim strPath As String = tnNode.FullPath
         Dim strPathing As String() = Split(strPath, "\")
         ' Depth is the count of backslashes plus one, so "A\B\C" gives 3, and only third-level

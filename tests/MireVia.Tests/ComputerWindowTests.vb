@@ -81,6 +81,9 @@ Public Class ComputerWindowTests
         Assert.Equal({"UPDATEEVENTLOGS", "Success", "done"}, {frm.lstCommands.Items(0).Text, frm.lstCommands.Items(0).SubItems(1).Text, frm.lstCommands.Items(0).SubItems(2).Text})
         Assert.Equal({"Ethernet", "Intel PRO"}, {frm.lstNic.Items(0).Text, frm.lstNic.Items(0).SubItems(1).Text})
         Assert.Equal({"10.0.0.5", "10.0.0.6"}, frm.lstNicIps.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        ' A right click on the network tree's empty space, with no node chosen, does nothing.
+        frm.treeBrowseList.SelectedNode = Nothing
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.treeBrowseList, {New MouseEventArgs(MouseButtons.Right, 1, 1, frm.treeBrowseList.Height - 1, 0)})
     End Sub
 
     <Fact>
