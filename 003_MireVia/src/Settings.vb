@@ -22,9 +22,9 @@ Module Settings
     Public Sub LoadBranding()
         ' A new list is made on each call because SortedList.Add throws on a duplicate key.
         Branding = New System.Collections.SortedList
-        ' Opens HKLM\SOFTWARE for writing, and CreateSubKey creates any missing level, so a
-        ' missing branch yields the defaults below.
-        Dim branding_key As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE", True).CreateSubKey("EvvaLin").CreateSubKey("Client").CreateSubKey("Branding")
+        ' An existing branch is opened read-only, so a user who may not write to HKLM can load it;
+        ' CreateSubKey creates any missing level, so a missing branch yields the defaults below.
+        Dim branding_key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\EvvaLin\Client\Branding", RegistryKeyPermissionCheck.ReadSubTree)
         'Loading from registry
         Branding.Add(brndLoginTitle, CStr(branding_key.GetValue("LoginTitle", "")))
         Branding.Add(brndTitle, CStr(branding_key.GetValue("Title", "")))
@@ -45,7 +45,7 @@ Module Settings
         ' Reads the skin name from g_configWindows, so getConfigWindows must run first. With no
         ' skin set, Skining stays empty.
         If CStr(modMain.g_configWindows("Skin")) <> "" Then
-            Dim skining_key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\EvvaLin\Client\Skining\" & CStr(modMain.g_configWindows("Skin")))
+            Dim skining_key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\EvvaLin\Client\Skining\" & CStr(modMain.g_configWindows("Skin")), RegistryKeyPermissionCheck.ReadSubTree)
             For Each valueName As String In skining_key.GetValueNames
                 ' The value name's first letter picks its type: f font, c color, i icon, b bitmap,
                 ' s string. Other names are ignored.
@@ -122,11 +122,11 @@ Module Settings
                     .BackColor = CType(Skining("cFormBackColor"), System.Drawing.Color)
                     .ForeColor = CType(Skining("cFormForeColor"), System.Drawing.Color)
                     .Font = CType(Skining("fFormfont"), System.Drawing.Font)
-                    If Skining.ContainsKey("b" & ctl.Name) Then
-                        ctl.BackgroundImage = CType(Skining("b" & ctl.Name), System.Drawing.Bitmap)
+                    If Skining.ContainsKey("b" & .Name) Then
+                        .BackgroundImage = CType(Skining("b" & .Name), System.Drawing.Bitmap)
                     End If
-                    If Skining.ContainsKey("s" & ctl.Name) Then
-                        ctl.Text = CStr(Skining("s" & ctl.Name))
+                    If Skining.ContainsKey("s" & .Name) Then
+                        .Text = CStr(Skining("s" & .Name))
                     End If
                     ' A missing FlatStyle entry converts to 0, which is FlatStyle.Flat.
                     CType(childctl, System.Windows.Forms.Button).FlatStyle = CType(CInt(Skining("FlatStyle")), System.Windows.Forms.FlatStyle)
