@@ -980,7 +980,8 @@ Public Class frmTicket
 
 
                     response = objdb.GetSQL("Select data from TicketData where TicketDataID=" & CType(sourceLabel.Tag, String), "-9999")
-                    message = response.Substring(0, response.IndexOf("<-Message Headers->") - 1)
+                    message = response
+                    If response.IndexOf("<-Message Headers->") > 0 Then message = response.Substring(0, response.IndexOf("<-Message Headers->") - 1)
                     If Not mFullHeaders Then
                         If InStr(message, "->") > 0 Then
                             response = message.Substring(0, InStr(message, "->"))
