@@ -409,7 +409,9 @@ Public Class frmStatus
             Case MouseButtons.Left
                 Dim temp As Control = CType(sender, Control)
                 If MdiParent Is Nothing Then
-                    SwapSensors(SensorHold, FindSensor(MousePosition.X - temp.Parent.Left, MousePosition.Y - temp.Parent.Top))
+                    ' FindSensor takes off the 64 pixels of the title bars in MDI mode, so the
+                    ' floating form passes its client point plus 64.
+                    SwapSensors(SensorHold, FindSensor(PointToClient(MousePosition).X, PointToClient(MousePosition).Y + 64))
                 Else
                     SwapSensors(SensorHold, FindSensor(MousePosition.X - (temp.Parent.Left + MdiParent.Left + CInt(IIf(objFrmMain.pnlTree.Visible = True, objFrmMain.pnlTree.Width, 0))), MousePosition.Y - (temp.Parent.Top + MdiParent.Top + CInt(IIf(objFrmMain.pnlTaskBar.Visible = True, objFrmMain.pnlTaskBar.Height, 0)) + CInt(IIf(objFrmMain.barTools.Visible = True, objFrmMain.barTools.Height, 0)))))
                 End If
