@@ -276,15 +276,15 @@ Module StartupScanner
                 ' it stripped.
                 If Mode > 2 Then
                     Dim Attempt As Boolean
-                    ' The loop repeats until a full pass finds no matching process. The 100 ms
+                    ' The loop repeats until a full pass kills no matching process. The 100 ms
                     ' pause gives killed processes time to exit before the next pass.
                     Do
                         Attempt = False
                         For Each currentProcess As Process In Process.GetProcesses
                             If currentProcess.ProcessName.ToLower = exetitle Then
                                 Try
-                                    Attempt = True
                                     currentProcess.Kill()
+                                    Attempt = True
                                     Thread.Sleep(0)
                                 Catch
                                 End Try
