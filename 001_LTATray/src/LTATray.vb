@@ -76,8 +76,11 @@ Partial Public Class LTATray
 
                         TrayIcon.Text = "Updating Definitions"
 
-                        objExecutable = New clsExecutable(System.Environment.ExpandEnvironmentVariables("%ProgramFiles%\EvvaLin\mysql\bin\mysql.exe"), System.Environment.ExpandEnvironmentVariables(" --user=root --password=" & cevvalin & " evvalin -B -e""source %TEMP%\EvvalinUpdate.sql"""))
+                        ' The password goes to mysql in its environment, not on its command line.
+                        System.Environment.SetEnvironmentVariable("MYSQL_PWD", cevvalin)
+                        objExecutable = New clsExecutable(System.Environment.ExpandEnvironmentVariables("%ProgramFiles%\EvvaLin\mysql\bin\mysql.exe"), System.Environment.ExpandEnvironmentVariables(" --user=root evvalin -B -e""source %TEMP%\EvvalinUpdate.sql"""))
                         strResult = objExecutable.Run()
+                        System.Environment.SetEnvironmentVariable("MYSQL_PWD", Nothing)
 
                         MsgBox("Update Completed  " & strResult)
                         System.IO.File.Delete(System.Environment.ExpandEnvironmentVariables("%TEMP%\EvvalinUpdate.sql"))
