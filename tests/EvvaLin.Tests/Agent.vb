@@ -60,6 +60,13 @@ Friend Class Agent
         End Using
     End Function
 
+    ''' <summary>A technician named Name (password "pw") who may see ClientList: a users row and a MySQL account.</summary>
+    Friend Shared Function NewTechnician(ByVal Name As String, ByVal ClientList As String) As Integer
+        Insert("CREATE USER '" & Name & "'@'%' IDENTIFIED BY 'pw'")
+        Insert("GRANT ALL ON evvalin.* TO '" & Name & "'@'%'")
+        Return Insert("Insert Into users (Name,ClientID,Permissions) Values(@0,@1,REPEAT('F',100))", Name, ClientList)
+    End Function
+
     Friend Shared Function Insert(ByVal Sql As String, ParamArray Values() As Object) As Integer
         Using conn As New MySqlConnection(ConnString), cmd As MySqlCommand = Command(Sql, conn, Values)
             cmd.ExecuteNonQuery()

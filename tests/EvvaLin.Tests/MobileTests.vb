@@ -17,13 +17,6 @@ Public Class MobileTests
         TimerID = Agent.Insert("Insert Into timers (UserID,TicketID,StartTime,Running,TimerStart,Minutes) Values(1,@0,NOW(),0,NOW(),10)", TicketID)
     End Sub
 
-    ''' <summary>A technician named Tag (password "pw") who may see ClientList: a users row and a MySQL account.</summary>
-    Private Function NewTechnician(ByVal ClientList As String) As Integer
-        Agent.Insert("CREATE USER '" & Tag & "'@'%' IDENTIFIED BY 'pw'")
-        Agent.Insert("GRANT ALL ON evvalin.* TO '" & Tag & "'@'%'")
-        Return Agent.Insert("Insert Into users (Name,ClientID,Permissions) Values(@0,@1,REPEAT('F',100))", Tag, ClientList)
-    End Function
-
     Private Function AdminAtMenu() As MobileBrowser
         Dim browser As MobileBrowser = MobileBrowser.LogIn("Admin", "admin")
         Assert.EndsWith("/Mobile/main.aspx", browser.Url)
@@ -58,7 +51,7 @@ Public Class MobileTests
 
     <Fact>
     Public Sub MainMenuListsTheTechniciansTicketsAndTimersAndOnlyTheirClients()
-        Dim userID As Integer = NewTechnician(ClientID & ",")
+        Dim userID As Integer = Agent.NewTechnician(Tag, ClientID & ",")
         Dim ownTicket As Integer = Agent.Insert("Insert Into tickets (ClientID,UserID,Status,Subject) Values(@0,@1,2,@2)", ClientID, userID, Tag & " own")
         Agent.Insert("Insert Into timers (UserID,TicketID,StartTime,Running,Minutes) Values(@0,@1,NOW(),0,0)", userID, ownTicket)
         Dim browser As MobileBrowser = MobileBrowser.LogIn(Tag, "pw")
@@ -207,7 +200,7 @@ Public Class MobileTests
 
     <Fact>
     Public Sub MessagesAreListedReadAnsweredAndCleared()
-        Dim userID As Integer = NewTechnician("0,")
+        Dim userID As Integer = Agent.NewTechnician(Tag, "0,")
         Agent.Insert("Update users_extend Set Messages=@0 Where UserID=@1", "|" & userID & "~1/1/2026~first " & Tag & "|" & userID & "~1/2/2026~second " & Tag, userID)
         Dim browser As MobileBrowser = MobileBrowser.LogIn(Tag, "pw")
         browser.Follow("Messages")

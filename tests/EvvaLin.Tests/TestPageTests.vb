@@ -164,11 +164,9 @@ Public Class TestPageTests
     Public Sub AUserLimitedToSomeClientsSeesReportsAndChangesTicketsOfThoseAlone()
         Dim mine As New Agent, other As New Agent
         Dim name As String = "R" & Guid.NewGuid.ToString("N").Substring(0, 8)
-        Agent.Insert("CREATE USER '" & name & "'@'%' IDENTIFIED BY 'pw'")
-        Agent.Insert("GRANT ALL ON evvalin.* TO '" & name & "'@'%'")
         ' The list holds an ID that ends in the other client's, as 11 ends in 1.
         Dim allowed As String = mine.ClientID & ",9" & other.ClientID
-        Agent.Insert("Insert Into users (Name,ClientID,Permissions) Values(@0,@1,REPEAT('F',100))", name, allowed & ",")
+        Agent.NewTechnician(name, allowed & ",")
         Dim web As Browser = Browser.LogIn("pw", name)
         Assert.Contains("onNavClick(1,0," & mine.ClientID & ",0)", web.Page)
         Assert.DoesNotContain("onNavClick(1,0," & other.ClientID & ",0)", web.Page)
