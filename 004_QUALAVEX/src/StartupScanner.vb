@@ -135,7 +135,7 @@ Module StartupScanner
             path = CleanFilePath(Environment.ExpandEnvironmentVariables(path))
             If File.Exists(path) Then
                 values.Add(path)
-                values.Add(" ")
+                values.Add("")
                 smregkey.SetValue("PendingFileRenameOperations", values.ToArray(GetType(String)))
                 Return NATExitCode.Success
             Else
@@ -224,7 +224,7 @@ Module StartupScanner
                             Next
                         End If
                     Else
-                        RegValue = CStr(regkey.GetValue(Keyname))
+                        RegValue = CStr(regkey.GetValue(If(Keyname = "(default)", "", Keyname)))
                     End If
                     If Mode > 0 Then
                         Try
@@ -281,7 +281,7 @@ Module StartupScanner
                     Do
                         Attempt = False
                         For Each currentProcess As Process In Process.GetProcesses
-                            If currentProcess.ProcessName.ToLower = exetitle Then
+                            If currentProcess.ProcessName.ToLower = exetitle.ToLower Then
                                 Try
                                     currentProcess.Kill()
                                     Attempt = True
@@ -327,6 +327,9 @@ Module StartupScanner
     ''' caller can keep indices contiguous.
     ''' </summary>
     Friend Function ScanValue(ByRef status As Collections.Specialized.NameValueCollection, ByVal V As String, ByVal basekey As RegistryKey, ByVal x As Integer, ByVal id As Integer, Optional ByVal keyname As String = "") As Boolean
+        ' "(default)" is reported under that name, but its data is the key's unnamed value, "".
+        Dim Name As String = V
+        If V = "(default)" Then V = ""
         ' This check comes first because V may be a GUID subkey name, whose data is then never
         ' read.
         If IsGuid(V) Then
@@ -357,7 +360,7 @@ Module StartupScanner
         Else
             Return False
         End If
-        status.Add("ssn" & x, AgentCommunications.FormatString(keyname & V))
+        status.Add("ssn" & x, AgentCommunications.FormatString(keyname & Name))
         status.Add("ssi" & x, AgentCommunications.FormatString(id))
         Return True
     End Function
@@ -411,7 +414,7 @@ Module StartupScanner
                                                     If Not regkeytwo Is Nothing Then 
                                                         ' A subkey without a GUID name is reported only when
                                                         ' its "(default)" value is a GUID.
-                                                        If IsGuid(regkeytwo.GetValue("(default)")) Then
+                                                        If IsGuid(regkeytwo.GetValue("")) Then
                                                             If ScanValue(status, "(default)", regkeytwo, c, def.id, skn & "-|-" & VK & "\") Then c += 1
                                                         End If
                                                     End If
@@ -457,7 +460,7 @@ Module StartupScanner
                                         Else
                                             Dim regkeytwo As RegistryKey = regkey.OpenSubKey(VK)
                                             If Not regkeytwo Is Nothing Then
-                                                If IsGuid(regkeytwo.GetValue("(default)")) Then
+                                                If IsGuid(regkeytwo.GetValue("")) Then
                                                     If ScanValue(status, "(default)", regkeytwo, c, def.id, VK & "\") Then c += 1
                                                 End If
                                             End If
@@ -565,7 +568,7 @@ Module StartupScanner
                             If Not regkey Is Nothing Then
                                 If Value = "." Then
                                     For Each V In regkey.GetValueNames
-                                        If Regex.IsMatch(CStr(regkey.GetValue(V)), RequiredRegValue) Then
+                                        If Not Information.IsArray(regkey.GetValue(V)) AndAlso Regex.IsMatch(CStr(regkey.GetValue(V)), RequiredRegValue) Then
                                             If ScanValue(status, V, regkey, c, def.id) Then c += 1
                                         End If
                                     Next
@@ -573,8 +576,9 @@ Module StartupScanner
                                         Dim regkeytwo As RegistryKey = regkey.OpenSubKey(VK)
                                         If Not regkeytwo Is Nothing Then
                                             ' A missing subkey value is tested as "", and an empty
-                                            ' pattern matches anything.
-                                            If Regex.IsMatch(regkeytwo.GetValue(RequiredRegSubkeyValue, ""), RegSearchValue) Then
+                                            ' pattern matches anything. Array data (multi-string or
+                                            ' binary) has no text to test, here or for the values above.
+                                            If Not Information.IsArray(regkeytwo.GetValue(RequiredRegSubkeyValue)) AndAlso Regex.IsMatch(regkeytwo.GetValue(RequiredRegSubkeyValue, ""), RegSearchValue) Then
                                                 If ScanValue(status, "(default)", regkeytwo, c, def.id, VK & "\") Then c += 1
                                             End If
                                         End If

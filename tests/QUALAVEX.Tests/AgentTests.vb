@@ -31,17 +31,29 @@ Public Class AgentTests
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(keyName)
             key.SetValue("Updater", "C:\Tools\updater.exe /quiet")
             key.SetValue("Blank", "")
+            key.CreateSubKey("handler").SetValue("", "{0D43FE01-F093-11CF-8940-00A0C9054228}")
+        End Using
+        ' A value scan of HKLM: a multi-string value among the values, and a subkey whose Type matches.
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey(keyName)
+            key.SetValue("Paths", {"C:\Tools"})
+            key.SetValue("Tool", "C:\Tools\tool.exe")
+            key.CreateSubKey("ext").SetValue("Type", "tool")
+            key.CreateSubKey("ext").SetValue("", "C:\Tools\ext.exe")
         End Using
         Using server As FormRecorder = Agent(New FormRecorder(8091))
             GlobalSettings(GSettings.StartupDefs) = New ArrayList From {
                 New StartupScanner.AutoStartupDef(7, AutoStartExec.HKEY_CURRENT_USER, keyName & "\", 5),
-                New StartupScanner.AutoStartupDef(8, AutoStartExec.HKEY_CURRENT_USER, keyName & "\Missing", 5)}
+                New StartupScanner.AutoStartupDef(8, AutoStartExec.HKEY_CURRENT_USER, keyName & "\Missing", 5),
+                New StartupScanner.AutoStartupDef(9, AutoStartExec.REGISTRY_VALUE, keyName & "\|tool|Type|tool", 5)}
             Assert.True(StartupScanner.StartupScan())
             Dim form As NameValueCollection = server.Forms.Single()
-            Assert.Equal({"3", "5", "7", "Updater", "C:\Tools\updater.exe /quiet"}, {form("CMD"), form("SCMD"), form("ssi1"), form("ssn1"), form("ssv1")})
-            Assert.Null(form("ssi2"))
+            Assert.Equal({"3", "5"}, {form("CMD"), form("SCMD")})
+            Assert.Equal({"7 Updater C:\Tools\updater.exe /quiet", "7 handler\(default) {0D43FE01-F093-11CF-8940-00A0C9054228}", "9 Tool C:\Tools\tool.exe", "9 ext\(default) C:\Tools\ext.exe"},
+                         Enumerable.Range(1, 4).Select(Function(n) form("ssi" & n) & " " & form("ssn" & n) & " " & form("ssv" & n)).ToArray)
+            Assert.Null(form("ssi5"))
         End Using
         Registry.CurrentUser.DeleteSubKeyTree(keyName.Substring(0, keyName.Length - 4))
+        Registry.LocalMachine.DeleteSubKeyTree(keyName.Substring(0, keyName.Length - 4))
     End Sub
 
     <Fact>
@@ -111,17 +123,24 @@ Public Class AgentTests
         End Using
         Dim folder As String = TempFolder(), startupFile As String = Path.Combine(folder, "updater.exe")
         WriteFile(startupFile, 1, 0)
+        ' A running program whose name has capitals, removed from the startup folder with its processes (mode 3).
+        File.Copy("/bin/sleep", Path.Combine(folder, "Sleeper.exe"))
+        Dim sleeper As Process = Process.Start(Path.Combine(folder, "Sleeper.exe"), "60")
         Using server As FormRecorder = Agent(New FormRecorder(8094))
-            Dim reply As String = "|||" & modCompression.Compress("13*!*27*!*1|HKCU\" & keyName & "\Updater!|!14*!*28*!*" & startupFile & "!|!") & "|||1.0"
+            Dim reply As String = "|||" & modCompression.Compress("13*!*27*!*1|HKCU\" & keyName & "\Updater!|!14*!*28*!*" & startupFile & "!|!15*!*27*!*3|C:\Startup\Sleeper.exe!|!") & "|||1.0"
             Assert.True(AgentCommands.ProcessIncomingCommands(reply))
             Assert.Equal({"2", "13", "0", "27"}, {server.Forms(0)("CMD"), server.Forms(0)("D"), server.Forms(0)("E"), server.Forms(0)("R")})
             Assert.Equal({"2", "14", "0", "28"}, {server.Forms(1)("CMD"), server.Forms(1)("D"), server.Forms(1)("E"), server.Forms(1)("R")})
+            Assert.Equal({"15", "0"}, {server.Forms(2)("D"), server.Forms(2)("E")})
         End Using
+        Assert.True(sleeper.WaitForExit(5000))
         Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(keyName)
             Assert.Equal({"Keep"}, key.GetValueNames)
         End Using
         Using key As RegistryKey = Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager")
-            Assert.Contains(startupFile, CType(key.GetValue("PendingFileRenameOperations"), String()))
+            ' An empty target deletes the file at boot.
+            Dim pending As String() = CType(key.GetValue("PendingFileRenameOperations"), String())
+            Assert.Equal("", pending(Array.IndexOf(pending, startupFile) + 1))
         End Using
         Directory.Delete(folder, True)
         Registry.CurrentUser.DeleteSubKeyTree(keyName.Substring(0, keyName.Length - 4))
