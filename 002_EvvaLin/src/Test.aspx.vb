@@ -124,7 +124,7 @@ Public Class Test
                     ExecuteSQL(SQL, Me.SqlConn)
                 End If
                 If CBool(Request.Form("ticketdata") = "True") Then
-                    LocationID = CreateTicketItem(Session("ComputerID"), CInt(Request.Form("DataType")), Request.Form("tikdata"), "", Session("UserID"), CInt(Request.Form("ClientID")), CInt(Request.Form("txtMins")), Me.SqlConn, Nothing, "", "", 1)
+                    LocationID = CreateTicketItem(Session("ComputerID"), CInt(Request.Form("DataType")), Request.Form("tikdata"), "", Session("UserID"), CInt(Request.Form("ClientID")), CInt(Val(Request.Form("txtMins"))), Me.SqlConn, Nothing, "", "", 1)
                     Session("LocationID") = 0
                 End If
                 If CBool(Request.Form("timesheet") = "True") Then
@@ -483,6 +483,7 @@ Public Class Test
         If Not Me.SqlConn Is Nothing Then
             Me.SqlConn.Close()
         End If
+        Report.Close()
     End Sub
 
     Sub LoginForm()

@@ -35,7 +35,7 @@ Public Class ticketdata
         End If
 
         If Request("btnAdd") = "Add" Then
-            CreateTicketItem(Session("TicketID"), CInt(lstType.Items(CInt(Request.Form("lstType"))).Value), Request.Form("txtNewData"), "", Session("UserID"), Session("ClientID"), CInt(Request("txtMins")), tempConnection, Nothing, "", "", 1)
+            CreateTicketItem(Session("TicketID"), CInt(lstType.Items(CInt(Request.Form("lstType"))).Value), Request.Form("txtNewData"), "", Session("UserID"), Session("ClientID"), CInt(Val(Request("txtMins"))), tempConnection, Nothing, "", "", 1)
             tempConnection.Close()
             RedirectToMobilePage("/EvvaLin/Mobile/ticket.aspx")
         ElseIf Session("Action") = 2 Then

@@ -17,6 +17,12 @@ Namespace CrystalReports.Engine
         Public Sub SetDatabaseLogon(ByVal User As String, ByVal Password As String)
         End Sub
 
+        ''' <summary>Unloads the report: the stand-in forgets which one it was.</summary>
+        Public Sub Close()
+            FileName = ""
+            RecordSelectionFormula = ""
+        End Sub
+
         ''' <summary>The report asked for and its selection formula, as text.</summary>
         Public Function ExportToStream(ByVal FormatType As ExportFormatType) As IO.Stream
             Return New IO.MemoryStream(Text.Encoding.UTF8.GetBytes(FileName & vbCrLf & RecordSelectionFormula))

@@ -138,7 +138,7 @@ Public Class MobileTests
         browser.Get("ticket.aspx?TicketID=" & TicketID)
         browser.Post("Command1", "Add Item")
         Assert.EndsWith("/Mobile/ticketdata.aspx", browser.Url)
-        browser.Post("lstType", browser.Index("lstType", "Comment"), "txtNewData", "Called back " & Tag, "txtMins", "0", "btnAdd", "Add")
+        browser.Post("lstType", browser.Index("lstType", "Comment"), "txtNewData", "Called back " & Tag, "txtMins", "", "btnAdd", "Add")
         Assert.EndsWith("/Mobile/ticket.aspx", browser.Url)
         Assert.Contains("Called back " & Tag, browser.Html)
         Assert.Equal("3", Agent.Scalar("Select DataType From ticketdata Where TicketID=@0 And UserID=1 And Data=@1", TicketID, "Called back " & Tag))

@@ -158,6 +158,8 @@ Public Class TestPageTests
         Assert.Equal("3|Checked the <b>queue</b>|1", Agent.Scalar("Select CONCAT_WS('|',DataType,Data,UserID) From ticketdata Where TicketID=@0", ticket))
         Assert.Equal(pc.ClientID & "|0|7", Agent.Scalar("Select CONCAT_WS('|',ClientID,Hours,Mins) From timeslips Where TicketID=@0", ticket))
         Assert.Contains("Checked the &lt;b&gt;queue&lt;/b&gt;", web.Page)
+        web.Post("ticketdata", "True", "ClientID", pc.ClientID, "datatype", "3", "txtMins", "", "tikData", "No time taken")
+        Assert.Equal("1", Agent.Scalar("Select Count(*) From ticketdata Where TicketID=@0 And Data='No time taken'", ticket))
     End Sub
 
     <Fact>
