@@ -54,7 +54,7 @@ Module Settings
                     ' Fonts are stored as "name:size:style"; "Microsoft Sans Serif:8.25:0" gives
                     ' 8.25 pt Regular.
                     Dim fontArray() As String = CStr(skining_key.GetValue(valueName, "Microsoft Sans Serif:8.25:0")).Split(":"c)
-                    Skining.Add(valueName, New System.Drawing.Font(fontArray(0), CSng(fontArray(1)), CType(CInt(fontArray(2)), System.Drawing.FontStyle)))
+                    Skining.Add(valueName, New System.Drawing.Font(fontArray(0), CSng(Val(fontArray(1))), CType(CInt(fontArray(2)), System.Drawing.FontStyle)))
                 ElseIf startChr = "c" Then
                     ' Colors are stored as a 32-bit ARGB integer, as written by Color.ToArgb.
                     Skining.Add(valueName, System.Drawing.Color.FromArgb(CInt(skining_key.GetValue(valueName, 0))))

@@ -212,7 +212,7 @@ Partial Public Class frmAgentWizard
                     Case "NTBackup Failed"
                         strRealSQL &= CheckString("eventlogs", ",")
                         strRealSQL &= CheckString("EventType", ",")
-                        strRealSQL &= CheckString("STR_TO_DATE(eventlogs.TimeGen ,'%m/%d/%Y %H:%i:%S') > DATE_ADD(NOW(),INTERVAL -" & Val(TxtInterval.Text) & " SECOND) and (eventlogs.Source='NTBackup' and eventlogs.EventID in (8019,8017)) or (eventlogs.Source='SmallBusinessServer' and eventlogs.EventID in (5633,5634)) and " & strWhere, ",")
+                        strRealSQL &= CheckString("STR_TO_DATE(eventlogs.TimeGen ,'%m/%d/%Y %H:%i:%S') > DATE_ADD(NOW(),INTERVAL -" & Val(TxtInterval.Text) & " SECOND) and ((eventlogs.Source='NTBackup' and eventlogs.EventID in (8019,8017)) or (eventlogs.Source='SmallBusinessServer' and eventlogs.EventID in (5633,5634))) and " & strWhere, ",")
                         strRealSQL &= "4,"
                         strRealSQL &= CheckString("3", ",")
                         strRealSQL &= CheckString("eventlogs.Message", ")")
@@ -254,7 +254,7 @@ Partial Public Class frmAgentWizard
                     Case "Hardware Raid Failures"
                         strRealSQL &= CheckString("eventlogs", ",")
                         strRealSQL &= CheckString("EventType", ",")
-                        strRealSQL &= CheckString("STR_TO_DATE(eventlogs.TimeGen ,'%m/%d/%Y %H:%i:%S') > DATE_ADD(NOW(),INTERVAL -" & Val(TxtInterval.Text) & " SECOND) and (eventlogs.Source='ServeRAID Manager Agent' and eventlogs.EventID in (104,503,509)) or (eventlogs.Source='PercPro' and eventlogs.EventID in (500,503,509)) or (eventlogs.Source='Adaptec Storage Manager Agent' and eventlogs.EventID=338) and " & strWhere, ",")
+                        strRealSQL &= CheckString("STR_TO_DATE(eventlogs.TimeGen ,'%m/%d/%Y %H:%i:%S') > DATE_ADD(NOW(),INTERVAL -" & Val(TxtInterval.Text) & " SECOND) and ((eventlogs.Source='ServeRAID Manager Agent' and eventlogs.EventID in (104,503,509)) or (eventlogs.Source='PercPro' and eventlogs.EventID in (500,503,509)) or (eventlogs.Source='Adaptec Storage Manager Agent' and eventlogs.EventID=338)) and " & strWhere, ",")
                         strRealSQL &= "4,"
                         strRealSQL &= CheckString("3", ",")
                         strRealSQL &= CheckString("eventlogs.Message", ")")

@@ -93,22 +93,26 @@ Public Class frmCustomCommands
                 txtName.Text = objReader.GetString(1)
                 txtCommand.Text = objReader.GetString(2)
                 txtCmdArgs.Text = objReader.GetString(3)
-                If objReader.GetInt32(4) = 0 Then
+                ' An app or field that no longer exists (a null name from the left join) shows as
+                ' None Required, which is what Save then writes.
+                If objReader.GetInt32(4) = 0 OrElse objReader.IsDBNull(6) Then
                     cbxAppid.SelectedIndex = 0
                 Else
                     ' Matches the stored name and ID against the combo items. If the name has
-                    ' changed, IndexOf gives -1 and nothing is selected. A null name from the left
-                    ' join throws, and the empty Catch leaves the later fields unset.
+                    ' changed, IndexOf gives -1 and nothing is selected.
                     cbxAppid.SelectedIndex = cbxAppid.Items.IndexOf(objReader.GetString(6) & Chr(0) & objReader.GetInt32(4).ToString)
                 End If
-                If objReader.GetInt32(5) = 0 Then
+                If objReader.GetInt32(5) = 0 OrElse objReader.IsDBNull(7) Then
                     cbxExtraField.SelectedIndex = 0
                 Else
                     cbxExtraField.SelectedIndex = cbxExtraField.Items.IndexOf(objReader.GetString(7) & Chr(0) & objReader.GetInt32(5).ToString)
                 End If
             End If
             objReader.Close()
-        Catch
+        Catch ex As Exception
+            ' The fields are only partly set, so Save is turned off rather than write them over the row.
+            btnAddNew.Enabled = False
+            MsgBox("Unable to load the command. " & ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 

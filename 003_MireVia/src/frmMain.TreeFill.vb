@@ -243,7 +243,8 @@ Partial Public Class frmMain
             LibWrap.SetScrollInfo(treeMain.Handle, ScrollBarDirection.SB_VERT, SI, True)
             SI = Nothing
         Catch ex As Exception
-
+            treeMain.EndUpdate()
+            MsgBox("Unable to fill the tree. " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         setStatus()
         If CBool(g_configWindows("UpdateStatus")) Then

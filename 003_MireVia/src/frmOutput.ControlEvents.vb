@@ -561,15 +561,20 @@ Partial Public Class frmOutput
             If System.IO.File.Exists(strScreenShot) Then
                 ' FileShare.ReadWrite lets the file be opened while another process still has
                 ' it open for writing.
-                bmpFS = New Bitmap(System.IO.File.Open(strScreenShot, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                m_ScreenShot = CType(bmpFS.Clone(), Bitmap)
-                bmpFS.Dispose()
+                ' The copy is made while the file is open; then the file is closed.
+                Using fsScreenShot As FileStream = System.IO.File.Open(strScreenShot, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                    bmpFS = New Bitmap(fsScreenShot)
+                    m_ScreenShot = New Bitmap(bmpFS)
+                    bmpFS.Dispose()
+                End Using
                 pbxScreenShot.Image = m_ScreenShot
             End If
         Catch
         End Try
     End Sub
     Private Sub saveScreenShot(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' With no screenshot loaded there is nothing to save.
+        If pbxScreenShot.Image Is Nothing Then Exit Sub
         Dim strImageToBSaved As String = modUtil.saveFile("Windows Bitmap(*.bmp)|*.bmp")
         ' An empty file name skips the save.
         If strImageToBSaved <> "" Then pbxScreenShot.Image.Save(strImageToBSaved)

@@ -208,7 +208,11 @@ Public Class frmTicket
         ' so it stays.
         For Each s In Me.mTempFiles
             If File.Exists(s) Then
-                File.Delete(s)
+                ' A copy that another program still holds open stays in Temp.
+                Try
+                    File.Delete(s)
+                Catch ex As IOException
+                End Try
             End If
         Next
         ' Watchers are stopped before objdb is closed below, because SaveFile writes through

@@ -149,7 +149,8 @@ Public Class frmTimeSheet
                 If dr_slips.Read Then
                     'The next two lines we store in the tags property of the text box so we can easily pick up the
                     txtDesc.Tag = dr_slips.GetInt32(0).ToString                         'teh current ticket ID if we save/update
-                    cbxClients.Text = dr_slips.GetString(4)              ' Display the correct client for the comboBox
+                    ' A slip without a ticket (a null subject) shows Select Ticket.
+                    If dr_slips.IsDBNull(4) Then cbxClients.SelectedIndex = 0 Else cbxClients.Text = dr_slips.GetString(4) ' Display the correct client for the comboBox
                     txtHours.Text = dr_slips.GetString(7)
                     txtMins.Text = dr_slips.GetString(8)
                     txtDesc.Text = dr_slips.GetString(10)
@@ -177,7 +178,10 @@ Public Class frmTimeSheet
                 ToolBarButton9.Enabled = False
                 ToolBarButton10.Enabled = False
             End If
-        Catch
+        Catch ex As Exception
+            ' A slip that fails to load is not left half shown, where Save would write it over the row.
+            MsgBox("Unable to load the time slip. " & ex.Message, MsgBoxStyle.Critical)
+            If Id > 0 Then LoadHeader(0)
         End Try
 
         Dim oThread As New Threading.Thread(AddressOf DeselectComboBoxes)

@@ -9,6 +9,14 @@ Public Class ComputerWindowTests
 
     Private ReadOnly strTag As String = Guid.NewGuid.ToString("N").Substring(0, 8)
 
+    Private Declare Function readlink Lib "libc" (ByVal path As String, ByVal buf As Byte(), ByVal bufsiz As IntPtr) As IntPtr
+
+    ''' <summary>The files this process has open, read from /proc/self/fd.</summary>
+    Private Shared Function OpenFiles() As String()
+        Dim buf(4095) As Byte
+        Return IO.Directory.GetFiles("/proc/self/fd").Select(Function(fd) Text.Encoding.UTF8.GetString(buf, 0, Math.Max(0, readlink(fd, buf, New IntPtr(buf.Length)).ToInt32))).ToArray
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Behind.CloseMain()
     End Sub
@@ -49,8 +57,17 @@ Public Class ComputerWindowTests
         Sql("Insert Into eventlogs (ComputerID,LogName,EventType,Source,TimeGen,Message,EventID) Values(@id,'System',1,'Disk','01/02/2007 10:00:00','Bad block',7)", P("@id", intComputer))
         Dim intTicket As Integer = Insert("Insert Into tickets (ClientID,ComputerID,Subject) Values(1,@id,'Slow PC')", P("@id", intComputer))
         Sql("Insert Into commands (ComputerID,Command,Status,Output) Values(@id,16,3,'done')", P("@id", intComputer))
+        Dim strShot As String = IO.Path.Combine(CStr(Sql("Select LTShare From config")), "ScreenShots", "ltss-" & intComputer & "-0.jpg")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strShot))
+        Using bmp As New Bitmap(8, 8)
+            bmp.Save(strShot, Imaging.ImageFormat.Jpeg)
+        End Using
 
         Dim frm As frmOutput = OpenComputer(intComputer)
+        ' The screenshot shows, and its file is not left open.
+        Assert.NotNull(frm.pbxScreenShot.Image)
+        Assert.DoesNotContain(strShot, OpenFiles())
+        IO.File.Delete(strShot)
 
         Assert.StartsWith("Out " & strTag & " \ PC-" & strTag, frm.Text)
         Assert.Contains("Phone: 555-0199", frm.Text)

@@ -262,6 +262,35 @@ Public Class ManagementWindowTests
         Assert.Equal(2, rows.Count)
         Assert.Equal({"Event " & strTag, CStr(intComputer), "0", "EventType", "eventlogs.LogName='System'"}, rows(0).ItemArray.Select(Function(v) v.ToString).ToArray)
         Assert.Equal({"Service " & strTag & "-" & intComputer, CStr(intComputer), "6", "2", "nginx"}, rows(1).ItemArray.Select(Function(v) v.ToString).ToArray)
+
+        ' A backup check takes only events of its interval, from either source.
+        objFrmMain.MenuItem13.PerformClick()
+        frm = CType(g_OpenWindows.List("Agent\New Agent"), frmAgentWizard)
+        frm.rbMMSI.Checked = True
+        frm.btnMainNext.PerformClick()
+        frm.cbxSystemInfo.SelectedItem = "NTBackup Failed"
+        frm.btnSysNext.PerformClick()
+        FinishForComputer(frm, intClient, "Backup " & strTag)
+        Sql("Insert Into eventlogs (ComputerID,Source,EventID,TimeGen) Values(@c,'SmallBusinessServer',5633,'01/05/2024 10:00:00')", P("@c", intComputer))
+        Dim strWhere As String = CStr(Sql("Select DataOut From agents Where Name Like @n", P("@n", "Backup " & strTag & "%")))
+        Assert.Equal(0L, CLng(Sql("Select Count(*) From eventlogs Where ComputerID=@c And " & strWhere, P("@c", intComputer))))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomCommandWhoseAppIsGoneOpensWithItsFieldAndIsSaved()
+        Behind.SetUp()
+        Dim intApp As Integer = Insert("Insert Into availableapps (Name) Values(@n)", P("@n", "App " & strTag))
+        Dim intField As Integer = Insert("Insert Into extrafield (Name,Form) Values(@n,1)", P("@n", "Field " & strTag))
+        Dim intCommand As Integer = Insert("Insert Into customcommands (Name,Command,AppID,ExtraField) Values(@n,'wmic',@a,@f)", P("@n", "Cmd " & strTag), P("@a", intApp), P("@f", intField))
+        Sql("Delete From availableapps Where AppID=@a", P("@a", intApp))
+        Dim frmMain As frmMain = Behind.OpenMain()
+        Dim node As TreeNode = frmMain.treeMain.Nodes(1).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Custom Commands").Nodes.Cast(Of TreeNode).First(Function(n) CInt(n.Tag) = intCommand)
+        frmMain.treeMain.SelectedNode = node
+        Answer(Sub() frmMain.OpenWindow_CustomCommands(frmMain.treeMain, EventArgs.Empty))
+        Dim frm As frmCustomCommands = CType(g_OpenWindows.List(node.FullPath), frmCustomCommands)
+        Assert.Equal({"None Required", "Field " & strTag}, {frm.cbxAppid.Text, frm.cbxExtraField.Text})
+        frm.btnAddNew.PerformClick()
+        Assert.Equal("0 " & intField, Sql("Select CONCAT(AppID,' ',ExtraField) From customcommands Where ID=@id", P("@id", intCommand)))
     End Sub
 
     <Fact>

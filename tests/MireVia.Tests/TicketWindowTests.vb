@@ -340,6 +340,13 @@ Public Class TicketWindowTests
         Assert.Equal("1:45", Sql("Select CONCAT(Hours,':',Mins) From timeslips Where TimeSlipID=@id", P("@id", intNew)))
         Assert.Equal(dtmDate, CDate(Sql("Select Date From timeslips Where TimeSlipID=@id", P("@id", intNew))))
 
+        ' A slip without a ticket opens whole, not over the one shown before.
+        Dim intLoose As Integer = Insert("Insert Into timeslips (UserID,TicketID,ClientID,Hours,Mins,Date,Description) Values(@u,0,@c,0,5,NOW(),'Loose slip')", P("@u", intUser), P("@c", intClient))
+        Push(frm.ToolBar1, "Refresh")
+        frm.lstTimeSheet.Items.Cast(Of ListViewItem).First(Function(i) CInt(i.Tag) = intLoose).Selected = True
+        Raise(frm.lstTimeSheet, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal({"Loose slip", "5", "Select Ticket" & Chr(0) & "0"}, {frm.txtDesc.Text, frm.txtMins.Text, frm.cbxClients.Text})
+
         frm.lstTimeSheet.Items.Cast(Of ListViewItem).First(Function(i) CInt(i.Tag) = intNew).Selected = True
         SayYes(Sub() frm.MenuItem1.PerformClick())
         Assert.Equal(0L, CLng(Sql("Select Count(*) From timeslips Where TimeSlipID=@id", P("@id", intNew))))
