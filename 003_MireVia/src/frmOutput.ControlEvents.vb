@@ -561,12 +561,14 @@ Partial Public Class frmOutput
             If System.IO.File.Exists(strScreenShot) Then
                 ' FileShare.ReadWrite lets the file be opened while another process still has
                 ' it open for writing.
-                ' The copy is made while the file is open; then the file is closed.
+                ' The file is read into memory and closed; the picture keeps its own format.
+                Dim msScreenShot As New MemoryStream
                 Using fsScreenShot As FileStream = System.IO.File.Open(strScreenShot, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-                    bmpFS = New Bitmap(fsScreenShot)
-                    m_ScreenShot = New Bitmap(bmpFS)
-                    bmpFS.Dispose()
+                    fsScreenShot.CopyTo(msScreenShot)
                 End Using
+                bmpFS = New Bitmap(msScreenShot)
+                m_ScreenShot = CType(bmpFS.Clone(), Bitmap)
+                bmpFS.Dispose()
                 pbxScreenShot.Image = m_ScreenShot
             End If
         Catch
